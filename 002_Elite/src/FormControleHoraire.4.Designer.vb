@@ -1,0 +1,57 @@
+Partial Class FormControleHoraire
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents cbModificationNeutralisationCategorie As System.Windows.Forms.ComboBox
+    Friend WithEvents ColTraitementCHReel As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents ColTraitementNum As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents ColTraitementHeureReelle As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents gbModificationNeutralisationConcurrent As System.Windows.Forms.GroupBox
+    Friend WithEvents btModificationNeutralisationConcurrentEnregistrer As System.Windows.Forms.Button
+    Friend WithEvents btModificationNeutralisationConcurrentAjouter As System.Windows.Forms.Button
+    Friend WithEvents lblModificationNeutralisationConcurrentTemps As System.Windows.Forms.Label
+    Friend WithEvents cbModificationNeutralisationConcurrent As System.Windows.Forms.ComboBox
+    Friend WithEvents lblModificationNeutralisationConcurrent As System.Windows.Forms.Label
+    Friend WithEvents dgvModificationNeutralisationConcurrent As System.Windows.Forms.DataGridView
+    Friend WithEvents numModificationNeutralisationConcurrentTemps As System.Windows.Forms.NumericUpDown
+    Friend WithEvents lblModificationNeutralisationConcurrentIndexCH As System.Windows.Forms.Label
+    Friend WithEvents ColModificationNeutralisationConcurrentNumero As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents ColModificationNeutralisationConcurrentCH As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents ColModificationNeutralisationConcurrentTemps As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents numModificationNeutralisationConcurrentIndexCH As System.Windows.Forms.NumericUpDown
+    Friend WithEvents lblTraitementAttribuerTranspondeur As System.Windows.Forms.Label
+    Friend WithEvents lblConfigurationStatutManqueSpeciale As System.Windows.Forms.Label
+    Friend WithEvents cbConfigurationStatutManqueSpeciale As System.Windows.Forms.ComboBox
+    Friend WithEvents numModificationNeutralisationCategorieIndexCH As System.Windows.Forms.NumericUpDown
+    Friend WithEvents FolderBrowserDialog As System.Windows.Forms.FolderBrowserDialog
+    Friend WithEvents tpClassement As System.Windows.Forms.TabPage
+    Friend WithEvents lblTraitementStopDecodeur As System.Windows.Forms.Label
+    Friend WithEvents btTraitementStopDecodeur As System.Windows.Forms.Button
+    Friend WithEvents gbTraitementDecodeurCH As System.Windows.Forms.GroupBox
+    Friend WithEvents lblTraitementStartDecodeur As System.Windows.Forms.Label
+    Friend WithEvents btTraitementStartDecodeur As System.Windows.Forms.Button
+    Friend WithEvents btConfigurationSupprimer As System.Windows.Forms.Button
+    Friend WithEvents btTraitementPassageManuelSupprimer As System.Windows.Forms.Button
+    Friend WithEvents btModificationNeutralisationConcurrentSupprimer As System.Windows.Forms.Button
+    Friend WithEvents btModificationsPenaliteSupprimer As System.Windows.Forms.Button
+    Friend WithEvents lblConfigurationInfo As System.Windows.Forms.Label
+    Friend WithEvents btTraitementGenererSpecialCH As System.Windows.Forms.Button
+    Friend WithEvents lblTraitementGenererSpecialCH As System.Windows.Forms.Label
+    Friend WithEvents bwGenererSpecialeCH As System.ComponentModel.BackgroundWorker
+    Friend WithEvents dgvAnomaliesDepartConcurrent As System.Windows.Forms.DataGridView
+    Friend WithEvents ColAnomaliesDepartNumero As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents ColAnomaliesDepartNom As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents ColAnomaliesDepartCategorie As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents ColAnomaliesDepartCH As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents ColAnomaliesDepartHeure As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents ColAnomaliesDepartVerifier As System.Windows.Forms.DataGridViewCheckBoxColumn
+    Friend WithEvents ColAnomaliesNumero As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents ColAnomaliesNom As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents ColAnomaliesCategorie As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents ColAnomaliesNbCHFait As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents ColAnomaliesNbCHAFaire As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents ColAnomaliesSpecialesFaites As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents ColAnomaliesSpecialesAFaire As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents ColAnomaliesPenalite As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents ColAnomaliesStatut As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents ColAnomaliesVerifier As System.Windows.Forms.DataGridViewCheckBoxColumn
+End Class

@@ -1,0 +1,652 @@
+Imports MyControls
+Imports System.IO
+
+Partial Public Class FormMain
+    Inherits System.Windows.Forms.Form
+
+    Private Sub MenuGauche_NodeSelect() Handles MenuGauche.NodeSelect
+
+        Dim resV As Integer, CodeLicence As Integer
+
+        ' Everything below reads the selected node, so nothing is done when none is selected.
+        If MenuGauche.tvCourse.SelectedNode Is Nothing Then Exit Sub
+
+        'vérification du dongle
+        If FormDemarrage.UtiliserLogicielSansDongle = True Then
+            ' Environment.TickCount is milliseconds since Windows started and turns negative after
+            ' about 24.9 days, so adding Int32.MaxValue moves a wrapped value back into the
+            ' positive range. The five-day limit is therefore measured against machine uptime, not
+            ' against how long this program has been running.
+            resV = Environment.TickCount
+            If resV < 0 Then
+                resV += Int32.MaxValue
+            End If
+
+            ' 432000000 ms is 5 days (5 × 86,400,000). Once this is reached, the flag is cleared,
+            ' so the dongle check runs only once and not on every later selection.
+            If resV >= 432000000 Then
+                'max 5 jours
+                FormDemarrage.UtiliserLogicielSansDongle = False
+
+                CodeLicence = FormDemarrage.VerificationDongle(True)
+
+                ' If the first dongle check fails, the second check is tried. MotFonction runs
+                ' only when that second check returns 0.
+                If CodeLicence <> 0 Then
+                    CodeLicence = ModuleDris.Verifier(True)
+                    If CodeLicence = 0 Then
+                        FormDemarrage.MotFonction(CInt(Dris.features), NomDongle)
+                    End If
+                End If
+
+                ' A nonzero code at this point means both checks failed, so the error is shown and
+                ' FormDemarrage is closed.
+                If CodeLicence <> 0 Then
+                    FormDemarrage.AffcherMessageErreur(CodeLicence)
+                    FormDemarrage.Close()
+                End If
+
+            End If
+
+        End If
+
+        Select Case IndexFormActive
+            Case Constantes.FormActive.Gestion
+                ' In management mode, every node must carry a Tag. Its path is used to load the
+                ' node's files.
+                GestionDernierNoeud = MenuGauche.tvCourse.SelectedNode.Tag.ToString()
+                Me.Text = FormDemarrage.TitreLogiciel & " - " & MonEvenementOuvert.ToString() & " - " & MenuGauche.tvCourse.SelectedNode.Text & TexteInfo
+
+                ' The node's ImageIndex is its type: 11 database, 0 folder, 2/3/4 race, 5 merge, 6
+                ' competitor copy. ChangerIconeCourseMenuGauche sets 2 (ready), 3 (running) and 4
+                ' (finished), so changing the image list or those numbers changes the menus shown
+                ' here. Any other index matches no case but still reaches ActiveActionsGestion.
+                Select Case MenuGauche.tvCourse.SelectedNode.ImageIndex
+
+                    Case 11
+                        FormGestion.Affichage = TypeNoeudGestion.Database
+                        Me.tsmiCHEnduro.Enabled = False
+                        Me.tsmiCHRallye.Enabled = False
+                        Me.tsmiModuleTriathlon.Enabled = False
+                        Me.tsmiPositionDepartConcurrent.Enabled = False
+                        Me.tsmiHoraireDepartConcurrent.Enabled = False
+                        tsmiDistanceConcurrents.Visible = False
+                        Me.tsmiAttributionTRConcurrent.Enabled = True
+
+                        ActiveDossierItem(True, False, False, False)
+                        ActiveCourseItem(False, False, False, False, False)
+                        ActiveFusionItem(False, False, False, False, False)
+                        ActiveCopieConcurrentItem(False, False, False, False)
+
+                        ConcurrentsAfficher = New Concurrents(Fichiers.ObtenirFichierConcurrent(GestionDernierNoeud))
+                        FormGestion.dgvGestion.AfficherColonnes(DataGridViewConcurrent.TypeModeleColonnes.BaseDonnee, Constantes.FICHIER_TEMPLATE_DATABASE, False, Nothing)
+                        FormGestion.GetConcurrentsDatabase(FormDemarrage.MySettings.TriDatabaseClick)
+
+                        If MesConcurrentsCopies.Concurrent.Count > 0 Then tsmiColler.Enabled = True
+
+                    Case 0
+                        FormGestion.Affichage = TypeNoeudGestion.DOSSIER
+                        FormGestion.MonDossier = Dossier.LireParamDossier(GestionDernierNoeud)
+                        Me.tsmiCHEnduro.Enabled = False
+                        Me.tsmiCHRallye.Enabled = False
+                        Me.tsmiModuleTriathlon.Enabled = False
+                        Me.tsmiPositionDepartConcurrent.Enabled = False
+                        Me.tsmiHoraireDepartConcurrent.Enabled = False
+                        tsmiDistanceConcurrents.Visible = False
+                        Me.tsmiAttributionTRConcurrent.Enabled = True
+
+                        ActiveDossierItem(True, True, True, True)
+                        ActiveCourseItem(True, False, False, False, False)
+                        ActiveFusionItem(True, False, False, False, False)
+                        ActiveCopieConcurrentItem(True, False, False, False)
+                        ' If this folder is the one loaded in the timing form, the timing form's
+                        ' competitor list is reused instead of reading the file again.
+                        If Not FormChronometrage.ChronoParamDossier Is Nothing AndAlso FormChronometrage.ChronoParamDossier.PathFichier = GestionDernierNoeud Then
+                            ConcurrentsAfficher = FormChronometrage.ChronoConcurrentsDossier
+                        Else
+                            ConcurrentsAfficher = New Concurrents(Fichiers.ObtenirFichierConcurrent(GestionDernierNoeud))
+                        End If
+                        FormGestion.dgvGestion.AfficherColonnes(DataGridViewConcurrent.TypeModeleColonnes.Dossier, Constantes.FICHIER_TEMPLATE_DOSSIER, False, Nothing)
+                        FormGestion.GetConcurrentsDossier(FormDemarrage.MySettings.TriGestionClick)
+
+                        If MesConcurrentsCopies.Concurrent.Count > 0 Then tsmiColler.Enabled = True
+
+                        ' On a network event, the folder that holds the race in progress gets
+                        ' nothing pasted into it and no TR assignment.
+                        If EpreuveRepertoireReseau AndAlso Fichiers.ObtenirRepertoireSousChaine(FormGestion.MonDossier.PathFichier, "Data") = MaCourseEnCours.FichierDossier Then
+                            'si c'est le dossier sélectionné pour la course, rien ne peut être copier à l'intérieur
+                            tsmiColler.Enabled = False
+                            tsmiAttributionTRConcurrent.Enabled = False
+                        End If
+
+                    Case 2, 3, 4
+                        FormGestion.Affichage = TypeNoeudGestion.COURSE
+                        FormGestion.MaCourse = Course.LireParamCourse(GestionDernierNoeud)
+                        Me.tsmiCHEnduro.Enabled = True
+                        Me.tsmiCHRallye.Enabled = True
+                        Me.tsmiModuleTriathlon.Enabled = True
+
+                        ' The start-position change is only offered while StatutCourse is 0.
+                        If FormGestion.MaCourse.StatutCourse = 0 Then
+                            Me.tsmiPositionDepartConcurrent.Enabled = True
+                        Else
+                            Me.tsmiPositionDepartConcurrent.Enabled = False
+                        End If
+
+                        'si epreuve au format 0.2.7 : désactive le changement de l'horaire départ et des distances
+                        'si epreuve au format 0.2.8 : pas possible de changer l'horaire départ chrono terminé et de modifier une distance
+                        If EpreuveRepertoireReseau AndAlso FormGestion.MaCourse.StatutCourse = 1 Then
+                            Me.tsmiHoraireDepartConcurrent.Enabled = False
+                            tsmiDistanceConcurrents.Visible = False
+                        Else
+                            Me.tsmiHoraireDepartConcurrent.Enabled = True
+                            If FormGestion.MaCourse.TypeClassement = 5 Then
+                                tsmiDistanceConcurrents.Visible = True
+                            Else
+                                tsmiDistanceConcurrents.Visible = False
+                            End If
+                        End If
+
+                        Me.tsmiAttributionTRConcurrent.Enabled = False
+                        ActiveDossierItem(True, False, False, False)
+                        ActiveFusionItem(True, False, False, False, False)
+                        ActiveCopieConcurrentItem(True, False, False, False)
+
+                        ' For the race being timed on this machine, the timing form's list is
+                        ' shown, and the third ActiveCourseItem flag is turned off.
+                        If REPERTOIRE_DATA & "\" & FormDemarrage.MySettings.CourseEnCours = GestionDernierNoeud Then
+                            ConcurrentsAfficher = FormChronometrage.ChronoConcurrents
+                            ActiveCourseItem(True, True, False, True, True)
+                        Else
+                            ConcurrentsAfficher = New Concurrents(Fichiers.ObtenirFichierConcurrent(GestionDernierNoeud))
+                            ActiveCourseItem(True, True, True, True, True)
+                        End If
+
+                        ' TypeClassement selects the column template: 1 NT, 4 MT3, 0 MT, 5
+                        ' distance. Any other value keeps whatever columns the grid already had.
+                        If FormGestion.MaCourse.TypeClassement = 1 Then
+                            FormGestion.dgvGestion.AfficherColonnes(DataGridViewConcurrent.TypeModeleColonnes.ChronometrageNT, Constantes.FICHIER_TEMPLATE_CHRONO_NT, False, FormGestion.MaCourse)
+                        ElseIf FormGestion.MaCourse.TypeClassement = 4 Then
+                            FormGestion.dgvGestion.AfficherColonnes(DataGridViewConcurrent.TypeModeleColonnes.ChronometrageMT3, Constantes.FICHIER_TEMPLATE_CHRONO_MT3, False, FormGestion.MaCourse)
+                        ElseIf FormGestion.MaCourse.TypeClassement = 0 Then
+                            FormGestion.dgvGestion.AfficherColonnes(DataGridViewConcurrent.TypeModeleColonnes.ChronometrageMT, Constantes.FICHIER_TEMPLATE_CHRONO_MT, False, FormGestion.MaCourse)
+                        ElseIf FormGestion.MaCourse.TypeClassement = 5 Then
+                            FormGestion.dgvGestion.AfficherColonnes(DataGridViewConcurrent.TypeModeleColonnes.ChronometrageDistance, Constantes.FICHIER_TEMPLATE_CHRONO_DISTANCE, False, FormGestion.MaCourse)
+                        End If
+
+                        ConcurrentMasquerIcone(False)
+
+                        FormGestion.RafraichirConcurrent()
+
+                        If MesConcurrentsCopies.Concurrent.Count > 0 Then tsmiColler.Enabled = True
+                        ' This must come after the line above so that a running network race stays
+                        ' without paste even when copies are waiting.
+                        If EpreuveRepertoireReseau AndAlso FormGestion.MaCourse.StatutCourse = 1 Then tsmiColler.Enabled = False
+
+                    Case 5
+                        FormGestion.Affichage = TypeNoeudGestion.FUSION
+                        FormGestion.MaFusion = Fusion.LireParamFusion(GestionDernierNoeud)
+                        Me.tsmiCHEnduro.Enabled = False
+                        Me.tsmiCHRallye.Enabled = False
+                        Me.tsmiModuleTriathlon.Enabled = False
+                        Me.tsmiPositionDepartConcurrent.Enabled = False
+                        Me.tsmiHoraireDepartConcurrent.Enabled = False
+                        tsmiDistanceConcurrents.Visible = False
+                        Me.tsmiAttributionTRConcurrent.Enabled = False
+                        ActiveDossierItem(True, False, False, False)
+                        ActiveCourseItem(True, False, False, False, False)
+                        ActiveFusionItem(True, True, True, True, True)
+                        ActiveCopieConcurrentItem(True, False, False, False)
+                        ConcurrentsAfficher = New Concurrents(Fichiers.ObtenirFichierConcurrent(GestionDernierNoeud))
+                        FormGestion.dgvGestion.AfficherColonnes(DataGridViewConcurrent.TypeModeleColonnes.Fusion, Constantes.FICHIER_TEMPLATE_FUSION, False, FormGestion.MaFusion)
+                        ConcurrentMasquerIcone(False)
+                        FormGestion.RafraichirConcurrent()
+                        Me.tsmiColler.Enabled = False
+
+                    Case 6
+                        FormGestion.Affichage = TypeNoeudGestion.COPIECONCURRENT
+                        FormGestion.MaCopieConcurrent = CopieConcurrent.LireParamCopieConcurrent(GestionDernierNoeud)
+                        Me.tsmiCHEnduro.Enabled = False
+                        Me.tsmiCHRallye.Enabled = False
+                        Me.tsmiModuleTriathlon.Enabled = False
+                        Me.tsmiPositionDepartConcurrent.Enabled = False
+                        Me.tsmiHoraireDepartConcurrent.Enabled = False
+                        tsmiDistanceConcurrents.Visible = False
+                        Me.tsmiAttributionTRConcurrent.Enabled = False
+                        If FormGestion.MaCopieConcurrent.TypeCopie = 0 Then
+                            FormGestion.lblInfoSelection.Text = My.Resources.lang.TypeCopie & " " & My.Resources.lang.TypeCopie1
+                        Else
+                            FormGestion.lblInfoSelection.Text = My.Resources.lang.TypeCopie & " " & My.Resources.lang.TypeCopie2
+                        End If
+                        ActiveDossierItem(True, False, False, False)
+                        ActiveCourseItem(True, False, False, False, False)
+                        ActiveFusionItem(True, False, False, False, False)
+                        ActiveCopieConcurrentItem(True, True, True, True)
+                        ' A copy node shows no grid, and ConcurrentsAfficher keeps whatever it
+                        ' held before.
+                        FormGestion.dgvGestion.ColumnCount = 0
+                        Me.tsmiColler.Enabled = False
+
+                End Select
+
+                ActiveActionsGestion()
+            Case Constantes.FormActive.Chronometrage
+                Me.tsmiCHEnduro.Enabled = False
+                Me.tsmiCHRallye.Enabled = False
+                Me.tsmiModuleTriathlon.Enabled = False
+                Me.tsmiPositionDepartConcurrent.Enabled = False
+                Me.tsmiHoraireDepartConcurrent.Enabled = True
+                Me.tsmiAttributionTRConcurrent.Enabled = False
+                ChronoDernierNoeud = MenuGauche.tvCourse.SelectedNode.Tag.ToString()
+
+                SelectionneComboItemListeCourse()
+
+                Me.Text = FormDemarrage.TitreLogiciel & " - " & MonEvenementOuvert.ToString() & " - " & MenuGauche.tvCourse.SelectedNode.Text & TexteInfo
+                FormChronometrage.InitialiserCourse()
+
+                If FormChronometrage.AfficherParamCourse.TypeClassement = 5 Then
+                    tsmiDistanceConcurrents.Visible = True
+                Else
+                    tsmiDistanceConcurrents.Visible = False
+                End If
+
+                If MesConcurrentsCopies.Concurrent.Count > 0 Then tsmiColler.Enabled = True
+                ' Paste is blocked while a network race is running, even when copies are waiting.
+                If EpreuveRepertoireReseau AndAlso FormChronometrage.AfficherParamCourse.StatutCourse = 1 Then tsmiColler.Enabled = False
+            Case Constantes.FormActive.Championnat
+                If Not MonEvenementOuvert Is Nothing Then
+                    Me.Text = FormDemarrage.TitreLogiciel & " - " & MonEvenementOuvert.ToString() & TexteInfo
+                Else
+                    Me.Text = FormDemarrage.TitreLogiciel & TexteInfo
+                End If
+                ChampionnatDernierNoeud = MenuGauche.tvCourse.SelectedNode.Tag.ToString
+                Me.tsmiCHEnduro.Enabled = False
+                Me.tsmiCHRallye.Enabled = False
+                Me.tsmiModuleTriathlon.Enabled = False
+                Me.tsmiPositionDepartConcurrent.Enabled = False
+                Me.tsmiHoraireDepartConcurrent.Enabled = False
+                tsmiDistanceConcurrents.Visible = False
+                Me.tsmiAttributionTRConcurrent.Enabled = False
+                tsmiChampionnatRecalculer.Enabled = True
+                tsmiChampionnatModifier.Enabled = True
+                tsmiChampionnatSupprimer.Enabled = True
+                tsmiChampionnatParametreImpression.Enabled = True
+                ConcurrentsAfficher = New Concurrents(Fichiers.ObtenirFichierConcurrent(ChampionnatDernierNoeud))
+                FormChampionnat.InitialiserChampionnat()
+                Me.tsmiColler.Enabled = False
+            Case Constantes.FormActive.BaseDonnee
+                ' Database nodes may have no Tag, and then no filter is applied.
+                If Not MenuGauche.tvCourse.SelectedNode.Tag Is Nothing Then
+                    DatabaseDernierNoeud = MenuGauche.tvCourse.SelectedNode.Tag.ToString()
+                Else
+                    DatabaseDernierNoeud = Nothing
+                End If
+
+                If Not MonEvenementOuvert Is Nothing Then
+                    Me.Text = FormDemarrage.TitreLogiciel & " - " & MonEvenementOuvert.ToString() & TexteInfo
+                Else
+                    Me.Text = FormDemarrage.TitreLogiciel & TexteInfo
+                End If
+                Me.tsmiCHEnduro.Enabled = False
+                Me.tsmiCHRallye.Enabled = False
+                Me.tsmiModuleTriathlon.Enabled = False
+                Me.tsmiPositionDepartConcurrent.Enabled = False
+                Me.tsmiHoraireDepartConcurrent.Enabled = False
+                tsmiDistanceConcurrents.Visible = False
+                Me.tsmiAttributionTRConcurrent.Enabled = True
+
+                FormDatabase.FiltreAppliquer = DatabaseDernierNoeud
+                FormDatabase.AfficherConcurrentsDatabase()
+
+                If MesConcurrentsCopies.Concurrent.Count > 0 Then
+                    tsmiColler.Enabled = True
+                End If
+
+        End Select
+
+    End Sub
+
+    Private Sub MenuGauche1_NodeSelect() Handles MenuGauche.NodeSelectDoubleClick
+        ' Read-only events open no editors.
+        If EpreuveLectureSeule Then Exit Sub
+        Select Case IndexFormActive
+            Case Constantes.FormActive.Gestion
+
+                ' Only 2 and 4 are listed, so double-clicking a race that is running (index 3)
+                ' opens no editor.
+                Select Case MenuGauche.tvCourse.SelectedNode.ImageIndex
+                    Case 0
+                        FormGestion.AjouterModifierDossier(False)
+                    Case 2, 4
+                        FormGestion.AjouterModifierCourse(False)
+                    Case 5
+                        FormGestion.AjouterModifierFusion(False)
+                    Case 6
+                        FormGestion.AjouterModifierCopieConcurrent(False)
+                End Select
+
+            Case Constantes.FormActive.Championnat
+                FormChampionnat.AjouterModifierFusionChampionnat(False)
+
+        End Select
+    End Sub
+
+    Private Sub MenuGauche_MenuSizeChanged(ByVal MenuAncree As Boolean) Handles MenuGauche.EventMenuSizeChanged
+        ' Sizes are saved only after loading is finished and while the window is not minimized.
+        If ChargementOK = False Then Exit Sub
+        If WindowState = FormWindowState.Minimized Then Exit Sub
+
+        If IndexFormActive = Constantes.FormActive.Chronometrage Then
+            ' The collapsed state is remembered only in timing mode.
+            FormDemarrage.MySettings.MenuGaucheReduitEnChrono = Not MenuAncree
+        End If
+
+        If MenuAncree = True Then
+            Me.SplitContainer1.IsSplitterFixed = False
+            ' The width is kept as a percentage of the primary screen's working area. For example,
+            ' 20 on a 1920 px screen gives 384 px.
+            Me.SplitContainer1.SplitterDistance = CInt(Math.Ceiling(FormDemarrage.MySettings.TailleSpliterMenuGauche * System.Windows.Forms.Screen.PrimaryScreen.WorkingArea.Width / 100))
+        Else
+            Me.SplitContainer1.SplitterDistance = 36
+            Me.SplitContainer1.IsSplitterFixed = True
+        End If
+
+
+    End Sub
+
+    Private Sub SplitContainer1_SplitterMoved(ByVal sender As Object, ByVal e As System.Windows.Forms.SplitterEventArgs) Handles SplitContainer1.SplitterMoved
+        If ChargementOK = False Then Exit Sub
+        If WindowState = FormWindowState.Minimized Then Exit Sub
+
+        ' 36 px is the collapsed width. Skipping it keeps a collapse from overwriting the saved
+        ' percentage.
+        If Me.SplitContainer1.SplitterDistance <> 36 Then
+            ' The backslash is integer division, so the result is truncated before Math.Ceiling
+            ' sees it. For example, 205 px on a 1366 px screen gives 20500 \ 1366 = 15. Reopening
+            ' then gives ceil(15 × 1366 / 100) = ceil(204.9) = 205, so the value stays stable.
+            FormDemarrage.MySettings.TailleSpliterMenuGauche = CInt(Math.Ceiling(Me.SplitContainer1.SplitterDistance * 100 \ Screen.PrimaryScreen.WorkingArea.Width))
+        End If
+        Me.SplitContainer1.Panel2.Select() 'pour mettre le focus hors du menu => si espace.... alors expand la colapse en moins lorsque le splitter est le focus
+    End Sub
+
+    ''' <summary>
+    ''' This works on the selected node, so the race being changed must be the selected node. Its
+    ''' ImageIndex is the status that NodeSelect later reads, and any other status value leaves the
+    ''' icon unchanged.
+    ''' </summary>
+    Friend Sub ChangerIconeCourseMenuGauche(ByVal Statut As Constantes.StatutCourse)
+        Dim ComboItem As ComboBoxIconItem
+        Select Case Statut
+            Case Constantes.StatutCourse.EnCours
+                MenuGauche.tvCourse.SelectedNode.ImageIndex = 3
+                MenuGauche.tvCourse.SelectedNode.SelectedImageIndex = 3
+            Case Constantes.StatutCourse.Pret
+                MenuGauche.tvCourse.SelectedNode.ImageIndex = 2
+                MenuGauche.tvCourse.SelectedNode.SelectedImageIndex = 2
+            Case Constantes.StatutCourse.Terminee
+                MenuGauche.tvCourse.SelectedNode.ImageIndex = 4
+                MenuGauche.tvCourse.SelectedNode.SelectedImageIndex = 4
+        End Select
+
+        ' In timing mode, the race combo item gets the same image as the tree node so the two stay
+        ' in step.
+        If IndexFormActive = Constantes.FormActive.Chronometrage Then
+            ComboItem = CType(cbiChronoListeCourse.SelectedItem, ComboBoxIconItem)
+            ComboItem.ImageIndex = MenuGauche.tvCourse.SelectedNode.ImageIndex
+            cbiChronoListeCourse.Refresh()
+        End If
+    End Sub
+
+    Private Sub OuvrirEvenement(ByVal pathEvt As String)
+
+        Dim CheminCourant As String, i As Integer, DossiersEpreuves() As Dossier
+        Dim PositionDernierEvt As Integer
+
+        ' A missing folder leaves no event open, but the recent list is still refreshed and
+        ' compacted below.
+        If Not Directory.Exists(pathEvt) Then
+            MonEvenementOuvert = Nothing
+            Me.Text = FormDemarrage.TitreLogiciel
+            Me.tsmiEvenementParametre.Enabled = False
+        Else
+            MonEvenementOuvert = Evenement.LireParamEvenement(pathEvt)
+            ChangementModeleEvenement(MonEvenementOuvert.ModeleDiscipline)
+            If MonEvenementOuvert.ModeleDiscipline <> -1 Then
+                RechargeIntituleChamps()
+            End If
+
+            Me.tsmiEvenementParametre.Enabled = True
+            If Not MonEvenementOuvert Is Nothing Then
+                EpreuveRepertoireReseau = Fichiers.RepertoireEstCheminReseau(MonEvenementOuvert.Path)
+                If EpreuveRepertoireReseau Then
+                    TexteInfo = " (" + My.Resources.lang.EpreuveReseau
+                    ' On a network event, a nonzero CodeRetour makes the event read-only, and the
+                    ' title shows it.
+                    If FormDemarrage.CodeRetour <> 0 Then
+                        EpreuveLectureSeule = True
+                        TexteInfo += ", " + My.Resources.lang.LectureSeule + ")"
+                    Else
+                        EpreuveLectureSeule = False
+                        TexteInfo += ")"
+                    End If
+                Else
+                    EpreuveLectureSeule = False
+                    TexteInfo = ""
+                End If
+
+                Me.tsmiImporterEvenementCourse.Enabled = Not EpreuveRepertoireReseau
+                Me.tsmiEvenementParametre.Enabled = Not EpreuveLectureSeule
+                Me.tsmiConcurrent.Enabled = Not EpreuveLectureSeule
+                Me.tsmiChronoCourse.Enabled = Not EpreuveLectureSeule
+                Me.tsmiFFM.Enabled = Not EpreuveLectureSeule
+                Me.tsmiModules.Enabled = Not EpreuveLectureSeule
+                Me.tsmiReparerElite.Enabled = Not EpreuveLectureSeule
+                Me.tsbImporter.Enabled = Not EpreuveLectureSeule
+
+                Me.Text = FormDemarrage.TitreLogiciel & " - " & MonEvenementOuvert.ToString() & TexteInfo
+
+                ' Network events watch the shared RaceTiming.xml for writes. Otherwise the watcher
+                ' is turned off, so no status events arrive from an earlier network event.
+                If EpreuveRepertoireReseau Then
+                    ' This is read when the event opens, so the folder comparison in NodeSelect
+                    ' has something to compare against.
+                    MaCourseEnCours = CourseEnCours.Lire()
+                    FileSystemWatcher1.Filter = "RaceTiming.xml"
+                    FileSystemWatcher1.NotifyFilter = NotifyFilters.LastWrite
+                    FileSystemWatcher1.Path = REPERTOIRE_DATA
+                    FileSystemWatcher1.EnableRaisingEvents = True
+                Else
+                    FileSystemWatcher1.EnableRaisingEvents = False
+                End If
+            End If
+
+            'officer le dernier événement
+            With FormDemarrage.MySettings
+                CheminCourant = Fichiers.ObtenirRepertoireSousChaine(pathEvt, "Data")
+                ' DernierEvt has four slots (0 to 3) that hold paths relative to the Data folder.
+                ' The match is an exact string match.
+                PositionDernierEvt = Array.IndexOf(.DernierEvt, CheminCourant)
+                ' A new event shifts every entry down one slot, drops slot 3 and takes slot 0. For
+                ' example, [A,B,C,D] opening E gives [E,A,B,C].
+                If PositionDernierEvt = -1 Then
+                    For i = 3 To 1 Step -1
+                        .DernierEvt(i) = .DernierEvt(i - 1)
+                    Next
+                    .DernierEvt(0) = CheminCourant
+                Else
+                    ' An event already in the list is swapped step by step up to slot 0, and the
+                    ' entries above it move down one. For example, [A,B,C,D] opening C gives
+                    ' [C,A,B,D].
+                    For i = PositionDernierEvt To 1 Step -1
+                        CheminCourant = .DernierEvt(i)
+                        .DernierEvt(i) = .DernierEvt(i - 1)
+                        .DernierEvt(i - 1) = CheminCourant
+                    Next
+                End If
+            End With
+        End If
+
+        AfficherEventRecentsMenuItem()
+
+        If MonEvenementOuvert Is Nothing Then
+            'si aucun événement n'est ouver : désactive
+            Me.MenuGauche.tsbGestion.Enabled = False
+            Me.MenuGauche.tsbChronometrage.Enabled = False
+            Me.MenuGauche.tsbChampionnat.Enabled = True
+            Me.MenuGauche.tsbBaseDonnees.Enabled = True
+            ' With no event open, only championship and database stay available, and button 4 is
+            ' shown.
+            MenuGauche_BoutonClick(4)
+        Else
+
+            DossiersEpreuves = Dossier.ObtenirTousDossier(MonEvenementOuvert.Path)
+
+            'toute les minutes, les dossiers sont verifier pour la mise a jour : crash si trop de dossiers
+            'ici permet de baisser le nombre de fichier
+
+            'passe tous les dossiers à FALSE
+            If Not DossiersEpreuves Is Nothing Then
+                ' Every folder's parameter file is rewritten each time an event opens, with live
+                ' internet off and calculated results hidden.
+                For i = 0 To DossiersEpreuves.Length - 1
+                    DossiersEpreuves(i).ActiverLiveInternet = False
+                    DossiersEpreuves(i).MesParametresTvDossier.MasquerResultatCalcule()
+                    Dossier.EcrireParamDossier(DossiersEpreuves(i).PathFichier, DossiersEpreuves(i))
+                Next
+            End If
+
+            Me.MenuGauche.tsbGestion.Enabled = True
+            ' Timing is unavailable when the event has no races or is read-only.
+            If Course.ObtenirToutesCourses(MonEvenementOuvert.Path, -1) Is Nothing OrElse EpreuveLectureSeule = True Then
+                Me.MenuGauche.tsbChronometrage.Enabled = False
+            Else
+                Me.MenuGauche.tsbChronometrage.Enabled = True
+            End If
+
+            Me.MenuGauche.tsbChampionnat.Enabled = True
+            Me.MenuGauche.tsbBaseDonnees.Enabled = True
+
+            ' CourseEnCours is relative to REPERTOIRE_DATA. The timing view opens only if that
+            ' race file exists and belongs to this event.
+            If Not FormDemarrage.MySettings.CourseEnCours = "" AndAlso File.Exists(REPERTOIRE_DATA & "\" & FormDemarrage.MySettings.CourseEnCours) Then
+                If MonEvenementOuvert.Path = Fichiers.ObtenirRepertoireEvenement(REPERTOIRE_DATA & "\" & FormDemarrage.MySettings.CourseEnCours) Then
+                    ChronoDernierNoeud = REPERTOIRE_DATA & "\" & FormDemarrage.MySettings.CourseEnCours
+                    MenuGauche_BoutonClick(2)
+                Else
+                    'si chrono d'une autre epreuve en cours : affiche la gestion
+                    MenuGauche_BoutonClick(1)
+                End If
+            Else
+                'si pas de chrono en cours, affiche la gestion
+                FormDemarrage.MySettings.CourseEnCours = ""
+                ' CourseEnCours is cleared above when its race file is missing.
+                MenuGauche_BoutonClick(1)
+            End If
+
+        End If
+
+    End Sub
+
+    ''' <summary>
+    ''' This rebuilds the menu and also compacts the saved list. Empty slots and folders that no
+    ''' longer exist are dropped, and the rest move up. For example, [A,"",C,D] with C deleted gives
+    ''' [A,D,"",""]. The config is written on every call.
+    ''' </summary>
+    Private Sub AfficherEventRecentsMenuItem()
+        Dim i As Integer, j As Integer, item As ToolStripMenuItem
+        Dim title As String(), nomEvt As String
+
+        ' ReDim to 3 gives four elements, which matches slots 0 to 3.
+        ReDim title(3)
+
+        Me.tsmiEvenementRecent.DropDownItems.Clear()
+
+        j = 0
+        For i = 0 To 3
+            If FormDemarrage.MySettings.DernierEvt(i) <> "" AndAlso Directory.Exists(REPERTOIRE_DATA & "\" & FormDemarrage.MySettings.DernierEvt(i)) Then
+                nomEvt = Evenement.LireParamEvenement(REPERTOIRE_DATA & "\" & FormDemarrage.MySettings.DernierEvt(i)).ToString()
+                ' The item name uses the original slot number, not the position in the compacted
+                ' list.
+                item = New ToolStripMenuItem(nomEvt, Nothing, New EventHandler(AddressOf EvtRecent_Click), "Evt" & i.ToString())
+                item.Image = My.Resources.Evenement16x16
+                item.Tag = FormDemarrage.MySettings.DernierEvt(i)
+                Me.tsmiEvenementRecent.DropDownItems.Add(item)
+                title(j) = FormDemarrage.MySettings.DernierEvt(i)
+                j += 1
+            End If
+        Next
+
+        For i = j To 3
+            title(i) = ""
+        Next
+        FormDemarrage.MySettings.DernierEvt = title
+        FormDemarrage.MySettings.EcrireConfig()
+
+        If Me.tsmiEvenementRecent.DropDownItems.Count > 0 Then
+            Me.tsmiEvenementRecent.Enabled = True
+        Else
+            Me.tsmiEvenementRecent.Enabled = False
+        End If
+    End Sub
+
+    Private Sub EvtRecent_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Dim itemEvt As ToolStripMenuItem
+        itemEvt = CType(sender, ToolStripMenuItem)
+        ' Tag holds the path relative to REPERTOIRE_DATA, as stored in DernierEvt.
+        OuvrirEvenement(REPERTOIRE_DATA & "\" & itemEvt.Tag.ToString())
+    End Sub
+
+    Friend Sub GestionAfficherDossierMenuGauche()
+        Me.cmsGestion.Close()
+        FormGestion.cmsGestion.Close()
+        MenuGauche.LoadItemTreeView(Evenement.AfficherNoeudDossiers(MonEvenementOuvert.Path, True, True, True, True, True))
+        GestionSelectionneDernierNoeud()
+        FormDatabase.AfficherDossierDisponible()
+
+        ' The timing button is checked again because reloading the tree may follow adding or
+        ' removing races.
+        If Course.ObtenirToutesCourses(MonEvenementOuvert.Path, -1) Is Nothing OrElse EpreuveLectureSeule = True Then
+            Me.MenuGauche.tsbChronometrage.Enabled = False
+        Else
+            Me.MenuGauche.tsbChronometrage.Enabled = True
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Only top-level nodes and their direct children are searched. A deeper node is never found
+    ''' this way.
+    ''' </summary>
+    Friend Sub GestionSelectionneDernierNoeud()
+        For i As Integer = 0 To MenuGauche.tvCourse.Nodes.Count - 1
+            If GestionDernierNoeud = MenuGauche.tvCourse.Nodes(i).Tag.ToString() Then
+                MenuGauche.tvCourse.SelectedNode = MenuGauche.tvCourse.Nodes(i)
+                Exit Sub
+            Else
+                For j As Integer = 0 To MenuGauche.tvCourse.Nodes(i).Nodes.Count - 1
+                    If GestionDernierNoeud = MenuGauche.tvCourse.Nodes(i).Nodes(j).Tag.ToString() Then
+                        MenuGauche.tvCourse.SelectedNode = MenuGauche.tvCourse.Nodes(i).Nodes(j)
+                        Exit Sub
+                    End If
+                Next
+            End If
+        Next
+
+        ' If the last node is not found, the first node is selected, but only when nothing is
+        ' selected already.
+        If MenuGauche.tvCourse.SelectedNode Is Nothing Then
+            MenuGauche.tvCourse.SelectedNode = MenuGauche.tvCourse.Nodes(0)
+        End If
+
+    End Sub
+
+    ''' <summary>
+    ''' One handler serves both create and modify, and the sender decides which one runs.
+    ''' </summary>
+    Private Sub tsmiDossierCreer_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiGestionDossierCreer.Click, tsmiGestionDossierModifier.Click
+        If sender Is tsmiGestionDossierCreer Then
+            FormGestion.AjouterModifierDossier(True)
+        Else
+            FormGestion.AjouterModifierDossier(False)
+        End If
+    End Sub
+End Class

@@ -1,0 +1,51 @@
+Partial Class FormMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents tsmiGestionCopieConcurrentExecuter As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator6 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsmiGestionCopieConcurrentModifier As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiGestionCopieConcurrentSupprimer As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsslBruit1 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents tsmiChronoCourse As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiChronoCourseModifier As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsmiChronoCourseReset As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsbChronoDefilementPassage As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbSeparateur1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsbConcurrentMasquer As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsmiChronoCourseProchaine As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem6 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsbSeparateur3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsmiImporterEvenementCourse As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem10 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsbSeparateur2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsbChronoCourseEnCours As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsmiRechercherConcurrent As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsbChronoAfficherIntermediaire As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsmiChronoCourseRecalculerClassement As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiPositionDepartConcurrent As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsslChronometre As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents tsmiHoraireDepartConcurrent As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiExporterEvenementCourse As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiGestionCoursePassageCopier As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiTV As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiPanneau As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem11 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsslPanneau As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents ToolStripMenuItem12 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripMenuItem15 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsmiEvenementParametre As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiModules As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiCHEnduro As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiModuleTriathlon As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmsChampionnat As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents tsmiChampionnatCreer As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator8 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsmiChampionnatRecalculer As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator9 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsmiChampionnatModifier As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiChampionnatSupprimer As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem13 As System.Windows.Forms.ToolStripSeparator
+End Class

@@ -1,0 +1,51 @@
+Partial Class FormMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents tsmiMiseAJour As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiExporterSeparateur1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsmiExporterPassageFichier As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiImprimerSeparateur3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsmiImprimerHistorique As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiFFMSeparateur2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsmiCodeCategorieFFM As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiCHRallye As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiModuleCalculPourcentageResultat As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiImporterSeparateur1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsmiImporterSeparateur2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsmiExporterCourseFichierFTP As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiExporterSeparateur2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsslCourseFTP As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents tspbCourseFTP As System.Windows.Forms.ToolStripProgressBar
+    Friend WithEvents tsmiModuleSeparateur3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsmiModuleNiveauDecodeur As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiModuleFourchetteDecodeur As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem20 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsmiReparerElite As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiOledMessenger As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem21 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsmiLangueAllemand As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiLangueRusse As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiLangueEspagnol As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsmiUploadSyvivexTiming As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsslLiveInternetEnduro As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents tspbLiveInternetEnduro As System.Windows.Forms.ToolStripProgressBar
+    Friend WithEvents tsbEcrireResultatTouquet As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsmiLanguePortugais As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiBroadcasting As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsbBroadcast As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbImprimerClassementRapide As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsmiDistanceConcurrents As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsbPat As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButton1 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsmiChronoTrierPassage As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiLanguePaysBas As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiModuleSeparateur4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsmiExportXML As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiSynchronisationHorloge As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiModuleSeparateur5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents FileSystemWatcher1 As System.IO.FileSystemWatcher
+    Friend WithEvents tsmiLangueChine As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiChronoDossierModifier As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsbTVBloquerAffichage As System.Windows.Forms.ToolStripButton
+End Class

@@ -1,0 +1,56 @@
+Partial Class FormTriathlon
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents tpPassages As System.Windows.Forms.TabPage
+    Friend WithEvents lblPassagesCategorie As System.Windows.Forms.Label
+    Friend WithEvents btPassagesSauvegarderPenalite As System.Windows.Forms.Button
+    Friend WithEvents lblPassagesAfficher As System.Windows.Forms.Label
+    Friend WithEvents cbPassagesConcurrent As System.Windows.Forms.ComboBox
+    Friend WithEvents btTraitementCalculerClassement As System.Windows.Forms.Button
+    Friend WithEvents gbTraitementPassages As System.Windows.Forms.GroupBox
+    Friend WithEvents btTraitementImporterPassages As System.Windows.Forms.Button
+    Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
+    Friend WithEvents btAppliquer As System.Windows.Forms.Button
+    Friend WithEvents btAnnuler As System.Windows.Forms.Button
+    Friend WithEvents btOK As System.Windows.Forms.Button
+    Friend WithEvents lblTitre As System.Windows.Forms.Label
+    Friend WithEvents pbProgression As System.Windows.Forms.ProgressBar
+    Friend WithEvents bwImport As System.ComponentModel.BackgroundWorker
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents bwClassement As System.ComponentModel.BackgroundWorker
+    Friend WithEvents SaveFileDialog As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents flpBtEnregistrer As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents gbConfigurationOptions As System.Windows.Forms.GroupBox
+    Friend WithEvents gbConfigurationSelectionCategorie As System.Windows.Forms.GroupBox
+    Friend WithEvents lblConfigurationCategorie As System.Windows.Forms.Label
+    Friend WithEvents btConfigurationSauvegarder As System.Windows.Forms.Button
+    Friend WithEvents cbConfigurationCategorie As System.Windows.Forms.ComboBox
+    Friend WithEvents chklbConfigurationSauvegardeMultiple As System.Windows.Forms.CheckedListBox
+    Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
+    Friend WithEvents tpConfiguration As System.Windows.Forms.TabPage
+    Friend WithEvents gbConfigurationListePassage As System.Windows.Forms.GroupBox
+    Friend WithEvents btConfigurationBas As System.Windows.Forms.Button
+    Friend WithEvents btConfigurationHaut As System.Windows.Forms.Button
+    Friend WithEvents dgvConfigurationListePassage As Elite.DataGridViewSaisie
+    Friend WithEvents tpTraitement As System.Windows.Forms.TabPage
+    Friend WithEvents lblConfigurationManquePassageStatut As System.Windows.Forms.Label
+    Friend WithEvents cbConfigurationManquePassageStatut As System.Windows.Forms.ComboBox
+    Friend WithEvents lblConfigurationMemeConfiguration As System.Windows.Forms.Label
+    Friend WithEvents lblTraitementCalculerClassement As System.Windows.Forms.Label
+    Friend WithEvents lblTraitementImporterPassages As System.Windows.Forms.Label
+    Friend WithEvents gbPassagesListePassage As System.Windows.Forms.GroupBox
+    Friend WithEvents dgvPassagesListeZone As System.Windows.Forms.DataGridView
+    Friend WithEvents rbConfigurationDepartDecale As System.Windows.Forms.RadioButton
+    Friend WithEvents rbConfigurationDepartNormal As System.Windows.Forms.RadioButton
+    Friend WithEvents tpAnomalies As System.Windows.Forms.TabPage
+    Friend WithEvents gbAnomaliesConcurrent As System.Windows.Forms.GroupBox
+    Friend WithEvents cbAnomaliesAfficher As System.Windows.Forms.ComboBox
+    Friend WithEvents dgvAnomaliesConcurrent As System.Windows.Forms.DataGridView
+    Friend WithEvents lblPassagesTotalTempsZone As System.Windows.Forms.Label
+    Friend WithEvents btAnomaliesExporter As System.Windows.Forms.Button
+    Friend WithEvents btAnomaliesImprimer As System.Windows.Forms.Button
+    Friend WithEvents btAnomaliesCopier As System.Windows.Forms.Button
+    Friend WithEvents btConfigurationColler As System.Windows.Forms.Button
+    Friend WithEvents btConfigurationCopier As System.Windows.Forms.Button
+    Friend WithEvents btAnomaliesAfficher As System.Windows.Forms.Button
+End Class
