@@ -14,7 +14,7 @@ Public Class FormMain
 
     ' Serveur informations
     Private Const ADRESSE_HOTE As String = "www.updates.example"
-    Private Const PATH_FICHIER_UPDATE As String = "http://www.updates.example/soft/AutoUpdate"
+    Private ReadOnly PATH_FICHIER_UPDATE As String = If(Global.System.Configuration.ConfigurationManager.AppSettings("PathFichierUpdate"), "http://www.updates.example/soft/AutoUpdate")
     Private Const FICHIER_UPDATE As String = "AutoUpdate.txt"
     Private WithEvents MonHTTP As HTTP
     Private RepertoireTemporaire As String

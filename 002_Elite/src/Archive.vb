@@ -2,7 +2,7 @@ Imports System.IO
 Imports System.Text
 Imports System.IO.Compression
 Imports Syvivex.MyTrace
-Imports Syvivex.MyFunctions
+Imports Syvivex.Fonctions
 
 <Serializable()> Public Class Archive
 

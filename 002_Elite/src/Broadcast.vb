@@ -1,4 +1,4 @@
-Imports DataGridViewConcurrent
+Imports Elite.DataGridViewConcurrent
 Public Class Broadcast
     Public ActiverClassement As Boolean = False
     Public ActiverPassage As Boolean = False

@@ -67,7 +67,7 @@ Partial Public Class FormApercuImpression
                             lDataRow("MeilleurInter" & lNum) = ConversionHeure.FromMillseconde(lTempsInter, ConversionHeure.AfficherFormat.SansLesZeros, MyPrecisionTemps)
                         Else
                             If lTempsInter <> 0 Then
-                                lDataRow("MeilleurInter" & lNum) = MyFunctions.Conversion.Tronquer((-lTempsInter) / 100, 1).ToString("0.0", System.Globalization.CultureInfo.InvariantCulture)
+                                lDataRow("MeilleurInter" & lNum) = Fonctions.Conversion.Tronquer((-lTempsInter) / 100, 1).ToString("0.0", System.Globalization.CultureInfo.InvariantCulture)
                             Else
                                 lDataRow("MeilleurInter" & lNum) = "-"
                             End If

@@ -1,4 +1,4 @@
-Imports Syvivex.MyFunctions
+Imports Syvivex.Fonctions
 Imports System.Drawing.Printing
 Imports System.Globalization
 

@@ -1,7 +1,7 @@
 Imports System.Xml
 Imports System.IO
 Imports Syvivex.MyTrace
-Imports Syvivex.MyFunctions.Conversion
+Imports Syvivex.Fonctions.Conversion
 
 Public Class FormExportXML
 

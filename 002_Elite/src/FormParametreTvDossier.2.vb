@@ -1,4 +1,4 @@
-Imports Syvivex.MyFunctions
+Imports Syvivex.Fonctions
 
 Partial Public Class FormParametreTvDossier
     Inherits System.Windows.Forms.Form

@@ -1,4 +1,4 @@
-Imports Syvivex.MyFunctions
+Imports Syvivex.Fonctions
 Imports Syvivex.MyControls
 Imports Syvivex.MyConnections
 Partial Public Class FormParametreTvDossier

@@ -482,12 +482,14 @@ Public Class SerialPort
 
   Protected Overrides Sub Dispose(disposing As Boolean)
     ' Reads the private field internalSerialStream of System.IO.Ports.SerialPort by reflection, so
-    ' this depends on the framework's internal layout. Errors from its Dispose are ignored so the
-    ' base Dispose still runs.
-    Dim stream = GetType(System.IO.Ports.SerialPort).GetField("internalSerialStream", System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.NonPublic).GetValue(Me)
+    ' this depends on the framework's internal layout (Mono names it stream, and it is no Stream
+    ' there). Errors from its Dispose are ignored so the base Dispose still runs.
+    Dim champ = GetType(System.IO.Ports.SerialPort).GetField("internalSerialStream", System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.NonPublic)
+    If champ Is Nothing Then champ = GetType(System.IO.Ports.SerialPort).GetField("stream", System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.NonPublic)
+    Dim stream = If(champ Is Nothing, Nothing, champ.GetValue(Me))
     If stream IsNot Nothing Then
       Try
-        CType(stream, System.IO.Stream).Dispose()
+        CType(stream, IDisposable).Dispose()
       Catch
       End Try
     End If

@@ -1,9 +1,8 @@
 Imports System.ComponentModel
 Imports System.Drawing.Drawing2D
 Imports System.Drawing.Text
-Imports System.Windows.Forms.VisualStyles
 
-Namespace Controles
+Namespace MyControls
 ''' <summary>
 ''' Owner-drawn button. Each paint picks one state in priority order: pressed, then hovered, then
 ''' Selection, then normal. That state supplies the background, border and text colours.

@@ -1,6 +1,6 @@
 Imports System.Drawing.Text
 
-Namespace Controles
+Namespace MyControls
 ''' <summary>
 ''' Affichage d'octets hexadecimaux
 ''' </summary>

@@ -10,7 +10,7 @@ Imports System.Xml.Serialization
 
 #End Region
 
-Namespace Controles
+Namespace MyControls
 
     Public Class CircuitControl
         Inherits ScrollableControl

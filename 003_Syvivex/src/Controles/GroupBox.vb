@@ -3,7 +3,7 @@ Imports System.Drawing.Drawing2D
 Imports System.Drawing.Text
 Imports System.Windows.Forms
 
-Namespace Controles
+Namespace MyControls
 
     ''' <summary>
     ''' Panel that draws its own border, title and icon. The border outline is kept in _GraphicsPath

@@ -4,7 +4,7 @@ Imports System.ComponentModel
 Imports System.Drawing.Text
 Imports System.Security.Permissions
 
-Namespace Controles
+Namespace MyControls
 
     ''' <summary>
     ''' DomainUpDown used as an IPv4 editor. The four bytes live in _Valeur and are shown as "ddd .

@@ -1,7 +1,7 @@
 Imports System.ComponentModel
 Imports System.Drawing.Text
 
-Namespace Controles
+Namespace MyControls
     ''' <summary>
     ''' Controle de saisi d'une valeur TimeSpan avec un format pouvant être hh:mm:ss.fff par exemple.
     ''' Il est possible de choisir entre le format complet, c'est à dire 00:00:00.000 pour les heures, minutes et secondes

@@ -1,6 +1,6 @@
 Imports System.ComponentModel
 
-Namespace Controles
+Namespace MyControls
     ''' <summary>
     ''' Tree view that can keep a single root expanded, ignore expand or collapse from double
     ''' clicks, and let only leaf nodes be selected.
