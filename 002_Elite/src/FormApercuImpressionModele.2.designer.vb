@@ -61,4 +61,54 @@ Partial Class FormApercuImpressionModele
     Friend WithEvents chkLigneImpaireGrisee As System.Windows.Forms.CheckBox
     Friend WithEvents chkAfficherQuadrillage As System.Windows.Forms.CheckBox
     Friend WithEvents cbLangueImpression As System.Windows.Forms.ComboBox
+    Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
+    Friend WithEvents tslListeModele As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents tscbListeModele As System.Windows.Forms.ToolStripComboBox
+    Friend WithEvents tsbEnregistrerModele As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbSupprimerModele As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tvOptions As System.Windows.Forms.TreeView
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
+    Friend WithEvents lblTitre As System.Windows.Forms.Label
+    Friend WithEvents PageSetupDialog As System.Windows.Forms.PageSetupDialog
+    Friend WithEvents PrintDocument As System.Drawing.Printing.PrintDocument
+    Friend WithEvents TabControlOnglet1 As Elite.TabControlOnglet
+    Friend WithEvents tpImageEntete As System.Windows.Forms.TabPage
+    Friend WithEvents tpTitresPrincipaux As System.Windows.Forms.TabPage
+    Friend WithEvents tpTitresSecondaires As System.Windows.Forms.TabPage
+    Friend WithEvents chkAfficherHoraireGrilleDepart As System.Windows.Forms.CheckBox
+    Friend WithEvents tpPied1 As System.Windows.Forms.TabPage
+    Friend WithEvents rbTexteLibre1Droite As System.Windows.Forms.RadioButton
+    Friend WithEvents rbTexteLibre1Centre As System.Windows.Forms.RadioButton
+    Friend WithEvents rbTexteLibre1Gauche As System.Windows.Forms.RadioButton
+    Friend WithEvents tpPied2 As System.Windows.Forms.TabPage
+    Friend WithEvents cbSignature12 As System.Windows.Forms.ComboBox
+    Friend WithEvents cbSignature9 As System.Windows.Forms.ComboBox
+    Friend WithEvents cbSignature6 As System.Windows.Forms.ComboBox
+    Friend WithEvents cbSignature3 As System.Windows.Forms.ComboBox
+    Friend WithEvents cbSignature11 As System.Windows.Forms.ComboBox
+    Friend WithEvents cbSignature8 As System.Windows.Forms.ComboBox
+    Friend WithEvents cbSignature5 As System.Windows.Forms.ComboBox
+    Friend WithEvents cbSignature2 As System.Windows.Forms.ComboBox
+    Friend WithEvents cbSignature10 As System.Windows.Forms.ComboBox
+    Friend WithEvents cbSignature7 As System.Windows.Forms.ComboBox
+    Friend WithEvents cbSignature4 As System.Windows.Forms.ComboBox
+    Friend WithEvents cbSignature1 As System.Windows.Forms.ComboBox
+    Friend WithEvents chkSignatureCadre As System.Windows.Forms.CheckBox
+    Friend WithEvents tpPied3 As System.Windows.Forms.TabPage
+    Friend WithEvents TabPage2 As System.Windows.Forms.TabPage
+    Friend WithEvents gbTexteLibrePage As System.Windows.Forms.GroupBox
+    Friend WithEvents txtTexteLibrePage As System.Windows.Forms.TextBox
+    Friend WithEvents lblTexteLibrePage As System.Windows.Forms.Label
+    Friend WithEvents rbTexteLibre2Droite As System.Windows.Forms.RadioButton
+    Friend WithEvents rbTexteLibre2Centre As System.Windows.Forms.RadioButton
+    Friend WithEvents rbTexteLibre2Gauche As System.Windows.Forms.RadioButton
+    Friend WithEvents tpCorps As System.Windows.Forms.TabPage
+    Friend WithEvents gbMiseEnPage As System.Windows.Forms.GroupBox
+    Friend WithEvents lblMiseEnPage As System.Windows.Forms.Label
+    Friend WithEvents btMiseEnPage As System.Windows.Forms.Button
+    Friend WithEvents gbClassement As System.Windows.Forms.GroupBox
+    Friend WithEvents chkAfficherMeilleurTourCategorie As System.Windows.Forms.CheckBox
+    Friend WithEvents chkAfficherMeilleurTour As System.Windows.Forms.CheckBox
+    Friend WithEvents lblLangueImpression As System.Windows.Forms.Label
 End Class

@@ -47,4 +47,5 @@ Partial Class FormChronometrage
     Friend WithEvents tsmiPassageManuel As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents tsmiPassageValider As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents tsmiPassagesAfficher As System.Windows.Forms.ToolStripMenuItem
+    Private components As System.ComponentModel.IContainer
 End Class

@@ -52,5 +52,28 @@ Partial Class FormControleHoraire
     Friend WithEvents gbAnomaliesConcurrent As System.Windows.Forms.GroupBox
     Friend WithEvents btAnomaliesExporter As System.Windows.Forms.Button
     Friend WithEvents btAnomaliesImprimer As System.Windows.Forms.Button
+    Private components As System.ComponentModel.IContainer
+    Friend WithEvents btTraitementPassageManuelAjouter As System.Windows.Forms.Button
+    Friend WithEvents ColConfigurationIndexCH As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents rbTraitementUtiliserChampsNumero As System.Windows.Forms.RadioButton
+    Friend WithEvents rbTraitementUtiliserChampsID As System.Windows.Forms.RadioButton
+    Friend WithEvents btModificationNeutralisationConcurrentExporter As System.Windows.Forms.Button
+    Friend WithEvents btModificationNeutralisationConcurrentImprimer As System.Windows.Forms.Button
+    Friend WithEvents btModificationNeutralisationConcurrentCopier As System.Windows.Forms.Button
+    Friend WithEvents btModificationsPenaliteExporter As System.Windows.Forms.Button
+    Friend WithEvents btModificationsPenaliteImprimer As System.Windows.Forms.Button
+    Friend WithEvents btModificationsPenaliteCopier As System.Windows.Forms.Button
+    Friend WithEvents ColModificationPenaliteNumero As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents ColModificationPenaliteTempsCumule As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents ColModificationPenaliteStatut As System.Windows.Forms.DataGridViewComboBoxColumn
+    Friend WithEvents ColModificationPenaliteCommentaire As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents numModificationNeutralisationCategorieTemps As System.Windows.Forms.NumericUpDown
+    Friend WithEvents lblModificationNeutralisationCategorieTemps As System.Windows.Forms.Label
+    Friend WithEvents btPassageAjouter As System.Windows.Forms.Button
+    Friend WithEvents btPassageSupprimer As System.Windows.Forms.Button
+    Friend WithEvents chkClassementCopierConcurrentSansPassage As System.Windows.Forms.CheckBox
+    Friend WithEvents ToolTip As System.Windows.Forms.ToolTip
+    Friend WithEvents HelpProvider1 As System.Windows.Forms.HelpProvider
+    Friend WithEvents Timer1 As System.Windows.Forms.Timer
 
 End Class

@@ -66,4 +66,59 @@ Partial Class FormCourse
     Friend WithEvents gbTablePointsGeneral As System.Windows.Forms.GroupBox
     Friend WithEvents cbNomTablePoint As System.Windows.Forms.ComboBox
     Friend WithEvents lblNomTablePoint As System.Windows.Forms.Label
+    Private components As System.ComponentModel.IContainer
+    Friend WithEvents pageAutres As System.Windows.Forms.TabPage
+    Friend WithEvents gbDecomptePerso As System.Windows.Forms.GroupBox
+    Friend WithEvents chkBoucleJokerAnnuleTour As System.Windows.Forms.CheckBox
+    Friend WithEvents chkUnSeulTourChronometre As System.Windows.Forms.CheckBox
+    Friend WithEvents chkMac3 As System.Windows.Forms.CheckBox
+    Friend WithEvents lblDecomptePerso As System.Windows.Forms.Label
+    Friend WithEvents btDecomptePerso As System.Windows.Forms.Button
+    Friend WithEvents gbTriathlon As System.Windows.Forms.GroupBox
+    Friend WithEvents chkCompterInterCommeTour As System.Windows.Forms.CheckBox
+    Friend WithEvents gbEnduroRallye As System.Windows.Forms.GroupBox
+    Friend WithEvents chkActiverLiveInternetEnduro As System.Windows.Forms.CheckBox
+    Friend WithEvents btModifierLiveInternetEnduro As System.Windows.Forms.Button
+    Friend WithEvents chkNePasArreterDecodeur As System.Windows.Forms.CheckBox
+    Friend WithEvents chkDepartMinutePleine As System.Windows.Forms.CheckBox
+    Friend WithEvents chkSpecialeCircuit As System.Windows.Forms.CheckBox
+    Friend WithEvents chkResetTempsCourseStop As System.Windows.Forms.CheckBox
+    Friend WithEvents gbCyclisme As System.Windows.Forms.GroupBox
+    Friend WithEvents chkOffsetHeurePC As System.Windows.Forms.CheckBox
+    Friend WithEvents chkEnvoiHeurePC As System.Windows.Forms.CheckBox
+    Friend WithEvents lblPrecisionTemps As System.Windows.Forms.Label
+    Friend WithEvents numEcartMaxPeloton As System.Windows.Forms.NumericUpDown
+    Friend WithEvents lblEcartMaxPeloton As System.Windows.Forms.Label
+    Friend WithEvents cbPrecisionTemps As System.Windows.Forms.ComboBox
+    Friend WithEvents btSupprimer As System.Windows.Forms.Button
+    Friend WithEvents lblModifierTablesPoints As System.Windows.Forms.Label
+    Friend WithEvents btModifierPoints As System.Windows.Forms.Button
+    Friend WithEvents chkCalculerExigence1erCategorie As System.Windows.Forms.CheckBox
+    Friend WithEvents gbOptions As System.Windows.Forms.GroupBox
+    Friend WithEvents chkNePasComptabiliserTourPassageStand As System.Windows.Forms.CheckBox
+    Friend WithEvents chkArreterTempsCourseDrapeauRouge As System.Windows.Forms.CheckBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents mhTempsStand As Elite.MasqueHeure
+    Friend WithEvents lblTempsStand As System.Windows.Forms.Label
+    Friend WithEvents chkEnregistrerTpsMin As System.Windows.Forms.CheckBox
+    Friend WithEvents lblTempsMax As System.Windows.Forms.Label
+    Friend WithEvents mhTempsMax As Elite.MasqueHeure
+    Friend WithEvents lblTempsMaximumTracking As System.Windows.Forms.Label
+    Friend WithEvents lblTpsMax As System.Windows.Forms.Label
+    Friend WithEvents tsTempsCourse As Syvivex.MyControls.TimeSpanControl
+    Friend WithEvents gbClassement As System.Windows.Forms.GroupBox
+    Friend WithEvents lblDepartageClassement As System.Windows.Forms.Label
+    Friend WithEvents cbDepartageClassement As System.Windows.Forms.ComboBox
+    Friend WithEvents lblTypeResultat As System.Windows.Forms.Label
+    Friend WithEvents cbTypeResultat As System.Windows.Forms.ComboBox
+    Friend WithEvents txtMeteo As System.Windows.Forms.TextBox
+    Friend WithEvents cbMeteo As System.Windows.Forms.ComboBox
+    Friend WithEvents lblMeteo As System.Windows.Forms.Label
+    Friend WithEvents rbUtiliserCanauxChronometrageCourse As System.Windows.Forms.RadioButton
+    Friend WithEvents rbUtiliserCanauxChronometrageDossier As System.Windows.Forms.RadioButton
+    Friend WithEvents btParametresCanauxChronometrage As System.Windows.Forms.Button
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
+    Friend WithEvents lblTitre As System.Windows.Forms.Label
+    Friend WithEvents HelpProvider1 As System.Windows.Forms.HelpProvider
 End Class

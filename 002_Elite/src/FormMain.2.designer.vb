@@ -51,5 +51,7 @@ Partial Class FormMain
     Friend WithEvents tsmiGestionCopieConcurrent As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents tsmiGestionCopieConcurrentCreer As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
+    Private components As System.ComponentModel.IContainer
+    Friend WithEvents tsbEcrireResultatJaldaren As System.Windows.Forms.ToolStripButton
 
 End Class

@@ -53,4 +53,42 @@ Partial Class FormTriathlon
     Friend WithEvents btConfigurationColler As System.Windows.Forms.Button
     Friend WithEvents btConfigurationCopier As System.Windows.Forms.Button
     Friend WithEvents btAnomaliesAfficher As System.Windows.Forms.Button
+    Friend WithEvents btPassageMonter As System.Windows.Forms.Button
+    Friend WithEvents btPassageDescendre As System.Windows.Forms.Button
+    Friend WithEvents btPassagesExporter As System.Windows.Forms.Button
+    Friend WithEvents ColPassagesChronometreAFaire As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents ColPassagesBoucleAFaire As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents ColPassagesChronometre As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents ColPassagesBoucle As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents ColPassagesTemps As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents ColPassagesTempsZone As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents ColPassagesPenaliteZone As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents ColPassagesTotalTempsZone As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents ColPassagesPenalitesBonus As System.Windows.Forms.DataGridViewButtonColumn
+    Friend WithEvents btPassagesImprimer As System.Windows.Forms.Button
+    Friend WithEvents btPassagesCopier As System.Windows.Forms.Button
+    Friend WithEvents lblTraitementViderPassages As System.Windows.Forms.Label
+    Friend WithEvents btTraitementViderPassages As System.Windows.Forms.Button
+    Friend WithEvents chkConfigurationManquePassage As System.Windows.Forms.CheckBox
+    Friend WithEvents colConfigurationChronometre As System.Windows.Forms.DataGridViewComboBoxColumn
+    Friend WithEvents ColConfigurationBoucle As System.Windows.Forms.DataGridViewComboBoxColumn
+    Friend WithEvents ColConfigurationTypeBoucle As System.Windows.Forms.DataGridViewComboBoxColumn
+    Friend WithEvents gbTraitementClassement As System.Windows.Forms.GroupBox
+    Friend WithEvents lblTraitementPrecisionTemps As System.Windows.Forms.Label
+    Friend WithEvents cbTraitementPrecisionTemps As System.Windows.Forms.ComboBox
+    Friend WithEvents rbTraitementAfficherPositionZoneCategorie As System.Windows.Forms.RadioButton
+    Friend WithEvents rbTraitementAfficherPositionZoneTotal As System.Windows.Forms.RadioButton
+    Friend WithEvents ColAnomaliesNumero As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents ColAnomaliesNom As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents ColAnomaliesCategorie As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents ColAnomaliesNbPassageAFaire As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents ColAnomaliesNbPassageTheorique As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents ColAnomaliesNbPassageReel As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents ColAnomaliesTempsTotal As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents ColAnomaliesVerifier As System.Windows.Forms.DataGridViewCheckBoxColumn
+    Friend WithEvents PrintDialog As System.Windows.Forms.PrintDialog
+    Friend WithEvents HelpProvider1 As System.Windows.Forms.HelpProvider
+    Friend WithEvents chkConfigurationManqueArrivee As System.Windows.Forms.CheckBox
+    Friend WithEvents lblConfigurationManqueArriveeStatut As System.Windows.Forms.Label
+    Friend WithEvents cbConfigurationManqueArriveeStatut As System.Windows.Forms.ComboBox
 End Class
