@@ -327,6 +327,10 @@ Module Constantes
         Distance = 5
         MT2 = 6
         MT3 = 7
+        ' Autres noms des types de classement d'une course
+        MeilleurTour = MT
+        MeilleurTour3 = Moyenne3MT
+        NbTour = NT
     End Enum
 
     ''' <summary>
@@ -412,6 +416,12 @@ Module Constantes
         Normal = 0
         ModuleEnduro = 3
         ModuleTriathlon = 4
+        ' Types de classement d'une course, sous les noms du broadcasting
+        MT = TypeClassement.MT
+        NT = TypeClassement.NT
+        Points = TypeClassement.PtsMax
+        MT3 = TypeClassement.Moyenne3MT
+        Distance = TypeClassement.Distance
     End Enum
 
     '*****************************************'
@@ -487,6 +497,61 @@ Module Constantes
         RallyesRoutiers = 3
         ClassiquesHistoriques = 4
     End Enum
+
+    ' Autres noms des types de fusion (Fusion.TypeFusions)
+    Public Enum TypeFusion
+        FusionMeilleurTour = Fusion.TypeFusions.MT
+        FusionNbTour = Fusion.TypeFusions.NT
+        FusionPoint = Fusion.TypeFusions.Points
+        FusionMeilleurTour3 = Fusion.TypeFusions.StartList
+        FusionDistance = Fusion.TypeFusions.Distance
+    End Enum
+
+    ' Autres noms des statuts d'une course (StatutCourse)
+    Public Enum EStatutCourse
+        SansCourse = StatutCourse.Pret
+        AVenir = StatutCourse.Pret
+        Active = StatutCourse.EnCours
+    End Enum
+    Public Enum StatutsCourse
+        Aucune = StatutCourse.Pret
+    End Enum
+    Public Enum StatutFile
+        Off = StatutCourse.Pret
+        Running = StatutCourse.EnCours
+    End Enum
+
+    ' Autres noms des types de classement d'une course (TypeClassement)
+    Public Enum ModeGestionCourse
+        MT = TypeClassement.MT
+        MT3 = TypeClassement.Moyenne3MT
+    End Enum
+    Public Class CourseManche
+        Public Enum EnumTypeClassement
+            Classement_MT = TypeClassement.MT
+            Classement_NT = TypeClassement.NT
+            Classement_MT3 = TypeClassement.Moyenne3MT
+            Classement_Distance = TypeClassement.Distance
+        End Enum
+    End Class
+
+    ' Statut d'un passage compté au classement (Passages.Statut)
+    Public Enum EtatConcurrent
+        Classe = Passages.Statut.Normal
+    End Enum
+
+    ' Noms du service web : statut d'un concurrent et classement d'une copie de concurrents
+    Public Class WsElite
+        Public Enum Statut
+            SansStatut = StatutConcurrent.Normal
+        End Enum
+        Public Enum TypeCopie
+            MeilleurTour = TypeClassement.MT
+            Tour = TypeClassement.NT
+            MoyenneMeilleurTour = TypeClassement.Moyenne3MT
+            DistanceParcourue = TypeClassement.Distance
+        End Enum
+    End Class
 #End Region
 
     ''' <summary>

@@ -150,3 +150,33 @@ Public Class ImagePerso
 End Class
 
 #End Region
+
+''' <summary>
+''' Présentation des éléments de la grille TV d'un type de classement : un ElementGrille par
+''' élément, rangé à son Id (0 panneau haut ... 30 passage de la voiture de sécurité).
+''' </summary>
+<Serializable()> _
+Public Class ElementsGrille
+
+    Public Const NOMBRE_ELEMENTS As Integer = 31
+    Public ListeElementsGrille As New List(Of ElementGrille)
+
+    ''' <summary>
+    ''' Complète la liste jusqu'à NOMBRE_ELEMENTS éléments, ceux qui manquent prenant la
+    ''' présentation par défaut, pour qu'un fichier plus ancien garde ses réglages.
+    ''' </summary>
+    Public Sub InitialisationElementGrille()
+        While ListeElementsGrille.Count < NOMBRE_ELEMENTS
+            ListeElementsGrille.Add(New ElementGrille)
+        End While
+    End Sub
+
+    Public Function Clone() As ElementsGrille
+        Dim MesElements As New ElementsGrille
+        For Each MonElement As ElementGrille In ListeElementsGrille
+            MesElements.ListeElementsGrille.Add(MonElement.Clone)
+        Next
+        Return MesElements
+    End Function
+
+End Class

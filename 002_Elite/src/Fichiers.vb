@@ -1,4 +1,5 @@
 Imports System.IO
+Imports Elite
 
 Namespace Global.MyFunctions
     ''' <summary>

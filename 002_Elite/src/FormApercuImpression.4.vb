@@ -751,8 +751,8 @@ Partial Public Class FormApercuImpression
 
         If Champs = "Statut" Then
 
-            ' A disqualified competitor shows no status text.
-            If MonConcurrent.Statut = StatutConcurrent.DSQ Then
+            ' A competitor without a status shows no status text.
+            If MonConcurrent.Statut = StatutConcurrent.Normal Then
                 Return ""
             Else
                 ' The label key is "Statut" followed by the enum member name.

@@ -559,7 +559,7 @@ Partial Public Class FormChronometrage
                 tsmiInsererDrapeau.Visible = False
         End Select
         ' Manual passage entry is offered only while the race is not finished.
-        If AfficherParamCourse.StatutCourse <> Constantes.StatutCourse.Termine Then
+        If AfficherParamCourse.StatutCourse <> Constantes.StatutCourse.Terminee Then
             If dgvPassage.SelectedRows.Count >= 1 OrElse IdConcurrentPassageAfficher <> System.Guid.Empty Then
                 tsmiPassageSep6.Visible = True
             Else

@@ -568,7 +568,7 @@ Partial Public Class FormChronometrage
         If MonConcurrent.TpsCumule = 2000000000 OrElse MonPassage.TpsCumule > MonConcurrent.TpsCumule Then
             Passages.RemplirPassage(MonPassage, MonConcurrent, AfficherParamCourse, AfficherParamDossier, AfficherCanauxChronometrage)
 
-            Position = RechercherIdPassage(IdPassage)
+            Position = RechercheIdPassage(IdPassage)
 
             ' The passage is missing from ListePassages when the grid is filtered to another
             ' competitor. The full recalculation then replaces the row update.

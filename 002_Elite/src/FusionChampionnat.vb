@@ -1125,3 +1125,13 @@ Imports System.Xml.Serialization
 
     End Sub
 End Class
+
+''' <summary>
+''' Championships sort by name, ignoring case.
+''' </summary>
+Public Class FusionChampionnatComparer
+    Implements IComparer(Of FusionChampionnat)
+    Public Function Compare(ByVal x As FusionChampionnat, ByVal y As FusionChampionnat) As Integer Implements IComparer(Of FusionChampionnat).Compare
+        Return String.Compare(x.NomChampionnat, y.NomChampionnat, True)
+    End Function
+End Class

@@ -262,6 +262,15 @@ Namespace My.Resources
         End Property
 
         '''<summary>
+        '''  Recherche une chaîne localisée semblable à MsgLicenceRefusee.
+        '''</summary>
+        Friend Shared ReadOnly Property MsgLicenceRefusee() As String
+            Get
+                Return ResourceManager.GetString("MsgLicenceRefusee", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
         '''  Recherche une chaîne localisée semblable à Cancel.
         '''</summary>
         Friend Shared ReadOnly Property Annuler() As String
