@@ -136,6 +136,34 @@ Public Class IntituleChamps
         End Get
     End Property
 
+    ' Champs dont l'intitulé est lu par le nom de l'élément
+    Public Enum ElementIntitulesChamp
+        Statut1
+        Statut2
+        Statut3
+        Statut4
+        Statut5
+        Statut6
+        Statut7
+        Statut8
+        Statut9
+        Statut10
+        Statut11
+        Statut12
+        Nom1
+        Nom2
+        Nom3
+        Nom4
+        Nom5
+        Nom6
+        Nom7
+        Nom8
+    End Enum
+
+    Public Function ItemObtenir(ByVal Element As ElementIntitulesChamp) As String
+        Return GetChamps(Element.ToString)
+    End Function
+
     Public Property GetAlignement(ByVal Champs As String) As Integer
         Get
             If MesAlignement.ContainsKey(Champs) Then

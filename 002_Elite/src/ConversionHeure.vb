@@ -14,6 +14,12 @@ Public Class ConversionHeure
         DixiemeArrondi
         SecondeArrondi
     End Enum
+    ' Alignement d'un champ (IntituleChamps.GetAlignement)
+    Enum Alignement
+        Gauche = 0
+        Centre = 1
+        Droite = 2
+    End Enum
     ''' <summary>
     ''' Accepts "H:M:S.ms", "M:S.ms" or "S.ms", and the number of colons decides which. Empty text
     ''' gives 0.

@@ -276,7 +276,7 @@ Partial Public Class FormControleHoraire
                             ' Only a competitor's first crossing of the start loop while still
                             ' racing is written. Ids not found in the competitor file do not
                             ' advance the start order.
-                            If MonPassageLoc.Canal = MesParamCourse.BoucleDepart AndAlso MonPassageLoc.IdConcurrent <> Guid.Empty AndAlso MonPassageLoc.Statut = DataSetElite.ConcurentsRowStatut.StatutEnCourse AndAlso Not IdsConcurrents.Contains(MonPassageLoc.IdConcurrent) Then
+                            If MonPassageLoc.Canal = MesParamCourse.BoucleDepart AndAlso MonPassageLoc.IdConcurrent <> Guid.Empty AndAlso MonPassageLoc.Statut = Passages.Statut.Normal AndAlso Not IdsConcurrents.Contains(MonPassageLoc.IdConcurrent) Then
                                 IdsConcurrents.Add(MonPassageLoc.IdConcurrent)
                                 Dim MonConcurrentTrouve As DataSetElite.ConcurentsRow = MesConcurrentsLoc.dtConcurrents.FindById(MonPassageLoc.IdConcurrent)
                                 If MonConcurrentTrouve IsNot Nothing Then
@@ -587,6 +587,11 @@ Partial Public Class FormControleHoraire
 
     End Sub
 
+    ''' <summary>
+    ''' Lets the import worker run FormulaireMAN on the UI thread through Invoke.
+    ''' </summary>
+    Private Delegate Sub FormCHMAN(ByVal NumCH As Integer, ByVal RowPassageCH As DataSetCH.PassageCHRow)
+
     Private Sub FormulaireMAN(ByVal NumCH As Integer, ByVal RowPassageCH As DataSetCH.PassageCHRow)
 
         ' Afficher fenetre formcontrolehoraireman
@@ -807,5 +812,198 @@ Partial Public Class FormControleHoraire
 
     End Sub
 
+#Region "Classement"
+
+    ''' <summary>
+    ''' Résultat du calcul fait par bwClassement, appliqué aux concurrents de la course une fois le
+    ''' calcul terminé.
+    ''' </summary>
+    Private Class ResultatClassementCH
+        Public MasquerSansPassage As Boolean
+        ''' <summary>
+        ''' Noms des spéciales, titres des colonnes Info1, Info2...
+        ''' </summary>
+        Public NomsSpeciales() As String
+        ''' <summary>
+        ''' Temps de chaque concurrent sur chaque spéciale (texte vide s'il ne l'a pas faite).
+        ''' </summary>
+        Public TempsSpeciales As New Dictionary(Of Guid, String())
+    End Class
+
+    Private Sub btTraitementCalculerClassement_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btTraitementCalculerClassement.Click
+
+        If bwClassement.IsBusy Then Exit Sub
+
+        Dim Precision As Integer = cbTraitementPrecisionTemps.SelectedIndex
+        If Precision = -1 Then Precision = ConversionHeure.PrecisionTemps.Millieme
+
+        ' The controls are read here, on the UI thread.
+        bwClassement.RunWorkerAsync(New Object() {Precision, chkClassementCopierConcurrentSansPassage.Checked})
+        pbProgression.Visible = True
+        flpBtEnregistrer.Enabled = False
+
+    End Sub
+
+    Private Sub bwClassement_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles bwClassement.DoWork
+
+        Dim Arguments() As Object = DirectCast(e.Argument, Object())
+        e.Result = CalculerClassementCH(CInt(Arguments(0)), CBool(Arguments(1)), bwClassement)
+
+    End Sub
+
+    Private Sub bwClassement_ProgressChanged(ByVal sender As System.Object, ByVal e As System.ComponentModel.ProgressChangedEventArgs) Handles bwClassement.ProgressChanged
+
+        pbProgression.Value = Math.Max(0, Math.Min(100, e.ProgressPercentage))
+
+    End Sub
+
+    Private Sub bwClassement_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bwClassement.RunWorkerCompleted
+
+        If e.Error Is Nothing Then
+            ' The race's competitors may be shown elsewhere, so they are only changed on the UI
+            ' thread.
+            AppliquerClassementCH(DirectCast(e.Result, ResultatClassementCH))
+        Else
+            TraceApp.Ecrire(e.Error)
+            MessageBox.Show(e.Error.Message, My.Resources.lang.MsgErreur, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End If
+
+        pbProgression.Visible = False
+        flpBtEnregistrer.Enabled = True
+
+    End Sub
+
+    ''' <summary>
+    ''' Runs on the worker. Recalculates every visible competitor's CH results with the current
+    ''' configuration (penalties, TC done and missed, late and missed-TC statuses), then the special
+    ''' stages done and missed with their statuses, and reads each competitor's time on each special
+    ''' stage, formatted with Precision (a ConversionHeure.PrecisionTemps). Neutralisations already
+    ''' stand in the passages and are kept.
+    ''' </summary>
+    Private Function CalculerClassementCH(ByVal Precision As Integer, ByVal MasquerSansPassage As Boolean, ByVal Worker As BackgroundWorker) As ResultatClassementCH
+
+        Dim MonResultat As New ResultatClassementCH
+        MonResultat.MasquerSansPassage = MasquerSansPassage
+        Dim MesConcurrentsCourse() As DataSetElite.ConcurentsRow = DirectCast(MesConcurrents.dtConcurrents.Select("StatutMasquer = False"), DataSetElite.ConcurentsRow())
+
+        ' Pénalités et statuts CH
+        For i As Integer = 0 To MesConcurrentsCourse.Length - 1
+            CalculPenaliteCH(MesConcurrentsCourse(i))
+            Worker.ReportProgress((CDbl(i + 1) / CDbl(MesConcurrentsCourse.Length)) * 100)
+        Next
+
+        ' Spéciales faites, manquées et leurs statuts
+        CalculerNbSpeciales(Worker)
+
+        ' Temps des spéciales, dans l'ordre de GetSpecialesDistinct, dans la limite des colonnes Info
+        Dim MesCourses() As String = GetSpecialesDistinct("Nom")
+        Dim NbSpeciales As Integer = Math.Min(MesCourses.Length, Constantes.NB_CHAMPS_INFO)
+        ReDim MonResultat.NomsSpeciales(NbSpeciales - 1)
+        For Each MonConcurrent As DataSetElite.ConcurentsRow In MesConcurrentsCourse
+            Dim Temps(NbSpeciales - 1) As String
+            For j As Integer = 0 To NbSpeciales - 1
+                Temps(j) = ""
+            Next
+            MonResultat.TempsSpeciales(MonConcurrent.Id) = Temps
+        Next
+
+        For j As Integer = 0 To NbSpeciales - 1
+            Dim MaCourse As Course = Course.LireParamCourse(MesCourses(j))
+            MonResultat.NomsSpeciales(j) = MaCourse.NomCourse
+
+            ' Same competitors as CalculerNbSpeciales counts: best lap for a best-lap special, total
+            ' time for the others, and for those only the competitors on the leader's lap count.
+            Dim MesConcurrentsSpec As New Concurrents(ObtenirFichierConcurrent(MesCourses(j)))
+            Dim MesConcurrentsClassement() As DataSetElite.ConcurentsRow
+            If MaCourse.TypeClassement = 0 Then
+                MesConcurrentsClassement = MesConcurrentsSpec.dtConcurrents.Select("StatutMasquer = False AND TotalMeilleurTour <> " & Constantes.TEMPS_MAX)
+            Else
+                MesConcurrentsClassement = MesConcurrentsSpec.dtConcurrents.Select("StatutMasquer = False AND TotalNbTour <> 0 AND TotalTpsCumule <> " & Constantes.TEMPS_MAX, "Position")
+            End If
+
+            For i As Integer = 0 To MesConcurrentsClassement.Length - 1
+                If MaCourse.TypeClassement = 0 OrElse (MaCourse.TypeClassement = 1 AndAlso MesConcurrentsClassement(i).TotalNbTour = MesConcurrentsClassement(0).TotalNbTour) Then
+                    Dim IdConReel As Guid = Guid.Empty
+                    If rbTraitementUtiliserChampsID.Checked Then
+                        IdConReel = MesConcurrentsClassement(i).Id
+                    Else
+                        Dim MesConcurrentsDest() As DataSetElite.ConcurentsRow = MesConcurrents.dtConcurrents.Select("Numero='" & MesConcurrentsClassement(i).Numero.Replace("'", "''") & "'")
+                        If MesConcurrentsDest.Length <> 0 Then IdConReel = MesConcurrentsDest(0).Id
+                    End If
+
+                    If MonResultat.TempsSpeciales.ContainsKey(IdConReel) Then
+                        Dim TempsSpeciale As Integer
+                        If MaCourse.TypeClassement = 0 Then
+                            TempsSpeciale = MesConcurrentsClassement(i).TotalMeilleurTour
+                        Else
+                            TempsSpeciale = MesConcurrentsClassement(i).TotalTpsCumule
+                        End If
+                        MonResultat.TempsSpeciales(IdConReel)(j) = ConversionHeure.FromMillseconde(TempsSpeciale, ConversionHeure.AfficherFormat.SansLesZeros, CType(Precision, ConversionHeure.PrecisionTemps))
+                    End If
+                End If
+            Next
+
+            Worker.ReportProgress((CDbl(j + 1) / CDbl(NbSpeciales)) * 100)
+        Next
+
+        Return MonResultat
+
+    End Function
+
+    ''' <summary>
+    ''' Writes the calculated CH results into the race's visible competitors, so that the race
+    ''' standings count them: PenaliteTpsCumule is the CH penalty total (minutes times
+    ''' PenaliteTempsMode) plus the competitor's penalties from the penalty list; the status is the
+    ''' CH status (late, missed TC, missed or failed special), replaced by the highest status chosen
+    ''' in the penalty list (index 0 keeps the CH status, 1 clears it, n gives status n - 1). A
+    ''' status set by hand on the competitor stays. The special stage times go into Info1,
+    ''' Info2... With MasquerSansPassage, competitors with no TC passing and no special stage done
+    ''' are hidden. The competitors and the race are saved by OK or Apply.
+    ''' </summary>
+    Private Sub AppliquerClassementCH(ByVal MonResultat As ResultatClassementCH)
+
+        Dim MesConcurrentsCourse() As DataSetElite.ConcurentsRow = DirectCast(MesConcurrents.dtConcurrents.Select("StatutMasquer = False"), DataSetElite.ConcurentsRow())
+
+        For Each MonConcurrent As DataSetElite.ConcurentsRow In MesConcurrentsCourse
+            Dim IdConcurrent As String = MonConcurrent.Id.ToString
+            Dim MonResultatCH As DataSetCH.ResultatRow = MonCH.Resultat.FindByIdConcurrent(MonConcurrent.Id)
+            Dim Penalite As Integer = 0
+            Dim Statut As Integer = Constantes.StatutConcurrent.Normal
+
+            If MonResultatCH IsNot Nothing Then
+                Penalite = MonResultatCH.TotalPenaliteCH * PenaliteTempsMode
+                Statut = MonResultatCH.Statut
+            End If
+
+            Dim StatutPenalite As Integer = -1
+            For Each MaPenalite As DataSetCH.PenaliteRow In MonCH.Penalite.Select("IdConcurrent='" & IdConcurrent & "'")
+                Penalite += MaPenalite.Penalite
+                If MaPenalite.Statut > 0 AndAlso MaPenalite.Statut - 1 > StatutPenalite Then StatutPenalite = MaPenalite.Statut - 1
+            Next
+            If StatutPenalite <> -1 Then Statut = StatutPenalite
+
+            MonConcurrent.BeginEdit()
+            MonConcurrent.PenaliteTpsCumule = Penalite
+            If Not MonConcurrent.StatutManuel Then MonConcurrent.Statut = CShort(Statut)
+
+            If MonResultat.TempsSpeciales.ContainsKey(MonConcurrent.Id) Then
+                Dim Temps() As String = MonResultat.TempsSpeciales(MonConcurrent.Id)
+                For j As Integer = 0 To Temps.Length - 1
+                    MonConcurrent("Info" & (j + 1).ToString) = Temps(j)
+                Next
+            End If
+
+            If MonResultat.MasquerSansPassage AndAlso MonCH.PassageCH.Select("IdConcurrent='" & IdConcurrent & "'").Length = 0 AndAlso (MonResultatCH Is Nothing OrElse MonResultatCH.NbSpecialesFaites = 0) Then
+                MonConcurrent.StatutMasquer = True
+            End If
+            MonConcurrent.EndEdit()
+        Next
+
+        NomsSpeciales = MonResultat.NomsSpeciales
+        ClassementCalcule = True
+
+    End Sub
+
+#End Region
 
 End Class

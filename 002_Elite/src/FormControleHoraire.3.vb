@@ -153,6 +153,13 @@ Partial Public Class FormControleHoraire
     End Sub
 
     ''' <summary>
+    ''' Same counting for one competitor.
+    ''' </summary>
+    Private Sub CalculerNbSpeciales(ByVal IdConcurrent As Guid)
+        CalculerNbSpeciales(New Guid() {IdConcurrent})
+    End Sub
+
+    ''' <summary>
     ''' Same counting as the worker version, limited to the given competitors, and without progress
     ''' reporting.
     ''' </summary>
@@ -365,7 +372,7 @@ Partial Public Class FormControleHoraire
         End If
     End Sub
 
-    Private Sub btTraitementPassageManuelAjouter_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btTraitementPassageManuelAjouter_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btTraitementPassageManuelAjouter.Click
         AjoutePassageManuel()
     End Sub
 

@@ -345,7 +345,7 @@ Partial Public Class FormControleHoraire
 
     End Sub
 
-    Private Sub btAnomaliesImprimer_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btAnomaliesImprimer.Click, btPassagesImprimer.Click
+    Private Sub btAnomaliesImprimer_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btAnomaliesImprimer.Click, btPassagesImprimer.Click, btModificationsPenaliteImprimer.Click, btModificationNeutralisationConcurrentImprimer.Click
 
         ' The dialog edits the document's own printer settings, so the chosen printer applies to
         ' the print.
@@ -359,7 +359,7 @@ Partial Public Class FormControleHoraire
 
     End Sub
 
-    Private Sub btAnomaliesExporter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btAnomaliesExporter.Click, btPassagesExporter.Click
+    Private Sub btAnomaliesExporter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btAnomaliesExporter.Click, btPassagesExporter.Click, btModificationsPenaliteExporter.Click, btModificationNeutralisationConcurrentExporter.Click
 
         SaveFileDialog.Filter = My.Resources.lang.FichierTexte & " (*.txt)|*.txt|" & My.Resources.lang.FichierTexte & " (*.csv)|*.csv"
         If SaveFileDialog.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
@@ -384,7 +384,7 @@ Partial Public Class FormControleHoraire
 
     End Sub
 
-    Private Sub btAnomaliesCopier_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btAnomaliesCopier.Click, btPassagesCopier.Click
+    Private Sub btAnomaliesCopier_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btAnomaliesCopier.Click, btPassagesCopier.Click, btModificationsPenaliteCopier.Click, btModificationNeutralisationConcurrentCopier.Click
 
         Dim titre As String = ObtenirTitreImpression(sender)
         If sender Is btModificationsPenaliteCopier Then
@@ -404,6 +404,256 @@ Partial Public Class FormControleHoraire
         End If
 
     End Sub
+
+#Region "Impression - Export"
+
+    Private PosXMin, PosYMin, PosXMax, PosYMax, PosYNumeroPage, LargeurPage As Single
+    Private IndexImpression As Integer
+    Private TitreFont, TexteFont, PageFont As Font
+    Private NbLigneParPage, NbPagesTotal, NumeroPage As Integer
+
+    ''' <summary>
+    ''' List printed for a Print button, and how many of its first columns go out: the anomaly
+    ''' grids leave out their last column (the checked flag), as the export and the copy do.
+    ''' </summary>
+    Private Function ObtenirGrilleImpression(ByVal sender As Object, ByRef NbColonnes As Integer) As DataGridView
+        Dim dgv As DataGridView
+        If sender Is btModificationsPenaliteImprimer Then
+            dgv = dgvModificationPenalite
+            NbColonnes = dgv.ColumnCount
+        ElseIf sender Is btModificationNeutralisationConcurrentImprimer Then
+            dgv = dgvModificationNeutralisationConcurrent
+            NbColonnes = dgv.ColumnCount
+        ElseIf sender Is btPassagesImprimer Then
+            dgv = dgvPassagesListePassage
+            NbColonnes = dgv.ColumnCount
+        Else
+            If dgvAnomaliesConcurrent.Visible Then
+                dgv = dgvAnomaliesConcurrent
+            Else
+                dgv = dgvAnomaliesDepartConcurrent
+            End If
+            NbColonnes = dgv.ColumnCount - 1
+        End If
+        Return dgv
+    End Function
+
+    Private Sub PrintDocument_BeginPrint(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintEventArgs) Handles PrintDocument.BeginPrint
+        ' Each print starts again from the first row and the first page.
+        IndexImpression = 0
+        NumeroPage = 1
+
+        If TitreFont Is Nothing Then
+            TitreFont = New Font(Me.Font.FontFamily, 11, FontStyle.Bold)
+            TexteFont = New Font(Me.Font.FontFamily, 8)
+            PageFont = New Font(Me.Font.FontFamily, 8)
+        End If
+
+        PrintDocument.DefaultPageSettings.Margins = New Printing.Margins(0, 0, 0, 0)
+
+        ' The passages list, the widest, prints in landscape; the other lists in portrait.
+        PrintDocument.DefaultPageSettings.Landscape = senderImpression Is btPassagesImprimer
+    End Sub
+
+    Private Sub PrintDocument_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument.PrintPage
+        Dim nbColonnes As Integer
+        Dim dgv As DataGridView = ObtenirGrilleImpression(senderImpression, nbColonnes)
+
+        ' Margins are zero, so MarginBounds covers the whole sheet. Subtracting twice the hard
+        ' margin keeps the text inside the printable area.
+        PosXMin = e.MarginBounds.Left
+        PosXMax = e.MarginBounds.Right - 2 * e.PageSettings.HardMarginX
+        PosYMin = e.MarginBounds.Top
+        PosYMax = e.MarginBounds.Bottom - 2 * e.PageSettings.HardMarginY
+        LargeurPage = e.MarginBounds.Width - 2 * e.PageSettings.HardMarginX
+
+        AfficheEntetePage(e)
+        AffichePiedPage(e)
+
+        ' Computed once, after the header and the footer have narrowed the band left for rows.
+        If NumeroPage = 1 Then CalculNbPage(e, dgv)
+
+        AfficherDataGridView(e, dgv, nbColonnes)
+
+        e.Graphics.DrawString(My.Resources.lang.Page & " : " & NumeroPage.ToString & " / " & NbPagesTotal.ToString, PageFont, Brushes.Black, PosXMin, PosYNumeroPage)
+
+        If NumeroPage >= NbPagesTotal Then
+            e.HasMorePages = False
+        Else
+            e.HasMorePages = True
+            NumeroPage += 1
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The title is the one the export and the copy of the same list use.
+    ''' </summary>
+    Private Sub AfficheEntetePage(ByVal e As Printing.PrintPageEventArgs)
+        Dim format As New StringFormat()
+        format.Alignment = StringAlignment.Near
+
+        Dim titre As String = ObtenirTitreImpression(senderImpression)
+        If senderImpression Is btPassagesImprimer Then titre &= vbCrLf & lblPassagesTotalPenalite.Text
+        Dim tailleTexte As SizeF = e.Graphics.MeasureString(titre, TitreFont, CInt(LargeurPage))
+        Dim rectangle As New RectangleF(PosXMin, PosYMin, LargeurPage, tailleTexte.Height)
+        e.Graphics.DrawString(titre, TitreFont, Brushes.Black, rectangle, format)
+
+        PosYMin += tailleTexte.Height + 10
+    End Sub
+
+    Private Sub AffichePiedPage(ByVal e As Printing.PrintPageEventArgs)
+        Dim tailleTexte As SizeF = e.Graphics.MeasureString("Anything", PageFont)
+        PosYMax -= tailleTexte.Height
+        PosYNumeroPage = PosYMax
+
+        ' The page counter sits on the left of the footer line and the print date on the right.
+        Dim format As New StringFormat()
+        format.Alignment = StringAlignment.Far
+        e.Graphics.DrawString(Date.Now.ToString("g"), PageFont, Brushes.Black, New RectangleF(PosXMin, PosYMax, LargeurPage, tailleTexte.Height), format)
+    End Sub
+
+    Private Sub CalculNbPage(ByVal e As Printing.PrintPageEventArgs, ByVal dgv As DataGridView)
+        Dim tailleCellule As Single = e.Graphics.MeasureString("Anything", TexteFont).Height
+
+        ' Two lines of column titles and the rule under them come first.
+        NbLigneParPage = Math.Max(1, CInt(Math.Floor((PosYMax - PosYMin - 2 * tailleCellule - 5) / tailleCellule)))
+        ' An empty list still prints one page with its titles.
+        NbPagesTotal = Math.Max(1, CInt(Math.Ceiling(dgv.RowCount / NbLigneParPage)))
+    End Sub
+
+    ''' <summary>
+    ''' Prints the visible columns among the first NbColonnes, each as wide on the page as its share
+    ''' of their total width on screen, from the first row not printed yet.
+    ''' </summary>
+    Private Sub AfficherDataGridView(ByVal e As Printing.PrintPageEventArgs, ByVal dgv As DataGridView, ByVal NbColonnes As Integer)
+        Dim colonnes As List(Of DataGridViewColumn) = ColonnesExportees(dgv, NbColonnes)
+        Dim largeurTotale As Single = 0
+        For Each colonne As DataGridViewColumn In colonnes
+            largeurTotale += colonne.Width
+        Next
+        If largeurTotale = 0 Then Exit Sub
+
+        Dim posX As Single = PosXMin
+        Dim posY As Single = PosYMin
+        Dim largeurColonne As Single
+        Dim format As New StringFormat()
+        Dim rectangle As RectangleF
+        Dim tailleCellule As Single = e.Graphics.MeasureString("Anything", TexteFont).Height
+
+        'Impression du header
+        For Each colonne As DataGridViewColumn In colonnes
+            largeurColonne = colonne.Width / largeurTotale * LargeurPage
+            rectangle = New RectangleF(posX, posY, largeurColonne, 2 * tailleCellule)
+            format.Alignment = AlignementImpression(colonne)
+            e.Graphics.DrawString(colonne.HeaderText, TexteFont, Brushes.Black, rectangle, format)
+            posX += largeurColonne
+        Next
+
+        posY += 2 * tailleCellule
+        e.Graphics.DrawLine(Pens.Black, PosXMin, posY, PosXMax, posY)
+        posY += 5
+
+        'Dessin des lignes
+        Dim numLigne As Integer = 0
+        Do While IndexImpression < dgv.RowCount AndAlso numLigne < NbLigneParPage
+            posX = PosXMin
+            For Each colonne As DataGridViewColumn In colonnes
+                largeurColonne = colonne.Width / largeurTotale * LargeurPage
+                rectangle = New RectangleF(posX, posY, largeurColonne, tailleCellule)
+                format.Alignment = AlignementImpression(colonne)
+                e.Graphics.DrawString(TexteCellule(dgv.Rows(IndexImpression).Cells(colonne.Index)), TexteFont, Brushes.Black, rectangle, format)
+                posX += largeurColonne
+            Next
+
+            posY += tailleCellule
+            numLigne += 1
+            IndexImpression += 1
+        Loop
+    End Sub
+
+    ' Visible columns among the first NbColonnes of a grid, in their order.
+    Private Shared Function ColonnesExportees(ByVal dgv As DataGridView, ByVal NbColonnes As Integer) As List(Of DataGridViewColumn)
+        Dim colonnes As New List(Of DataGridViewColumn)
+        For numeroColonne As Integer = 0 To NbColonnes - 1
+            If dgv.Columns(numeroColonne).Visible Then colonnes.Add(dgv.Columns(numeroColonne))
+        Next
+        Return colonnes
+    End Function
+
+    ' Right-aligned grid columns print right-aligned, the others left-aligned.
+    Private Shared Function AlignementImpression(ByVal colonne As DataGridViewColumn) As StringAlignment
+        Select Case colonne.DefaultCellStyle.Alignment
+            Case DataGridViewContentAlignment.MiddleRight, DataGridViewContentAlignment.TopRight, DataGridViewContentAlignment.BottomRight
+                Return StringAlignment.Far
+            Case Else
+                Return StringAlignment.Near
+        End Select
+    End Function
+
+    ' Text of a cell as the grid shows it; an empty cell gives "".
+    Private Shared Function TexteCellule(ByVal cellule As DataGridViewCell) As String
+        If cellule.Value Is Nothing OrElse cellule.Value Is DBNull.Value Then Return ""
+        Return Convert.ToString(cellule.FormattedValue, CultureInfo.CurrentCulture)
+    End Function
+
+    ''' <summary>
+    ''' Text of a list: the title lines, an empty line, the column titles, then one line per row,
+    ''' with the visible columns among the first NbColonnes joined by Separateur. A value holding
+    ''' the separator, a quote or a line break is quoted, as CSV readers expect.
+    ''' </summary>
+    Private Shared Function TexteDonnees(ByVal Titre As String, ByVal dgv As DataGridView, ByVal NbColonnes As Integer, ByVal Separateur As String) As String
+        Dim sb As New System.Text.StringBuilder
+        sb.AppendLine(Titre)
+        sb.AppendLine()
+
+        Dim colonnes As List(Of DataGridViewColumn) = ColonnesExportees(dgv, NbColonnes)
+        Dim valeurs As New List(Of String)
+        For Each colonne As DataGridViewColumn In colonnes
+            valeurs.Add(ChampExport(colonne.HeaderText, Separateur))
+        Next
+        sb.AppendLine(String.Join(Separateur, valeurs.ToArray))
+
+        For Each ligne As DataGridViewRow In dgv.Rows
+            If ligne.IsNewRow Then Continue For
+            valeurs.Clear()
+            For Each colonne As DataGridViewColumn In colonnes
+                valeurs.Add(ChampExport(TexteCellule(ligne.Cells(colonne.Index)), Separateur))
+            Next
+            sb.AppendLine(String.Join(Separateur, valeurs.ToArray))
+        Next
+        Return sb.ToString
+    End Function
+
+    Private Shared Function ChampExport(ByVal Valeur As String, ByVal Separateur As String) As String
+        If Valeur.Contains(Separateur) OrElse Valeur.Contains("""") OrElse Valeur.Contains(vbLf) OrElse Valeur.Contains(vbCr) Then
+            Return """" & Valeur.Replace("""", """""") & """"
+        End If
+        Return Valeur
+    End Function
+
+    ''' <summary>
+    ''' Writes a list to a text file: tab-separated, or separated by the list separator of the
+    ''' current culture for a .csv file, in the system code page like the other exports.
+    ''' </summary>
+    Private Sub EcrireExportDonnees(ByVal Fichier As String, ByVal Titre As String, ByVal dgv As DataGridView, ByVal NbColonnes As Integer)
+        Dim separateur As String = vbTab
+        If String.Equals(Path.GetExtension(Fichier), ".csv", StringComparison.OrdinalIgnoreCase) Then separateur = CultureInfo.CurrentCulture.TextInfo.ListSeparator
+        Try
+            File.WriteAllText(Fichier, TexteDonnees(Titre, dgv, NbColonnes, separateur), System.Text.Encoding.Default)
+        Catch ex As Exception
+            Syvivex.MyTrace.TraceApp.Ecrire(ex)
+            MessageBox.Show(ex.Message, My.Resources.lang.MsgErreur, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Copies a list to the clipboard, tab-separated so that it pastes into a spreadsheet.
+    ''' </summary>
+    Private Sub CopieClipboardDonnees(ByVal Titre As String, ByVal dgv As DataGridView, ByVal NbColonnes As Integer)
+        PressePapier.Copier(TexteDonnees(Titre, dgv, NbColonnes, vbTab))
+    End Sub
+
+#End Region
 
 #Region "Passages"
 
@@ -596,6 +846,97 @@ Partial Public Class FormControleHoraire
             AfficherPassages()
         End If
 
+    End Sub
+
+    ''' <summary>
+    ''' Passage row of the grid that holds the selected cell, as a position among the competitor's
+    ''' passages sorted by HeureReelle (the first column numbers them from 1), or -1.
+    ''' </summary>
+    Private Function ObtenirIndexPassageSelectionne() As Integer
+        If dgvPassagesListePassage.SelectedRows.Count = 0 Then Return -1
+        Dim valeur As Object = dgvPassagesListePassage.SelectedRows(0).Cells("ColPassagesCH").Value
+        If valeur Is Nothing Then Return -1
+        Return CInt(valeur) - 1
+    End Function
+
+    ''' <summary>
+    ''' Adds the passage missing at the selected row: the TC expected there, clocked at its ideal
+    ''' time so that it brings no penalty. The ideal time is the previous passage (for the first TC
+    ''' the competitor's start time, or one minute before the first passage) plus the TC time, at
+    ''' least one minute. It is kept before the passage that sat on that row, which moves on to the
+    ''' next TC. A row after the last passage adds the first TC not yet passed.
+    ''' </summary>
+    Private Sub btPassageAjouter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btPassageAjouter.Click
+
+        If cbPassagesConcurrent.SelectedIndex = -1 Then Exit Sub
+        Dim idConcurrent As Guid = CType(cbPassagesConcurrent.SelectedItem, ComboItemConcurrent).Id
+        Dim drConcurrent As DataSetElite.ConcurentsRow = MesConcurrents.dtConcurrents.FindById(idConcurrent)
+        Dim index As Integer = ObtenirIndexPassageSelectionne()
+        If drConcurrent Is Nothing OrElse index = -1 Then Exit Sub
+
+        Dim drReel() As DataSetCH.PassageCHRow = CType(MonCH.PassageCH.Select("IdConcurrent='" & idConcurrent.ToString & "'", "HeureReelle"), DataSetCH.PassageCHRow())
+        Dim drIdeal() As DataSetCH.TempsCHRow = CType(MonCH.TempsCH.Select("Categorie='" & drConcurrent.Categorie.Replace("'", "''") & "'"), DataSetCH.TempsCHRow())
+        If index > drReel.Length Then index = drReel.Length
+        If index > drIdeal.Length - 1 Then Exit Sub
+
+        Dim heureReference As Date
+        If index > 0 Then
+            heureReference = drReel(index - 1).HeureReelle
+        ElseIf drConcurrent.HoraireDepart.Year <> 1 Then
+            heureReference = drConcurrent.HoraireDepart
+        ElseIf drReel.Length > 0 Then
+            heureReference = drReel(0).HeureReelle.AddMinutes(-1 - drIdeal(0).TempsMin)
+        Else
+            Exit Sub
+        End If
+
+        Dim heurePassage As Date = heureReference.AddMinutes(Math.Max(1, drIdeal(index).TempsMin))
+        If index <= drReel.Length - 1 AndAlso heurePassage >= drReel(index).HeureReelle Then
+            heurePassage = drReel(index).HeureReelle.AddMinutes(-1)
+        End If
+
+        ' Id "0000" is the one the manual TC files use.
+        Dim drPassage As DataSetCH.PassageCHRow = MonCH.PassageCH.NewPassageCHRow
+        drPassage.Id = "0000"
+        drPassage.CH = drIdeal(index).CH
+        drPassage.HeureReelle = heurePassage
+        drPassage.IdConcurrent = idConcurrent
+        MonCH.PassageCH.AddPassageCHRow(drPassage)
+
+        RecalculerPassagesConcurrent(drConcurrent)
+
+    End Sub
+
+    ''' <summary>
+    ''' Deletes the passage shown on the selected row, after confirmation.
+    ''' </summary>
+    Private Sub btPassageSupprimer_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btPassageSupprimer.Click
+
+        If cbPassagesConcurrent.SelectedIndex = -1 Then Exit Sub
+        Dim idConcurrent As Guid = CType(cbPassagesConcurrent.SelectedItem, ComboItemConcurrent).Id
+        Dim drConcurrent As DataSetElite.ConcurentsRow = MesConcurrents.dtConcurrents.FindById(idConcurrent)
+        Dim index As Integer = ObtenirIndexPassageSelectionne()
+        If drConcurrent Is Nothing OrElse index = -1 Then Exit Sub
+
+        Dim drReel() As DataSetCH.PassageCHRow = CType(MonCH.PassageCH.Select("IdConcurrent='" & idConcurrent.ToString & "'", "HeureReelle"), DataSetCH.PassageCHRow())
+        ' A row with no passage ("???") has nothing to delete.
+        If index > drReel.Length - 1 Then Exit Sub
+
+        If MessageBox.Show(My.Resources.lang.SupprimerCH & " " & drReel(index).CH.ToString & " (" & drReel(index).HeureReelle.ToString("g") & ") ?", My.Resources.lang.MsgQuestion, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = System.Windows.Forms.DialogResult.Yes Then
+            drReel(index).Delete()
+            RecalculerPassagesConcurrent(drConcurrent)
+        End If
+
+    End Sub
+
+    ''' <summary>
+    ''' After the competitor's passages change: penalties first, then the special stage count, then
+    ''' the display.
+    ''' </summary>
+    Private Sub RecalculerPassagesConcurrent(ByVal drConcurrent As DataSetElite.ConcurentsRow)
+        CalculPenaliteCH(drConcurrent)
+        CalculerNbSpeciales(drConcurrent.Id)
+        AfficherPassages()
     End Sub
 
 #End Region

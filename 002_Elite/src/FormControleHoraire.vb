@@ -1,6 +1,136 @@
+''' <summary>
+''' Module contrôle horaire (CH) d'une course d'enduro ou de rallye : configuration des CH par
+''' catégorie, import des passages aux CH, pénalités, neutralisations, anomalies et calcul du
+''' classement, qui écrit les pénalités et les statuts CH dans les concurrents de la course.
+''' </summary>
 Partial Class FormControleHoraire
     Inherits System.Windows.Forms.Form
 
+    ''' <summary>
+    ''' Bouton Imprimer qui a lancé l'impression : PrintPage en tire la liste à imprimer.
+    ''' </summary>
+    Private senderImpression As Object
+    ''' <summary>
+    ''' Millisecondes de pénalité pour une minute de pénalité CH : une minute en enduro, dix
+    ''' secondes en rallye.
+    ''' </summary>
+    Private PenaliteTempsMode As Integer
+    ''' <summary>
+    ''' Mis par le calcul du classement : les concurrents et la course sont à enregistrer.
+    ''' </summary>
+    Private ClassementCalcule As Boolean = False
+    ''' <summary>
+    ''' Noms des spéciales dans l'ordre des colonnes Info écrites par le calcul du classement.
+    ''' </summary>
+    Private NomsSpeciales() As String
+
+    Private Const PENALITE_MINUTE_ENDURO As Integer = 60000
+    Private Const PENALITE_MINUTE_RALLYE As Integer = 10000
+
+    ''' <summary>
+    ''' ModeEnduro: enduro rules (start time of the competitor as reference, one minute per penalty
+    ''' minute, no false starts), otherwise rally rules. MesConcurrents is the race's competitor
+    ''' list (its Fichier names the race), MonCH its CH data (DataSetCH.Lire of the race file). The
+    ''' form saves MonCH on OK and Apply, and the competitors once the standings were calculated.
+    ''' </summary>
+    Public Sub New(ByVal ModeEnduro As Boolean, ByVal MesConcurrents As Concurrents, ByVal MonCH As DataSetCH)
+        InitializeComponent()
+        Me.ModeEnduro = ModeEnduro
+        Me.MesConcurrents = MesConcurrents
+        Me.MonCH = MonCH
+        If ModeEnduro Then
+            PenaliteTempsMode = PENALITE_MINUTE_ENDURO
+        Else
+            PenaliteTempsMode = PENALITE_MINUTE_RALLYE
+        End If
+    End Sub
+
+    Private Sub FormControleHoraire_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        HelpProvider1.HelpNamespace = Fichiers.ObtenirFichierAide()
+        HelpProvider1.SetHelpNavigator(Me, HelpNavigator.TableOfContents)
+
+        ' The caption must be set before AfficheTexteCulture, which copies it into the title label.
+        Dim MaCourse As Course = Course.LireParamCourse(Fichiers.ObtenirFichierParametre(MesConcurrents.Fichier))
+        Me.Text = My.Resources.lang.CH & " " & If(ModeEnduro, "Enduro", "Rallye")
+        If MaCourse IsNot Nothing Then Me.Text &= " - " & MaCourse.NomCourse
+
+        AfficheTexteCulture()
+        RemplirChamps()
+    End Sub
+
+    ''' <summary>
+    ''' The workers write into MonCH and the competitors, so the window stays open until they end.
+    ''' </summary>
+    Private Sub FormControleHoraire_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
+        If bwImport.IsBusy OrElse bwClassement.IsBusy OrElse bwGenererSpecialeCH.IsBusy Then e.Cancel = True
+    End Sub
+
+    Private Sub btOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btOK.Click
+        Enregistrer()
+    End Sub
+
+    Private Sub btAppliquer_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btAppliquer.Click
+        Enregistrer()
+    End Sub
+
+    ''' <summary>
+    ''' Saves the CH data with the ID/number choice, the ranking options into the program settings,
+    ''' and, once the standings were calculated, the race's competitors and the special names that
+    ''' title their Info columns. The grids with their own Save button are not saved here.
+    ''' </summary>
+    Private Sub Enregistrer()
+        Me.Cursor = Cursors.WaitCursor
+
+        MonCH.Parametres.Clear()
+        MonCH.Parametres.AddParametresRow(rbTraitementUtiliserChampsID.Checked)
+        MonCH.Ecrire()
+
+        If cbTraitementPrecisionTemps.SelectedIndex <> -1 Then FormDemarrage.MySettings.CHPrecisionAffichage = cbTraitementPrecisionTemps.SelectedIndex
+        FormDemarrage.MySettings.CHAfficherCopierConcurrentSansPassage = chkClassementCopierConcurrentSansPassage.Checked
+        FormDemarrage.MySettings.EcrireConfig()
+
+        If ClassementCalcule Then
+            ' The race is read again so that only its special names change.
+            Dim FichierCourse As String = Fichiers.ObtenirFichierParametre(MesConcurrents.Fichier)
+            Dim MaCourse As Course = Course.LireParamCourse(FichierCourse)
+            If MaCourse IsNot Nothing Then
+                MaCourse.NomsCourses = NomsSpeciales
+                Course.EcrireParamCourse(FichierCourse, MaCourse)
+            End If
+            MesConcurrents.Ecrire()
+            ClassementCalcule = False
+        End If
+
+        Me.Cursor = Cursors.Default
+    End Sub
+
+    ''' <summary>
+    ''' The tab shown is refreshed from the data, which an import or a calculation may have
+    ''' changed. The modification grids are left alone: they hold edits not saved yet.
+    ''' </summary>
+    Private Sub TabControl1_Selected(ByVal sender As Object, ByVal e As System.Windows.Forms.TabControlEventArgs) Handles TabControl1.Selected
+        If e.TabPage Is tpPassages Then
+            ' Also shows the competitor chosen by btAnomaliesAfficher, which sets the combo without
+            ' raising DropDownClosed.
+            SelectionneConcurrentPassage()
+        ElseIf e.TabPage Is tpAnomalies Then
+            If cbAnomaliesAfficher.SelectedIndex <> -1 Then cbAnomaliesAfficher_SelectedIndexChanged(cbAnomaliesAfficher, EventArgs.Empty)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The progress bar is shown while a worker runs: the tabs are locked meanwhile, so nothing
+    ''' edits the CH data the worker is writing.
+    ''' </summary>
+    Private Sub pbProgression_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles pbProgression.VisibleChanged
+        TabControl1.Enabled = Not pbProgression.Visible
+        If pbProgression.Visible Then
+            pbProgression.Value = 0
+            Me.Cursor = Cursors.AppStarting
+        Else
+            Me.Cursor = Cursors.Default
+        End If
+    End Sub
 
     Private Sub AfficheTexteCulture()
         ' The title label copies the form caption, so the caption must already be set when this
@@ -324,9 +454,9 @@ Partial Class FormControleHoraire
 
         For i = 0 To mesLignesSpeciales.Length - 1
             Dim pathSpeciale As String
-            ' Rooted and relative names are both turned into a path under REPERTOIRE_DATA, because
-            ' the tree node Tag is compared as an exact string. A name built any other way never
-            ' matches and its stage stays unchecked.
+            ' Rooted and relative names are both turned into a path under REPERTOIRE_DATA, then
+            ' compared with the tree node Tag by their part under Data, whatever the separators
+            ' (the race list can give "/" before the file name, as under Mono).
             If IO.Path.IsPathRooted(mesLignesSpeciales(i).Nom) Then
                 pathSpeciale = Constantes.REPERTOIRE_DATA & "\" & Fichiers.ObtenirRepertoireSousChaine(mesLignesSpeciales(i).Nom, "Data")
             Else
@@ -334,7 +464,7 @@ Partial Class FormControleHoraire
             End If
             For j = 0 To tvConfigurationSelectionCourse.GetNodeCount(False) - 1
                 For k = 0 To tvConfigurationSelectionCourse.Nodes(j).GetNodeCount(False) - 1
-                    If pathSpeciale = tvConfigurationSelectionCourse.Nodes(j).Nodes(k).Tag.ToString Then
+                    If Fichiers.ObtenirRepertoireSousChaine(pathSpeciale, "Data") = Fichiers.ObtenirRepertoireSousChaine(tvConfigurationSelectionCourse.Nodes(j).Nodes(k).Tag.ToString, "Data") Then
                         tvConfigurationSelectionCourse.Nodes(j).Nodes(k).Checked = True
                         ' Exit For leaves only the inner loop. The remaining parent nodes are
                         ' still searched, so a matching child under each parent can be checked.

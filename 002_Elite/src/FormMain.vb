@@ -57,7 +57,7 @@ Partial Public Class FormMain
     ''' Every other key is routed by IndexFormActive, and a value matching no branch leaves the key
     ''' unhandled.
     ''' </summary>
-    Private Sub FormMain_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub FormMain_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.Control Then    'Touche "ctrl" enfoncée
             ' The digit and the button index differ: Ctrl+1 clicks button 4, while Ctrl+2 to
             ' Ctrl+4 click buttons 1 to 3.
@@ -172,6 +172,223 @@ Partial Public Class FormMain
                 End Select
             End If
         End If
+    End Sub
+
+    'Epreuve ouverte et concurrents affichés
+    Friend MonEvenementOuvert As Evenement
+    Friend ConcurrentsAfficher As Concurrents
+    Friend MesConcurrentsCopies As New ConcurrentsCopies
+    Friend MaCourseEnCours As New CourseEnCours
+    Friend MesIntitulesChamps As IntituleChamps
+    ''' <summary>
+    ''' Colonnes retirées des modèles de colonnes (grilles, TV, broadcast) : aucune.
+    ''' </summary>
+    Friend ColonnesSupprimer() As String = New String() {}
+    ''' <summary>
+    ''' Complément du titre de la fenêtre pour une épreuve en réseau ou en lecture seule.
+    ''' </summary>
+    Friend TexteInfo As String = ""
+    Friend ChargementOK As Boolean = False
+    'Dernier noeud choisi dans chaque vue (le Tag du noeud)
+    Friend GestionDernierNoeud As String = ""
+    Friend ChronoDernierNoeud As String = ""
+    Friend ChampionnatDernierNoeud As String = ""
+    Friend DatabaseDernierNoeud As String = ""
+
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then components.Dispose()
+        MyBase.Dispose(disposing)
+    End Sub
+
+    ''' <summary>
+    ''' Crée le menu de gauche et la liste des courses, place les quatre vues dans la fenêtre et
+    ''' rouvre la dernière épreuve.
+    ''' </summary>
+    Private Sub FormMain_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+        MesIntitulesChamps = New IntituleChamps(FormDemarrage.MySettings.Langue)
+
+        MenuGauche = New Menu
+        MenuGauche.Dock = DockStyle.Fill
+        SplitContainer1.Panel1.Controls.Add(MenuGauche)
+
+        cbiChronoListeCourse = New ComboBoxIcon
+        cbiChronoListeCourse.DropDownStyle = ComboBoxStyle.DropDownList
+        cbiChronoListeCourse.Width = 250
+        tsMenuIcone.Items.Insert(tsMenuIcone.Items.IndexOf(tsbChronoCourseEnCours) + 1, New ToolStripControlHost(cbiChronoListeCourse))
+
+        For Each MaVue As Form In New Form() {FormGestion, FormChronometrage, FormChampionnat, FormDatabase}
+            MaVue.TopLevel = False
+            MaVue.FormBorderStyle = FormBorderStyle.None
+            MaVue.Dock = DockStyle.Fill
+            SplitContainer1.Panel2.Controls.Add(MaVue)
+        Next
+
+        If FormDemarrage.MySettings.DernierEvt(0) <> "" Then
+            OuvrirEvenement(REPERTOIRE_DATA & "\" & FormDemarrage.MySettings.DernierEvt(0))
+        Else
+            OuvrirEvenement("")
+        End If
+        ChargementOK = True
+    End Sub
+
+    ''' <summary>
+    ''' Ouvre une vue : 1 gestion, 2 chronométrage, 3 championnat, 4 base de données
+    ''' (Constantes.FormActive). Charge son arbre dans le menu de gauche, et son dernier noeud.
+    ''' </summary>
+    Friend Sub MenuGauche_BoutonClick(ByVal Index As Integer) Handles MenuGauche.BoutonClick
+        Dim MaVue As Form = Nothing
+        Dim EnChrono As Boolean = (Index = FormActive.Chronometrage)
+        IndexFormActive = CType(Index, FormActive)
+
+        For Each Vue As Form In New Form() {FormGestion, FormChronometrage, FormChampionnat, FormDatabase}
+            Vue.Hide()
+        Next
+        MenuGauche.tsbGestion.Checked = (IndexFormActive = FormActive.Gestion)
+        MenuGauche.tsbChronometrage.Checked = EnChrono
+        MenuGauche.tsbChampionnat.Checked = (IndexFormActive = FormActive.Championnat)
+        MenuGauche.tsbBaseDonnees.Checked = (IndexFormActive = FormActive.BaseDonnee)
+        For Each Item As ToolStripItem In New ToolStripItem() {tsbChronoDrapeauVert, tsbChronoDrapeauJaune, tsbChronoDrapeauRouge, tsbChronoDrapeauDamier, tsbChronoStop, tsbChronoCourseEnCours, tsbChronoDefilementPassage, tsbChronoAfficherIntermediaire}
+            Item.Visible = EnChrono
+        Next
+        cbiChronoListeCourse.Visible = EnChrono
+        tsmiChronoCourse.Enabled = EnChrono AndAlso Not EpreuveLectureSeule
+        tsbDatabaseFiltre.Visible = (IndexFormActive = FormActive.BaseDonnee)
+        MenuGauche.tvCourse.ContextMenuStrip = Nothing
+
+        Select Case IndexFormActive
+            Case FormActive.Gestion
+                MaVue = FormGestion
+                MenuGauche.tvCourse.ContextMenuStrip = cmsGestion
+                GestionAfficherDossierMenuGauche()
+            Case FormActive.Chronometrage
+                MaVue = FormChronometrage
+                MenuGauche.LoadItemTreeView(Evenement.AfficherNoeudDossiers(MonEvenementOuvert.Path, False, False, True, False, False))
+                RemplirListeCourse()
+                SelectionnerNoeud(ChronoDernierNoeud)
+            Case FormActive.Championnat
+                MaVue = FormChampionnat
+                MenuGauche.tvCourse.ContextMenuStrip = cmsChampionnat
+                MenuGauche.LoadItemTreeView(FusionChampionnat.AfficherFusionChampionnat(REPERTOIRE_CHAMPIONNAT))
+                SelectionnerNoeud(ChampionnatDernierNoeud)
+            Case FormActive.BaseDonnee
+                MaVue = FormDatabase
+                MenuGauche.LoadItemTreeView(ObtenirNoeudsFiltresDatabase())
+                FormDatabase.AfficherDossierDisponible()
+                SelectionnerNoeud(DatabaseDernierNoeud)
+        End Select
+        If MaVue IsNot Nothing Then MaVue.Show()
+    End Sub
+
+    ' Sélectionne dans l'arbre le noeud de ce Tag, ou le premier noeud
+    Private Sub SelectionnerNoeud(ByVal Tag As String)
+        For Each Noeud As TreeNode In MenuGauche.tvCourse.Nodes
+            If Noeud.Tag IsNot Nothing AndAlso Noeud.Tag.ToString = Tag Then
+                MenuGauche.tvCourse.SelectedNode = Noeud
+                Exit Sub
+            End If
+        Next
+        If MenuGauche.tvCourse.SelectedNode Is Nothing AndAlso MenuGauche.tvCourse.Nodes.Count > 0 Then MenuGauche.tvCourse.SelectedNode = MenuGauche.tvCourse.Nodes(0)
+    End Sub
+
+    ''' <summary>
+    ''' Arbre de la vue Base de données : toute la base, puis un noeud par modèle de filtre, dont
+    ''' le Tag réunit les filtres du modèle.
+    ''' </summary>
+    Private Function ObtenirNoeudsFiltresDatabase() As TreeNode()
+        Dim MesNoeuds As New List(Of TreeNode)
+        Dim Noeud As New TreeNode(My.Resources.lang.BaseDonneesEpreuve) With {.ImageIndex = 11, .SelectedImageIndex = 11}
+        MesNoeuds.Add(Noeud)
+        Dim MesModeles() As String = ModeleFiltre.GetListeModele
+        If MesModeles IsNot Nothing Then
+            For Each NomModele As String In MesModeles
+                Dim MonModele As ModeleFiltre = ModeleFiltre.LireModeleFiltre(REPERTOIRE_MODELE_IMPRESSION_FILTRE & "\" & NomModele & ".xml")
+                If MonModele Is Nothing OrElse MonModele.Filtre Is Nothing Then Continue For
+                Noeud = New TreeNode(NomModele) With {.ImageIndex = 7, .SelectedImageIndex = 7}
+                Noeud.Tag = "(" & String.Join(") OR (", MonModele.Filtre) & ")"
+                MesNoeuds.Add(Noeud)
+            Next
+        End If
+        Return MesNoeuds.ToArray
+    End Function
+
+    ' Liste des courses de l'épreuve dans la barre d'outils du chronométrage
+    Private Sub RemplirListeCourse()
+        cbiChronoListeCourse.Items.Clear()
+        For Each Noeud As TreeNode In MenuGauche.tvCourse.Nodes
+            cbiChronoListeCourse.Items.Add(New ComboBoxIconItem(Noeud.Text, Noeud.ImageIndex, Noeud.Tag))
+        Next
+        cbiChronoListeCourse.ImageList = MenuGauche.tvCourse.ImageList
+    End Sub
+
+    ''' <summary>
+    ''' Met dans la liste des courses la course du dernier noeud du chronométrage.
+    ''' </summary>
+    Friend Sub SelectionneComboItemListeCourse()
+        For Each Item As ComboBoxIconItem In cbiChronoListeCourse.Items
+            If Item.Tag IsNot Nothing AndAlso Item.Tag.ToString = ChronoDernierNoeud Then
+                cbiChronoListeCourse.SelectedItem = Item
+                Exit Sub
+            End If
+        Next
+    End Sub
+
+    ' Menu contextuel de la gestion : chaque drapeau active un article, dans l'ordre du menu
+    Friend Sub ActiveDossierItem(ByVal Creer As Boolean, ByVal Modifier As Boolean, ByVal Supprimer As Boolean, ByVal CopierConcurrents As Boolean)
+        tsmiGestionDossierCreer.Enabled = Creer
+        tsmiGestionDossierModifier.Enabled = Modifier
+        tsmiGestionDossierSupprimer.Enabled = Supprimer
+        tsmiGestionDossierCopierConcurrents.Enabled = CopierConcurrents
+    End Sub
+
+    Friend Sub ActiveCourseItem(ByVal Creer As Boolean, ByVal Modifier As Boolean, ByVal Supprimer As Boolean, ByVal Copier As Boolean, ByVal PassageCopier As Boolean)
+        tsmiGestionCourseCreer.Enabled = Creer
+        tsmiGestionCourseModifier.Enabled = Modifier
+        tsmiGestionCourseSupprimer.Enabled = Supprimer
+        tsmiGestionCourseCopier.Enabled = Copier
+        tsmiGestionCoursePassageCopier.Enabled = PassageCopier
+    End Sub
+
+    Friend Sub ActiveFusionItem(ByVal Creer As Boolean, ByVal Recalculer As Boolean, ByVal Modifier As Boolean, ByVal Supprimer As Boolean, ByVal AttribuerPoints As Boolean)
+        tsmiGestionFusionCreer.Enabled = Creer
+        tsmiGestionFusionRecalculer.Enabled = Recalculer
+        tsmiGestionFusionModifier.Enabled = Modifier
+        tsmiGestionFusionSupprimer.Enabled = Supprimer
+        tsmiGestionFusionAttribuerPoints.Enabled = AttribuerPoints
+    End Sub
+
+    Friend Sub ActiveCopieConcurrentItem(ByVal Creer As Boolean, ByVal Executer As Boolean, ByVal Modifier As Boolean, ByVal Supprimer As Boolean)
+        tsmiGestionCopieConcurrentCreer.Enabled = Creer
+        tsmiGestionCopieConcurrentExecuter.Enabled = Executer
+        tsmiGestionCopieConcurrentModifier.Enabled = Modifier
+        tsmiGestionCopieConcurrentSupprimer.Enabled = Supprimer
+    End Sub
+
+    ''' <summary>
+    ''' Un groupe du menu de gestion n'est actif que s'il offre un article, et aucun sur une
+    ''' épreuve en lecture seule.
+    ''' </summary>
+    Friend Sub ActiveActionsGestion()
+        For Each Groupe As ToolStripMenuItem In New ToolStripMenuItem() {tsmiGestionDossier, tsmiGestionCourse, tsmiGestionFusion, tsmiGestionCopieConcurrent}
+            Groupe.Enabled = Not EpreuveLectureSeule AndAlso Groupe.DropDownItems.OfType(Of ToolStripMenuItem).Any(Function(i) i.Enabled)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Etat du bouton qui masque les concurrents masqués.
+    ''' </summary>
+    Friend Sub ConcurrentMasquerIcone(ByVal Actif As Boolean)
+        tsbConcurrentMasquer.Checked = Actif
+    End Sub
+
+    ''' <summary>
+    ''' Relit les intitulés des champs de la langue, pour les modèles de la discipline de l'épreuve.
+    ''' </summary>
+    Friend Sub RechargeIntituleChamps()
+        MesIntitulesChamps = New IntituleChamps(FormDemarrage.MySettings.Langue)
     End Sub
 
 End Class
