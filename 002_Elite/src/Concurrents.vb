@@ -25,7 +25,6 @@ Imports System.IO
         Me.Fichier = Fichier
         If File.Exists(Fichier) Then dtConcurrents = TryCast(BinSerialiser.Lire(Fichier), DataSetElite.ConcurentsDataTable)
         If dtConcurrents Is Nothing Then dtConcurrents = New DataSetElite.ConcurentsDataTable
-        dtConcurrents.RemotingFormat = SerializationFormat.Binary
         dtConcurrents.CaseSensitive = False
     End Sub
 

@@ -379,6 +379,8 @@ Module Constantes
         Damier = 3
         SecteurJaune = 4
         ZoneLente = 5
+        JAUNE_FORCE = SecteurJaune
+        PARKING = ZoneLente
     End Enum
 
     ''' <summary>

@@ -84,15 +84,27 @@ Imports System.Xml.Serialization
     Public Exigence1 As Boolean = False
     Public Statut1 As Short = Constantes.StatutConcurrent.Normal
     ''' <summary>
-    ''' 0 aucune, 1 un nombre de tours d'au moins Param1 % de celui du premier, 2 un meilleur tour
-    ''' d'au plus Param1 % de plus que celui du premier, 3 un meilleur tour d'au plus
-    ''' MeilleurTourExigence.
+    ''' 0 aucune, 1 un nombre de tours d'au moins Param1 % de celui du premier (arrondi au-dessus
+    ''' avec ArrondirNombreSup), 2 un meilleur tour d'au plus Param1 % de plus que celui du premier,
+    ''' 3 un meilleur tour d'au plus MeilleurTourExigence. ResultatEgalExigence refuse un résultat
+    ''' égal à la limite.
     ''' </summary>
     Public Exigence2 As Integer = 0
     Public Statut2 As Short = Constantes.StatutConcurrent.Normal
     Public Exigence1erCategorie As Boolean = False
     Public Param1 As Integer = 0
     Public MeilleurTourExigence As Integer = Constantes.TEMPS_MAX
+    Public ResultatEgalExigence As Boolean = False
+    Public ArrondirNombreSup As Boolean = False
+
+    'Départage et points
+    Public DepartageClassement As Integer = Constantes.DepartageClassement.MeilleurTour2MeilleurTour3
+    ''' <summary>
+    ''' Nom d'une table de points (REPERTOIRE_POINTS), "" pour aucune.
+    ''' </summary>
+    Public NomTablePoints As String = ""
+    Public AjouterPointsPourMT As Boolean = False
+    Public PointsBonus As Single = 0
 
     'Etat du chronométrage
     Public StatutCourse As Integer = Constantes.StatutCourse.Pret
@@ -230,6 +242,197 @@ Imports System.Xml.Serialization
                 Return ""
         End Select
     End Function
+
+    ''' <summary>
+    ''' Classe les concurrents de la course : totaux avec pénalités, exigences (course terminée),
+    ''' positions (concurrents classés, puis avec un statut, puis masqués), pénalités de position,
+    ''' écarts au premier et au précédent, positions et écarts par catégorie, points de la table
+    ''' de points. EcrireFichier enregistre les concurrents.
+    ''' </summary>
+    Public Sub CalculClassement(ByVal MesConcurrents As Concurrents, ByVal EcrireFichier As Boolean)
+        Dim MesRows() As DataSetElite.ConcurentsRow = CType(MesConcurrents.dtConcurrents.Select(), DataSetElite.ConcurentsRow())
+
+        For Each MonConcurrent As DataSetElite.ConcurentsRow In MesRows
+            With MonConcurrent
+                .TotalTpsCumule = If(.TpsCumule = Constantes.TEMPS_MAX, Constantes.TEMPS_MAX, .TpsCumule + .PenaliteTpsCumule)
+                .TotalNbTour = .NbTour + .PenaliteNbTour
+                .TotalMeilleurTour = If(.MeilleurTour = Constantes.TEMPS_MAX, Constantes.TEMPS_MAX, .MeilleurTour + .PenaliteMeilleurTour)
+            End With
+        Next
+
+        AttribuerPositions(MesConcurrents)
+        If StatutCourse = Constantes.StatutCourse.Terminee AndAlso (Exigence1 OrElse Exigence2 <> 0) Then
+            AnnulerExigences(MesConcurrents)
+            AppliquerExigences(MesConcurrents)
+            AttribuerPositions(MesConcurrents)
+        End If
+
+        Dim Classement() As DataSetElite.ConcurentsRow = CType(MesConcurrents.dtConcurrents.Select("", "Position"), DataSetElite.ConcurentsRow())
+        CalculerEcarts(Classement, "")
+        For Each Categorie As String In MesConcurrents.GetChampsDistinct("Categorie", "")
+            Dim ClassementCategorie() As DataSetElite.ConcurentsRow = CType(MesConcurrents.dtConcurrents.Select("Categorie='" & Categorie.Replace("'", "''") & "'", "Position"), DataSetElite.ConcurentsRow())
+            For i As Integer = 0 To ClassementCategorie.Length - 1
+                ClassementCategorie(i).PositionCategorie = i + 1
+            Next
+            CalculerEcarts(ClassementCategorie, "Categorie")
+        Next
+        AttribuerPoints(Classement)
+
+        MesConcurrents.NouveauPassageTeteCourse = Classement.Length > 0 AndAlso Classement(0).NouveauPassage
+        If EcrireFichier Then MesConcurrents.Ecrire()
+    End Sub
+
+    ' Ordre du classement selon TypeClassement, départage compris
+    Private Function ObtenirTri() As String
+        Dim Departage As String = If(DepartageClassement = Constantes.DepartageClassement.HeureMeilleurTour, "HeureMeilleurTour", "TotalMeilleurTour, MeilleurTour2e, MeilleurTour3e")
+        Select Case TypeClassement
+            Case Constantes.TypeClassement.NT
+                Return "TotalNbTour DESC, TotalTpsCumule"
+            Case Constantes.TypeClassement.Moyenne3MT
+                Return "MoyenneMeilleurTour, " & Departage
+            Case Constantes.TypeClassement.Distance
+                Return "DistanceParcourue DESC, TotalTpsCumule"
+            Case Else
+                Return "TotalMeilleurTour, " & Departage
+        End Select
+    End Function
+
+    ''' <summary>
+    ''' Positions : les concurrents visibles sans statut, puis ceux avec un statut (par statut),
+    ''' puis les masqués, chaque groupe dans l'ordre du type de classement ; une pénalité de
+    ''' position place le concurrent à cette position, les autres se suivent autour.
+    ''' </summary>
+    Private Sub AttribuerPositions(ByVal MesConcurrents As Concurrents)
+        Dim Tri As String = ObtenirTri()
+        Dim Liste As New List(Of DataRow)
+        Liste.AddRange(MesConcurrents.dtConcurrents.Select("StatutMasquer=False AND Statut=" & Constantes.StatutConcurrent.Normal, Tri))
+        Liste.AddRange(MesConcurrents.dtConcurrents.Select("StatutMasquer=False AND Statut<>" & Constantes.StatutConcurrent.Normal, "Statut, " & Tri))
+        Liste.AddRange(MesConcurrents.dtConcurrents.Select("StatutMasquer=True", Tri))
+
+        Dim Prises As New List(Of Integer)
+        For Each MonConcurrent As DataSetElite.ConcurentsRow In MesConcurrents.dtConcurrents.Rows
+            If MonConcurrent.PenalitePosition > 0 Then Prises.Add(MonConcurrent.PenalitePosition)
+        Next
+        Dim Position As Integer = 1
+        For Each MonConcurrent As DataSetElite.ConcurentsRow In Liste
+            If MonConcurrent.PenalitePosition > 0 Then
+                MonConcurrent.Position = MonConcurrent.PenalitePosition
+            Else
+                While Prises.Contains(Position)
+                    Position += 1
+                End While
+                MonConcurrent.Position = Position
+                Position += 1
+            End If
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Ecart au premier et au précédent des concurrents donnés dans l'ordre du classement :
+    ''' l'écart en temps, ou en tours quand ils n'ont pas fait le même nombre de tours. Champs
+    ''' choisit les colonnes (""  pour le général, "Categorie" pour la catégorie).
+    ''' </summary>
+    Private Sub CalculerEcarts(ByVal Classement() As DataSetElite.ConcurentsRow, ByVal Champs As String)
+        For i As Integer = 0 To Classement.Length - 1
+            If i = 0 Then
+                Classement(i)("Ecart1er" & Champs) = Constantes.VALEUR_NULL
+                Classement(i)("EcartPrec" & Champs) = Constantes.VALEUR_NULL
+            Else
+                Classement(i)("Ecart1er" & Champs) = ObtenirEcart(Classement(0), Classement(i))
+                Classement(i)("EcartPrec" & Champs) = ObtenirEcart(Classement(i - 1), Classement(i))
+            End If
+            Classement(i)("Ecart" & Champs) = Classement(i)("Ecart1er" & Champs)
+        Next
+    End Sub
+
+    Private Function ObtenirEcart(ByVal Devant As DataSetElite.ConcurentsRow, ByVal Derriere As DataSetElite.ConcurentsRow) As String
+        Dim TempsDevant, TempsDerriere As Integer
+        Select Case TypeClassement
+            Case Constantes.TypeClassement.NT, Constantes.TypeClassement.Distance
+                Dim Tours As Single = Devant.TotalNbTour - Derriere.TotalNbTour
+                If Tours <> 0 Then Return "+" & Tours.ToString("0.##") & " " & My.Resources.lang.ResourceManager.GetString("AbreviationTour", My.Resources.lang.Culture)
+                TempsDevant = Devant.TotalTpsCumule
+                TempsDerriere = Derriere.TotalTpsCumule
+            Case Constantes.TypeClassement.Moyenne3MT
+                TempsDevant = Devant.MoyenneMeilleurTour
+                TempsDerriere = Derriere.MoyenneMeilleurTour
+            Case Else
+                TempsDevant = Devant.TotalMeilleurTour
+                TempsDerriere = Derriere.TotalMeilleurTour
+        End Select
+        If TempsDevant = Constantes.TEMPS_MAX OrElse TempsDerriere = Constantes.TEMPS_MAX OrElse TempsDerriere < TempsDevant Then Return Constantes.VALEUR_NULL
+        If TempsDerriere = TempsDevant Then Return "+0"
+        Return "+" & ConversionHeure.FromMillseconde(TempsDerriere - TempsDevant, ConversionHeure.AfficherFormat.SansLesZeros, PrecisionTemps)
+    End Function
+
+    ''' <summary>
+    ''' Donne le statut des exigences aux concurrents classés qui ne les remplissent pas :
+    ''' Exigence1 sans le passage de la ligne d'arrivée après le drapeau à damier, Exigence2 par
+    ''' rapport au premier (de sa catégorie avec Exigence1erCategorie). Un statut mis à la main
+    ''' reste.
+    ''' </summary>
+    Private Sub AppliquerExigences(ByVal MesConcurrents As Concurrents)
+        Dim Classes() As DataSetElite.ConcurentsRow = CType(MesConcurrents.dtConcurrents.Select("StatutMasquer=False AND Statut=" & Constantes.StatutConcurrent.Normal, "Position"), DataSetElite.ConcurentsRow())
+        If Classes.Length = 0 Then Exit Sub
+        For Each MonConcurrent As DataSetElite.ConcurentsRow In Classes
+            If MonConcurrent.StatutManuel Then Continue For
+            If Exigence1 AndAlso Not MonConcurrent.DrapeauDamier Then
+                MonConcurrent.Statut = Statut1
+                Continue For
+            End If
+            Dim Premier As DataSetElite.ConcurentsRow = Classes(0)
+            If Exigence1erCategorie Then Premier = Classes.First(Function(c) c.Categorie = MonConcurrent.Categorie)
+            If Not RemplitExigence2(MonConcurrent, Premier) Then MonConcurrent.Statut = Statut2
+        Next
+    End Sub
+
+    Private Function RemplitExigence2(ByVal MonConcurrent As DataSetElite.ConcurentsRow, ByVal Premier As DataSetElite.ConcurentsRow) As Boolean
+        Select Case Exigence2
+            Case 1
+                Dim Tours As Double = Premier.TotalNbTour * Param1 / 100
+                Tours = If(ArrondirNombreSup, Math.Ceiling(Tours), Math.Floor(Tours))
+                Return If(ResultatEgalExigence, MonConcurrent.TotalNbTour > Tours, MonConcurrent.TotalNbTour >= Tours)
+            Case 2
+                If MonConcurrent.TotalMeilleurTour = Constantes.TEMPS_MAX Then Return False
+                Dim Limite As Double = Premier.TotalMeilleurTour * (100 + Param1) / 100
+                Return If(ResultatEgalExigence, MonConcurrent.TotalMeilleurTour < Limite, MonConcurrent.TotalMeilleurTour <= Limite)
+            Case 3
+                Return If(ResultatEgalExigence, MonConcurrent.TotalMeilleurTour < MeilleurTourExigence, MonConcurrent.TotalMeilleurTour <= MeilleurTourExigence)
+            Case Else
+                Return True
+        End Select
+    End Function
+
+    ''' <summary>
+    ''' Points de la table NomTablePoints, selon la position des concurrents classés, ou selon leur
+    ''' statut quand la table donne des points à ce statut ; PointsBonus au meilleur tour de la
+    ''' course avec AjouterPointsPourMT. Sans table, les points ne changent pas.
+    ''' </summary>
+    Private Sub AttribuerPoints(ByVal Classement() As DataSetElite.ConcurentsRow)
+        Dim MaTable As TablePoints = Nothing
+        If NomTablePoints <> "" Then MaTable = TablePoints.LireTablePoints(Constantes.REPERTOIRE_POINTS & "\" & NomTablePoints & ".xml")
+        Dim MeilleurTourCourse As Integer = Constantes.TEMPS_MAX
+        For Each MonConcurrent As DataSetElite.ConcurentsRow In Classement
+            If Not MonConcurrent.StatutMasquer AndAlso MonConcurrent.MeilleurTour < MeilleurTourCourse Then MeilleurTourCourse = MonConcurrent.MeilleurTour
+        Next
+
+        Dim Rang As Integer = 0
+        For Each MonConcurrent As DataSetElite.ConcurentsRow In Classement
+            If MaTable IsNot Nothing AndAlso Not MonConcurrent.StatutMasquer Then
+                If MonConcurrent.Statut = Constantes.StatutConcurrent.Normal Then
+                    MonConcurrent.Points = MaTable.ObtenirPoints(Rang)
+                    Rang += 1
+                ElseIf MaTable.Statut(MonConcurrent.Statut - 1) <> TablePoints.POINTS_NORMAUX Then
+                    MonConcurrent.Points = MaTable.Statut(MonConcurrent.Statut - 1)
+                Else
+                    MonConcurrent.Points = MaTable.ObtenirPoints(Rang)
+                    Rang += 1
+                End If
+                If AjouterPointsPourMT AndAlso MonConcurrent.MeilleurTour = MeilleurTourCourse AndAlso MeilleurTourCourse <> Constantes.TEMPS_MAX Then MonConcurrent.Points += PointsBonus
+            End If
+            MonConcurrent.TotalPoints = MonConcurrent.Points + MonConcurrent.PenalitePoints
+        Next
+    End Sub
 
     Public Overrides Function ToString() As String
         Return NomCourse

@@ -263,18 +263,19 @@ Partial Public Class FormApercuImpression
                     ' slot would index past the end of the array.
                     i += 1
 
-                    InfoTexte = FormMain.MesIntitulesChamps(Tri1) & " : " & RecConcurrents(i)(Tri1).ToString
+                    InfoTexte = MesIntitulesChamps(Tri1) & " : " & RecConcurrents(i)(Tri1).ToString
 
                     If Tri2 <> "" Then
-                        InfoTexte &= ", " & FormMain.MesIntitulesChamps(Tri2) & " : " & RecConcurrents(i)(Tri2).ToString
+                        InfoTexte &= ", " & MesIntitulesChamps(Tri2) & " : " & RecConcurrents(i)(Tri2).ToString
                     End If
                     If Tri3 <> "" Then
-                        InfoTexte &= ", " & FormMain.MesIntitulesChamps(Tri3) & " : " & RecConcurrents(i)(Tri3).ToString
+                        InfoTexte &= ", " & MesIntitulesChamps(Tri3) & " : " & RecConcurrents(i)(Tri3).ToString
                     End If
 
-                    ' When the group's first row on this page has Position above 1, the
-                    ' continuation word is added to the heading.
-                    If RecConcurrents(i).Position > 1 Then
+                    ' When the group's first row on this page is not the first row of its
+                    ' group, the group goes on from the page before and the continuation word is
+                    ' added to the heading.
+                    If Not PremiersConcurrentsGroupes.Contains(RecConcurrents(i)) Then
                         InfoTexte &= " (" & My.Resources.lang.MotSuite & ")"
                     End If
                     e.Graphics.DrawString(InfoTexte, StatutFont, Brushes.Black, PosXMin, PosY)
@@ -669,6 +670,302 @@ LabelAffichageChamp:
             AfficherPiedPageSignature(e, PosY)
         End If
     End Sub
+
+#Region "Entête, pied de page et signature"
+
+    ''' <summary>
+    ''' Font of a model entry. A font left empty in an old template falls back to the default
+    ''' title font.
+    ''' </summary>
+    Private Shared Function ObtenirPolice(ByVal Police As DataGridViewConcurrent.PoliceTexte) As Font
+        If Police.NomFont Is Nothing OrElse Police.NomFont = "" OrElse Police.TailleFont <= 0 Then
+            Return New Font("Microsoft Sans Serif", 10, FontStyle.Regular)
+        End If
+        Return New Font(Police.NomFont, Police.TailleFont, Police.StyleFont)
+    End Function
+
+    Private Shared Function ObtenirPinceau(ByVal Police As DataGridViewConcurrent.PoliceTexte) As Brush
+        If Police.CouleurFont Is Nothing OrElse Police.CouleurFont = "" Then Return New SolidBrush(Color.Black)
+        Return New SolidBrush(Color.FromName(Police.CouleurFont))
+    End Function
+
+    ''' <summary>
+    ''' Size of an image in hundredths of an inch, reduced to fit LargeurMax and HauteurMax.
+    ''' </summary>
+    Private Shared Function ObtenirTailleImage(ByVal MonImage As System.Drawing.Image, ByVal LargeurMax As Single, ByVal HauteurMax As Single) As SizeF
+        Dim Largeur As Single = MonImage.Width * 100.0F / If(MonImage.HorizontalResolution > 0, MonImage.HorizontalResolution, 96.0F)
+        Dim Hauteur As Single = MonImage.Height * 100.0F / If(MonImage.VerticalResolution > 0, MonImage.VerticalResolution, 96.0F)
+        Dim Echelle As Single = 1
+
+        If Largeur > LargeurMax Then Echelle = LargeurMax / Largeur
+        If Hauteur * Echelle > HauteurMax Then Echelle = HauteurMax / Hauteur
+        Return New SizeF(Largeur * Echelle, Hauteur * Echelle)
+    End Function
+
+    Private Shared Function ObtenirAlignement(ByVal Alignement As Integer) As StringAlignment
+        Select Case Alignement
+            Case 1
+                Return StringAlignment.Center
+            Case 2
+                Return StringAlignment.Far
+            Case Else
+                Return StringAlignment.Near
+        End Select
+    End Function
+
+    ''' <summary>
+    ''' Header of every page, from the top margin down: the header image, the main titles (under
+    ''' the image, or beside it when Titre1ApresImageEntete is off), the secondary titles in two
+    ''' columns, and the line of the automatic title (start grid time, or the race of a copy of
+    ''' competitors, drawn by the ranking at PosYTri). With Dessiner off it only measures. Returns
+    ''' the height used, gap to the body included.
+    ''' </summary>
+    Private Function AfficherEntete(ByVal e As System.Drawing.Printing.PrintPageEventArgs, ByVal Dessiner As Boolean) As Single
+        Dim Gauche As Single = e.MarginBounds.Left
+        Dim Largeur As Single = e.MarginBounds.Width
+        Dim PosY As Single = e.MarginBounds.Top
+        Dim RectangleImage As RectangleF = RectangleF.Empty
+        Dim TailleImage As SizeF
+        Dim ZoneX As Single
+        Dim ZoneLargeur As Single
+        Dim Y As Single
+        Dim Hauteur As Single
+        Dim HauteurGauche As Single
+        Dim HauteurDroite As Single
+        Dim Police As Font
+        Dim Texte As String
+        Dim sf As New StringFormat
+
+        With Me.MonModeleImpression
+            '   Image entête
+            If .ImageEnteteAfficher AndAlso Me.ImageEnteteImpression IsNot Nothing Then
+                TailleImage = ObtenirTailleImage(Me.ImageEnteteImpression, Largeur, HAUTEUR_IMAGE_MAX)
+                If .Titre1ApresImageEntete OrElse Not .Titre1Afficher Then
+                    RectangleImage = New RectangleF(Gauche + (Largeur - TailleImage.Width) / 2, PosY, TailleImage.Width, TailleImage.Height)
+                Else
+                    RectangleImage = New RectangleF(Gauche, PosY, TailleImage.Width, TailleImage.Height)
+                End If
+                If Dessiner Then e.Graphics.DrawImage(Me.ImageEnteteImpression, RectangleImage)
+                PosY = RectangleImage.Bottom + 5
+            End If
+
+            '   Titres principaux
+            If .Titre1Afficher Then
+                ZoneX = Gauche
+                ZoneLargeur = Largeur
+                Y = PosY
+                If Not RectangleImage.IsEmpty AndAlso Not .Titre1ApresImageEntete Then
+                    ' Beside the image, centred in what is left of the width.
+                    ZoneX = RectangleImage.Right + ECART_ENTETE
+                    ZoneLargeur = Math.Max(1, Gauche + Largeur - ZoneX)
+                    Y = RectangleImage.Top
+                End If
+                sf.Alignment = StringAlignment.Center
+                For i As Integer = 0 To Math.Min(2, .Titre1.Length - 1)
+                    Texte = .Titre1(i)
+                    If Texte Is Nothing OrElse Texte = "" Then Continue For
+                    Police = ObtenirPolice(.Titre1Police(i))
+                    Hauteur = e.Graphics.MeasureString(Texte, Police, CInt(ZoneLargeur), sf).Height
+                    If Dessiner Then e.Graphics.DrawString(Texte, Police, ObtenirPinceau(.Titre1Police(i)), New RectangleF(ZoneX, Y, ZoneLargeur, Hauteur), sf)
+                    Y += Hauteur
+                Next
+                PosY = Math.Max(Y, If(RectangleImage.IsEmpty, Y, RectangleImage.Bottom + 5))
+                If .Titre1TraitSeparation Then
+                    PosY += 3
+                    If Dessiner Then e.Graphics.DrawLine(Pens.Black, Gauche, PosY, Gauche + Largeur, PosY)
+                    PosY += 3
+                End If
+            End If
+
+            '   Titres secondaires : 1, 3 et 5 à gauche, 2, 4 et 6 à droite
+            If .Titre2Afficher Then
+                For Rang As Integer = 0 To 2
+                    HauteurGauche = 0
+                    HauteurDroite = 0
+                    If 2 * Rang < .Titre2.Length AndAlso .Titre2(2 * Rang) IsNot Nothing AndAlso .Titre2(2 * Rang) <> "" Then
+                        Police = ObtenirPolice(.Titre2Police(2 * Rang))
+                        sf.Alignment = StringAlignment.Near
+                        HauteurGauche = e.Graphics.MeasureString(.Titre2(2 * Rang), Police, CInt(Largeur / 2), sf).Height
+                        If Dessiner Then e.Graphics.DrawString(.Titre2(2 * Rang), Police, ObtenirPinceau(.Titre2Police(2 * Rang)), New RectangleF(Gauche, PosY, Largeur / 2, HauteurGauche), sf)
+                    End If
+                    If 2 * Rang + 1 < .Titre2.Length AndAlso .Titre2(2 * Rang + 1) IsNot Nothing AndAlso .Titre2(2 * Rang + 1) <> "" Then
+                        Police = ObtenirPolice(.Titre2Police(2 * Rang + 1))
+                        sf.Alignment = StringAlignment.Far
+                        HauteurDroite = e.Graphics.MeasureString(.Titre2(2 * Rang + 1), Police, CInt(Largeur / 2), sf).Height
+                        If Dessiner Then e.Graphics.DrawString(.Titre2(2 * Rang + 1), Police, ObtenirPinceau(.Titre2Police(2 * Rang + 1)), New RectangleF(Gauche + Largeur / 2, PosY, Largeur / 2, HauteurDroite), sf)
+                    End If
+                    PosY += Math.Max(HauteurGauche, HauteurDroite)
+                Next
+                If .Titre2TraitSeparation Then
+                    PosY += 3
+                    If Dessiner Then e.Graphics.DrawLine(Pens.Black, Gauche, PosY, Gauche + Largeur, PosY)
+                    PosY += 3
+                End If
+            End If
+
+            '   Titre automatique
+            If Me.TitreGrilleDepart <> "" OrElse Me.NomCoursesCopieConcurrent IsNot Nothing Then
+                PosY += 3
+                Me.PosYTri = PosY
+                Police = ObtenirPolice(.TitreAutomatiquePolice)
+                Hauteur = e.Graphics.MeasureString("Anything", Police).Height
+                If Dessiner AndAlso Me.TitreGrilleDepart <> "" Then
+                    e.Graphics.DrawString(Me.TitreGrilleDepart, Police, ObtenirPinceau(.TitreAutomatiquePolice), Gauche, PosY)
+                End If
+                PosY += Hauteur
+                If .TitreAutomatiqueTraitSeparation Then
+                    PosY += 3
+                    If Dessiner Then e.Graphics.DrawLine(Pens.Black, Gauche, PosY, Gauche + Largeur, PosY)
+                    PosY += 3
+                End If
+            End If
+        End With
+
+        Return PosY + ECART_ENTETE - e.MarginBounds.Top
+    End Function
+
+    ''' <summary>
+    ''' Footer of every page, from the bottom margin up: the page line (free page text on the
+    ''' left, page number on the right), the second free text and the footer image. Returns the
+    ''' height used, gap to the body included.
+    ''' </summary>
+    Private Function AfficherPiedPage(ByVal e As System.Drawing.Printing.PrintPageEventArgs, ByVal Dessiner As Boolean) As Single
+        Dim Gauche As Single = e.MarginBounds.Left
+        Dim Largeur As Single = e.MarginBounds.Width
+        Dim PosY As Single = e.MarginBounds.Bottom
+        Dim PolicePage As New Font("Microsoft Sans Serif", 8, FontStyle.Regular)
+        Dim Police As Font
+        Dim Hauteur As Single
+        Dim TailleImage As SizeF
+        Dim Texte As String
+        Dim sf As New StringFormat
+
+        With Me.MonModeleImpression
+            '   Numéro de page
+            Hauteur = e.Graphics.MeasureString("Anything", PolicePage).Height
+            PosY -= Hauteur
+            If Dessiner Then
+                If .TexteLibrePage IsNot Nothing AndAlso .TexteLibrePage <> "" Then
+                    e.Graphics.DrawString(.TexteLibrePage, PolicePage, Brushes.Black, Gauche, PosY)
+                End If
+                Texte = My.Resources.lang.Page & " " & Me.NumeroPage.ToString & " / " & Math.Max(1, Me.NbPagesTotal).ToString
+                sf.Alignment = StringAlignment.Far
+                e.Graphics.DrawString(Texte, PolicePage, Brushes.Black, New RectangleF(Gauche, PosY, Largeur, Hauteur), sf)
+            End If
+
+            '   Texte libre 2
+            If .TexteLibre2Afficher AndAlso .TexteLibre2 IsNot Nothing AndAlso .TexteLibre2 <> "" Then
+                Police = ObtenirPolice(.TexteLibre2Police)
+                sf.Alignment = ObtenirAlignement(.TexteLibre2Alignement)
+                Hauteur = e.Graphics.MeasureString(.TexteLibre2, Police, CInt(Largeur), sf).Height
+                PosY -= Hauteur + 2
+                If Dessiner Then e.Graphics.DrawString(.TexteLibre2, Police, ObtenirPinceau(.TexteLibre2Police), New RectangleF(Gauche, PosY, Largeur, Hauteur), sf)
+            End If
+
+            '   Image pied de page
+            If .ImagePiedPageAfficher AndAlso Me.ImagePiedPageImpression IsNot Nothing Then
+                TailleImage = ObtenirTailleImage(Me.ImagePiedPageImpression, Largeur, HAUTEUR_IMAGE_MAX)
+                PosY -= TailleImage.Height + 3
+                If Dessiner Then e.Graphics.DrawImage(Me.ImagePiedPageImpression, Gauche + (Largeur - TailleImage.Width) / 2, PosY, TailleImage.Width, TailleImage.Height)
+            End If
+        End With
+
+        Return e.MarginBounds.Bottom - PosY + ECART_ENTETE
+    End Function
+
+    ''' <summary>
+    ''' The end of the document under the last lines of the body: the first free text, with its
+    ''' separation line above, then the signatures, three columns of four lines with room to sign
+    ''' under them, each column framed with SignatureCadreSeparation. Returns the height used.
+    ''' </summary>
+    Private Function DessinerSignature(ByVal e As System.Drawing.Printing.PrintPageEventArgs, ByVal PosY As Single, ByVal Dessiner As Boolean) As Single
+        Dim Y As Single = PosY + ECART_ENTETE
+        Dim Police As Font
+        Dim Pinceau As Brush
+        Dim Hauteur As Single
+        Dim HauteurPolice As Single
+        Dim LargeurColonne As Single
+        Dim NbRangs As Integer
+        Dim ColonneUtilisee As Boolean
+        Dim Texte As String
+        Dim sf As New StringFormat
+
+        With Me.MonModeleImpression
+            '   Texte libre 1
+            If .TexteLibre1Afficher AndAlso .TexteLibre1 IsNot Nothing AndAlso .TexteLibre1 <> "" Then
+                If .TexteLibre1TraitSeparation Then
+                    If Dessiner Then e.Graphics.DrawLine(Pens.Black, Me.PosXMin, Y, Me.PosXMax, Y)
+                    Y += 3
+                End If
+                Police = ObtenirPolice(.TexteLibre1Police)
+                sf.Alignment = ObtenirAlignement(.TexteLibre1Alignement)
+                Hauteur = e.Graphics.MeasureString(.TexteLibre1, Police, CInt(Me.LargeurPage), sf).Height
+                If Dessiner Then e.Graphics.DrawString(.TexteLibre1, Police, ObtenirPinceau(.TexteLibre1Police), New RectangleF(Me.PosXMin, Y, Me.LargeurPage, Hauteur), sf)
+                Y += Hauteur + 5
+            End If
+
+            '   Signatures
+            If .SignatureAfficher AndAlso .Signature IsNot Nothing Then
+                For i As Integer = 0 To .Signature.Length - 1
+                    If .Signature(i) IsNot Nothing AndAlso .Signature(i) <> "" Then NbRangs = i \ 3 + 1
+                Next
+                If NbRangs > 0 Then
+                    Police = ObtenirPolice(.SignaturePolice)
+                    Pinceau = ObtenirPinceau(.SignaturePolice)
+                    HauteurPolice = e.Graphics.MeasureString("Anything", Police).Height
+                    LargeurColonne = Me.LargeurPage / 3
+                    ' Three empty lines under the texts to sign in.
+                    Hauteur = HauteurPolice * (NbRangs + 3)
+                    If Dessiner Then
+                        sf.Alignment = StringAlignment.Center
+                        For Colonne As Integer = 0 To 2
+                            ColonneUtilisee = False
+                            For Rang As Integer = 0 To NbRangs - 1
+                                If Rang * 3 + Colonne >= .Signature.Length Then Continue For
+                                Texte = .Signature(Rang * 3 + Colonne)
+                                If Texte Is Nothing OrElse Texte = "" Then Continue For
+                                ColonneUtilisee = True
+                                e.Graphics.DrawString(Texte, Police, Pinceau, New RectangleF(Me.PosXMin + Colonne * LargeurColonne, Y + Rang * HauteurPolice, LargeurColonne, HauteurPolice), sf)
+                            Next
+                            If .SignatureCadreSeparation AndAlso ColonneUtilisee Then
+                                e.Graphics.DrawRectangle(Pens.Black, Me.PosXMin + Colonne * LargeurColonne + 2, Y, LargeurColonne - 4, Hauteur)
+                            End If
+                        Next
+                    End If
+                    Y += Hauteur
+                End If
+            End If
+        End With
+
+        If Y = PosY + ECART_ENTETE Then Return 0
+        Return Y - PosY
+    End Function
+
+    ''' <summary>
+    ''' Height of the end of the document (free text 1 and signatures), for the layouts.
+    ''' </summary>
+    Private Sub CalculMiseEnPageSignature(ByVal e As System.Drawing.Printing.PrintPageEventArgs)
+        Me.HauteurSignature = DessinerSignature(e, Me.PosYMin, False)
+    End Sub
+
+    ''' <summary>
+    ''' Draws the end of the document at PosY, moved up when it would run past the body.
+    ''' </summary>
+    Private Sub AfficherPiedPageSignature(ByVal e As System.Drawing.Printing.PrintPageEventArgs, ByVal PosY As Single)
+        If Me.HauteurSignature <= 0 Then Return
+        If PosY + Me.HauteurSignature > Me.PosYMax Then PosY = Math.Max(Me.PosYMin, Me.PosYMax - Me.HauteurSignature)
+        DessinerSignature(e, PosY, True)
+    End Sub
+
+    ''' <summary>
+    ''' Number of lines of a text; an empty text has none.
+    ''' </summary>
+    Private Function ObtenirNombreLigne(ByVal Texte As String) As Integer
+        If Texte Is Nothing OrElse Texte = "" Then Return 0
+        Return Texte.Replace(vbCrLf, vbLf).Split(CChar(vbLf)).Length
+    End Function
+
+#End Region
 
 
 End Class

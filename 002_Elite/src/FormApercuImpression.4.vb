@@ -761,7 +761,8 @@ Partial Public Class FormApercuImpression
         ElseIf Champs = "Resultat" Then
 
             ' Results come from a separate competitors table, matched by Id. A competitor missing
-            ' there shows nothing.
+            ' there, or no such table, shows nothing.
+            If ConcurrentGrilleDepartResultat Is Nothing Then Return ""
             Dim ConcurrentResultat As DataSetElite.ConcurentsRow = ConcurrentGrilleDepartResultat.dtConcurrents.FindById(MonConcurrent.Id)
 
             If ConcurrentResultat IsNot Nothing Then

@@ -70,7 +70,7 @@ Partial Public Class FormApercuImpression
                             mafont = New Font(Me.dgvApercu.Columns(.NomColonne).DefaultCellStyle.Font.Name, Me.dgvApercu.Columns(.NomColonne).DefaultCellStyle.Font.Size * Me.ZoomImpression, FontStyle.Bold)
                             mybrush = New System.Drawing.SolidBrush(System.Drawing.Color.FromName(Me.dgvApercu.Columns(.NomColonne).DefaultCellStyle.ForeColor.Name))
                             stf.Alignment = Me.MesIntitulesChamps.GetAlignement(.NomColonne)
-                            e.Graphics.DrawString(Me.MesIntitulesChamps.Item(.NomColonne).ToString, mafont, mybrush, rst, stf)
+                            e.Graphics.DrawString(Me.MesIntitulesChamps(.NomColonne).ToString, mafont, mybrush, rst, stf)
 
                             'position avant le prochaine sous colonne
                             Position += rst.Width
@@ -80,7 +80,7 @@ Partial Public Class FormApercuImpression
                         If j = 0 Then
                             'Des la premiere colonne les intitules dans la string de sortie fichier export
                             If sb.Length Then sb.Append(vbTab)
-                            sb.Append(Me.MesIntitulesChamps.Item(.NomColonne).ToString)
+                            sb.Append(Me.MesIntitulesChamps(.NomColonne).ToString)
                         End If
                     End With
                 Next
@@ -141,7 +141,7 @@ Partial Public Class FormApercuImpression
                     ' In MAC3 races the summary has no number and always uses Nom. Otherwise a
                     ' non-zero pilot index picks the matching Nom column.
                     If Not MaCourse.MAC3 Then
-                        sb.Append(Me.MesIntitulesChamps.Item("Numero").ToString & " " & RowsConcurrent(IndexPassages).Numero.ToString & ", ")
+                        sb.Append(Me.MesIntitulesChamps("Numero").ToString & " " & RowsConcurrent(IndexPassages).Numero.ToString & ", ")
                         If ListDebutTour(ColBase) = 0 Then
                             sb.Append(RowsConcurrent(IndexPassages).Nom)
                         Else
@@ -150,13 +150,13 @@ Partial Public Class FormApercuImpression
                     Else
                         sb.Append(RowsConcurrent(IndexPassages).Nom)
                     End If
-                    sb.Append(", " & Me.MesIntitulesChamps.Item("Position").ToString & " " & RowsConcurrent(IndexPassages).Position.ToString)
+                    sb.Append(", " & Me.MesIntitulesChamps("Position").ToString & " " & RowsConcurrent(IndexPassages).Position.ToString)
                     ' Competitors with no entry get no total-time segment.
                     If Me.ConcurrentsTempsTotalPiste.ContainsKey(RowsConcurrent(IndexPassages).Id) Then
-                        sb.Append(", " & Me.MesIntitulesChamps.Item("TpsPiste").ToString & " : " & ConversionHeure.FromMillseconde(Me.ConcurrentsTempsTotalPiste(RowsConcurrent(IndexPassages).Id)(ListDebutTour(ColBase)), ConversionHeure.AfficherFormat.SansLesZeros, Me.MaCourse.PrecisionTemps))
+                        sb.Append(", " & Me.MesIntitulesChamps("TpsPiste").ToString & " : " & ConversionHeure.FromMillseconde(Me.ConcurrentsTempsTotalPiste(RowsConcurrent(IndexPassages).Id)(ListDebutTour(ColBase)), ConversionHeure.AfficherFormat.SansLesZeros, Me.MaCourse.PrecisionTemps))
                     End If
                     If Me.ConcurrentsTempsTotalStand.ContainsKey(RowsConcurrent(IndexPassages).Id) Then
-                        sb.Append(", " & Me.MesIntitulesChamps.Item("TpsStand").ToString & " : " & ConversionHeure.FromMillseconde(Me.ConcurrentsTempsTotalStand(RowsConcurrent(IndexPassages).Id)(ListDebutTour(ColBase)), ConversionHeure.AfficherFormat.SansLesZeros, Me.MaCourse.PrecisionTemps))
+                        sb.Append(", " & Me.MesIntitulesChamps("TpsStand").ToString & " : " & ConversionHeure.FromMillseconde(Me.ConcurrentsTempsTotalStand(RowsConcurrent(IndexPassages).Id)(ListDebutTour(ColBase)), ConversionHeure.AfficherFormat.SansLesZeros, Me.MaCourse.PrecisionTemps))
                     End If
                     IntituleLigne = sb.ToString()
                     e.Graphics.DrawString(IntituleLigne, Me.StatutFont, Brushes.Black, rst, stf)
@@ -411,7 +411,7 @@ Partial Public Class FormApercuImpression
                                         mybrush = New System.Drawing.SolidBrush(System.Drawing.Color.FromName(Me.dgvApercu.Columns(.NomColonne).DefaultCellStyle.ForeColor.Name))
                                         stf.Alignment = Me.MesIntitulesChamps.GetAlignement(.NomColonne)
                                         If i = 0 Then
-                                            IntituleLigne = Me.MesIntitulesChamps.Item("Position").ToString & " " & rowsConcurrent(TourSuivant).Position.ToString & ", " & Me.MesIntitulesChamps.Item("Numero").ToString & " " & rowsConcurrent(TourSuivant).Numero.ToString
+                                            IntituleLigne = Me.MesIntitulesChamps("Position").ToString & " " & rowsConcurrent(TourSuivant).Position.ToString & ", " & Me.MesIntitulesChamps("Numero").ToString & " " & rowsConcurrent(TourSuivant).Numero.ToString
                                         Else
                                             IntituleLigne = rowsConcurrent(TourSuivant).Nom
                                         End If
@@ -555,5 +555,373 @@ Partial Public Class FormApercuImpression
             AfficherPiedPageSignature(e, PositionY)
         End If
     End Sub
+
+#Region "Tableaux de passages"
+
+    ''' <summary>
+    ''' Value of a column for a row of a passage table: the table's own column when it has one,
+    ''' otherwise the field of the competitor of the row (column IdConcurrent, or a Guid Id).
+    ''' Flag rows, whose Id is nobody's, give "".
+    ''' </summary>
+    Private Function ObtenirValeurCellule(ByVal Ligne As DataRow, ByVal NomColonne As String) As String
+        Dim Id As Object = Nothing
+        Dim MonConcurrent As DataSetElite.ConcurentsRow
+
+        If Ligne.Table.Columns.Contains(NomColonne) Then Return Ligne(NomColonne).ToString
+
+        If Ligne.Table.Columns.Contains("IdConcurrent") Then
+            Id = Ligne("IdConcurrent")
+        ElseIf Ligne.Table.Columns.Contains("Id") AndAlso Ligne.Table.Columns("Id").DataType Is GetType(Guid) Then
+            Id = Ligne("Id")
+        End If
+        If Id Is Nothing OrElse IsDBNull(Id) OrElse Me.ConcurrentsImpression Is Nothing Then Return ""
+
+        MonConcurrent = Me.ConcurrentsImpression.dtConcurrents.FindById(CType(Id, Guid))
+        If MonConcurrent Is Nothing Then Return ""
+        Return Concurrents.GetChampsConcurrents(Me.MesIntitulesChamps, MonConcurrent, NomColonne, If(Me.MaCourse Is Nothing, 0, CInt(Me.MaCourse.PrecisionTemps)), FormDemarrage.MySettings.AfficherPenaliteImpression, False, True).ToString
+    End Function
+
+    ''' <summary>
+    ''' Column titles of the grid from X to XMax, one line high at Y. Returns the export line.
+    ''' </summary>
+    Private Function DessinerTitresColonnes(ByVal e As PrintPageEventArgs, ByVal Colonnes() As DataGridViewConcurrent.PoliceTexte, ByVal X As Single, ByVal XMax As Single, ByVal Y As Single) As String
+        Dim stf As New StringFormat
+        Dim sb As New StringBuilder
+        Dim rst As RectangleF
+        Dim LargeurCellule As Single
+        Dim Intitule As String
+
+        stf.LineAlignment = StringAlignment.Center
+        stf.Trimming = StringTrimming.Character
+        stf.FormatFlags = StringFormatFlags.NoWrap
+
+        For i As Integer = 0 To Colonnes.Length - 1
+            With Colonnes(i)
+                If X >= XMax Then Exit For
+                LargeurCellule = (.Largeur + 1) * 100 / Me.DpiX
+                rst = New RectangleF(X, Y, Math.Min(LargeurCellule, XMax - X), Me.HauteurLigne)
+                If Me.MonModeleImpression.AfficherQuadrillage Then
+                    ' The last column's box runs to the right edge, as in the other tables.
+                    If i <> Colonnes.Length - 1 Then
+                        e.Graphics.DrawRectangle(Pens.Black, rst.Left, rst.Top, rst.Width, rst.Height)
+                    Else
+                        e.Graphics.DrawRectangle(Pens.Black, rst.Left, rst.Top, XMax - rst.Left, rst.Height)
+                    End If
+                End If
+                Intitule = Me.MesIntitulesChamps(.NomColonne)
+                stf.Alignment = CType(Me.MesIntitulesChamps.GetAlignement(.NomColonne), StringAlignment)
+                e.Graphics.DrawString(Intitule, New Font(.NomFont, .TailleFont * Me.ZoomImpression, FontStyle.Bold), New SolidBrush(Color.FromName(.CouleurFont)), rst, stf)
+                If sb.Length <> 0 Then sb.Append(vbTab)
+                sb.Append(Intitule)
+                X += rst.Width
+            End With
+        Next
+        Return sb.ToString
+    End Function
+
+    ''' <summary>
+    ''' One row of a passage table from X to XMax at Y. Lap times and splits are struck out when
+    ''' deleted and boxed in bold when best, as in the lap-by-lap print. Returns the export line.
+    ''' </summary>
+    Private Function DessinerLigneTable(ByVal e As PrintPageEventArgs, ByVal Ligne As DataRow, ByVal Colonnes() As DataGridViewConcurrent.PoliceTexte, ByVal X As Single, ByVal XMax As Single, ByVal Y As Single, ByVal Grisee As Boolean) As String
+        Dim stf As New StringFormat
+        Dim sb As New StringBuilder
+        Dim rst As RectangleF
+        Dim LargeurCellule As Single
+        Dim Valeur As String
+        Dim Style As FontStyle
+
+        stf.LineAlignment = StringAlignment.Center
+        stf.Trimming = StringTrimming.Character
+        stf.FormatFlags = StringFormatFlags.NoWrap
+
+        If Grisee AndAlso Me.MonModeleImpression.LigneImpaireGrisee Then
+            e.Graphics.FillRectangle(Brushes.Gainsboro, X, Y, XMax - X, Me.HauteurLigne)
+        End If
+
+        For i As Integer = 0 To Colonnes.Length - 1
+            With Colonnes(i)
+                If X >= XMax Then Exit For
+                LargeurCellule = (.Largeur + 1) * 100 / Me.DpiX
+                rst = New RectangleF(X, Y, Math.Min(LargeurCellule, XMax - X), Me.HauteurLigne)
+                If Me.MonModeleImpression.AfficherQuadrillage Then
+                    If i <> Colonnes.Length - 1 Then
+                        e.Graphics.DrawRectangle(Pens.Black, rst.Left, rst.Top, rst.Width, rst.Height)
+                    Else
+                        e.Graphics.DrawRectangle(Pens.Black, rst.Left, rst.Top, XMax - rst.Left, rst.Height)
+                    End If
+                End If
+
+                Style = .StyleFont
+                If (.NomColonne = "TpsTour" OrElse .NomColonne.StartsWith("Inter")) AndAlso Ligne.Table.Columns.Contains("EstTpsTourSupprimer") Then
+                    If CBool(Ligne("EstTpsTourSupprimer")) Then
+                        Style = Style Or FontStyle.Strikeout
+                    ElseIf Ligne.Table.Columns.Contains("EstMeilleur" & .NomColonne) AndAlso Not IsDBNull(Ligne("EstMeilleur" & .NomColonne)) AndAlso CBool(Ligne("EstMeilleur" & .NomColonne)) Then
+                        Style = FontStyle.Bold
+                        e.Graphics.DrawRectangle(New Pen(Color.Black, 2), Rectangle.Truncate(rst))
+                    End If
+                End If
+
+                Valeur = ObtenirValeurCellule(Ligne, .NomColonne)
+                stf.Alignment = CType(Me.MesIntitulesChamps.GetAlignement(.NomColonne), StringAlignment)
+                e.Graphics.DrawString(Valeur, New Font(.NomFont, .TailleFont * Me.ZoomImpression, Style), New SolidBrush(Color.FromName(.CouleurFont)), rst, stf)
+                If i <> 0 Then sb.Append(vbTab)
+                sb.Append(Valeur)
+                X += rst.Width
+            End With
+        Next
+        Return sb.ToString
+    End Function
+
+    ''' <summary>
+    ''' Rows of a table laid out by ListDebutTourTriPage ({first row, end row} per page) in
+    ''' InfoNbColonnes page columns of as many lines as CalculMiseEnPageHistorique counted.
+    ''' </summary>
+    Private Sub AfficherTableColonnes(ByVal e As PrintPageEventArgs, ByVal Lignes() As DataRow)
+        Dim Colonnes() As DataGridViewConcurrent.PoliceTexte = Me.dgvApercu.ColonnesVisibles
+        Dim NombreMaxLignesPage As Integer
+        Dim LargeurColonnePage As Single
+        Dim Bornes() As Integer = Nothing
+        Dim X As Single
+        Dim XMax As Single
+        Dim PositionY As Single
+        Dim PosYFin As Single = Me.PosYMin
+        Dim Ligne As String
+        Dim Debut As Integer
+        Dim Fin As Integer
+
+        If Colonnes Is Nothing Then Colonnes = New DataGridViewConcurrent.PoliceTexte() {}
+        If Me.InfoNbColonnes < 1 Then Me.InfoNbColonnes = 1
+        NombreMaxLignesPage = Math.Max(1, CInt(Math.Floor((Me.PosYMax - Me.PosYMin - Me.HauteurLigne - 15) / Me.HauteurLigne)))
+        LargeurColonnePage = Me.LargeurPage / Me.InfoNbColonnes
+        If Me.ListRowConcurrentTri IsNot Nothing AndAlso Me.ListDebutTourTriPage IsNot Nothing AndAlso Me.NumeroPage - 1 < Me.ListDebutTourTriPage.Count Then
+            Bornes = Me.ListDebutTourTriPage(Me.NumeroPage - 1)
+        End If
+
+        For c As Integer = 0 To Me.InfoNbColonnes - 1
+            X = Me.PosXMin + c * LargeurColonnePage
+            XMax = X + LargeurColonnePage
+            PositionY = Me.PosYMin
+
+            Ligne = DessinerTitresColonnes(e, Colonnes, X, XMax, PositionY)
+            ' The titles go to the export file once, on page 1.
+            If c = 0 AndAlso Me.NumeroPage = 1 Then swFichierExport.WriteLine(Ligne)
+            PositionY += Me.HauteurLigne
+            If Not Me.MonModeleImpression.AfficherQuadrillage Then
+                e.Graphics.DrawLine(Pens.Black, X, PositionY, XMax, PositionY)
+            End If
+            PositionY += 15
+
+            If Bornes IsNot Nothing AndAlso Bornes.Length >= 2 Then
+                Debut = Bornes(0) + c * NombreMaxLignesPage
+                Fin = Math.Min(Bornes(1), Debut + NombreMaxLignesPage) - 1
+                For k As Integer = Debut To Math.Min(Fin, Lignes.Length - 1)
+                    swFichierExport.WriteLine(DessinerLigneTable(e, Lignes(k), Colonnes, X, XMax, PositionY, k Mod 2 = 0))
+                    PositionY += Me.HauteurLigne
+                Next
+            End If
+            PosYFin = Math.Max(PosYFin, PositionY)
+        Next
+
+        If Me.NumeroPage = Me.FinNumeroPage Then
+            AfficherPiedPageSignature(e, PosYFin)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Best sectors and best lap of each lap number, from LirePassagesMeilleursSecteurs.
+    ''' </summary>
+    Private Sub AfficherPassagesMeilleursSecteurs(ByVal e As PrintPageEventArgs)
+        Dim Lignes() As DataRow = New DataRow() {}
+        If Me.ListRowConcurrentTri IsNot Nothing AndAlso Me.DataTableMeilleursClassement IsNot Nothing Then
+            Lignes = Me.DataTableMeilleursClassement.Select("", "NbTour")
+        End If
+        AfficherTableColonnes(e, Lignes)
+    End Sub
+
+    ''' <summary>
+    ''' Every passage of the race in time order, flags included, from LireHistorique.
+    ''' </summary>
+    Private Sub AfficherHistorique(ByVal e As PrintPageEventArgs)
+        Dim Lignes() As DataRow = New DataRow() {}
+        If Me.ListRowConcurrentTri IsNot Nothing AndAlso Me.DataTablePassageConcurrent IsNot Nothing Then
+            Lignes = Me.DataTablePassageConcurrent.Select("", "intTpsCumule")
+        End If
+        AfficherTableColonnes(e, Lignes)
+    End Sub
+
+    ''' <summary>
+    ''' Leader of each lap, group by group, from LireTeteCourse. ListDebutTourTriPage holds per
+    ''' page the triples (group, first row, last row); a group starting on the page, or carried
+    ''' on at its top, gets its heading.
+    ''' </summary>
+    Private Sub AfficherTeteCourse(ByVal e As PrintPageEventArgs)
+        Dim Colonnes() As DataGridViewConcurrent.PoliceTexte = Me.dgvApercu.ColonnesVisibles
+        Dim PositionY As Single = Me.PosYMin
+        Dim Triplets() As Integer
+        Dim Groupe As Integer
+        Dim Debut As Integer
+        Dim Fin As Integer
+        Dim Lignes() As DataRow
+        Dim Ligne As String
+
+        If Colonnes Is Nothing Then Colonnes = New DataGridViewConcurrent.PoliceTexte() {}
+
+        Ligne = DessinerTitresColonnes(e, Colonnes, Me.PosXMin, Me.PosXMax, PositionY)
+        If Me.NumeroPage = 1 Then swFichierExport.WriteLine(Ligne)
+        PositionY += Me.HauteurLigne
+        If Not Me.MonModeleImpression.AfficherQuadrillage Then
+            e.Graphics.DrawLine(Pens.Black, Me.PosXMin, PositionY, Me.PosXMax, PositionY)
+        End If
+        PositionY += 15
+
+        If Me.ListRowConcurrentTri IsNot Nothing AndAlso Me.ListDebutTourTriPage IsNot Nothing AndAlso Me.NumeroPage - 1 < Me.ListDebutTourTriPage.Count Then
+            Triplets = Me.ListDebutTourTriPage(Me.NumeroPage - 1)
+            For t As Integer = 0 To Triplets.Length \ 3 - 1
+                Groupe = Triplets(3 * t)
+                Debut = Triplets(3 * t + 1)
+                Fin = Triplets(3 * t + 2)
+                ' A heading that did not fit leaves an empty triple before the page break.
+                If Fin < Debut Then Continue For
+
+                Lignes = Me.DataTablePassageConcurrent.Select("IndexTri=" & Groupe, "Id")
+                If Me.Tri1 <> "" AndAlso (Debut = 0 OrElse t = 0) AndAlso Groupe < Me.ListRowConcurrentTri.Count AndAlso Me.ListRowConcurrentTri(Groupe).Length <> 0 Then
+                    Me.PosYTri = PositionY
+                    AfficherTri(e, Me.ListRowConcurrentTri(Groupe)(0), Debut <> 0)
+                    PositionY += Me.HauteurLigne * Me.LignesTitreTri
+                End If
+                For k As Integer = Debut To Math.Min(Fin, Lignes.Length - 1)
+                    swFichierExport.WriteLine(DessinerLigneTable(e, Lignes(k), Colonnes, Me.PosXMin, Me.PosXMax, PositionY, k Mod 2 = 0))
+                    PositionY += Me.HauteurLigne
+                Next
+            Next
+        End If
+
+        If Me.NumeroPage = Me.FinNumeroPage Then
+            AfficherPiedPageSignature(e, PositionY)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Lap chart: one line per lap (lap 0 is the starting order), one column per position, the
+    ''' number of the competitor holding that position at the end of the lap. ListDebutTourTriPage
+    ''' gives per page {first lap, last lap, first position, last position}.
+    ''' </summary>
+    Private Sub AfficherLapChart(ByVal e As PrintPageEventArgs)
+        Dim Info() As Integer
+        Dim sf As New StringFormat
+        Dim sb As New StringBuilder
+        Dim LargeurCellule As Single
+        Dim LargeurEntete As Single
+        Dim X As Single
+        Dim PositionY As Single = Me.PosYMin
+        Dim Tour As String
+        Dim Libelle As String
+        Dim Numeros As List(Of String)
+        Dim rst As RectangleF
+
+        If Me.ListRowConcurrentTri Is Nothing OrElse Me.ListDebutTourTriPage Is Nothing OrElse Me.NumeroPage - 1 >= Me.ListDebutTourTriPage.Count _
+            OrElse Me.ListDebutTourTriPage(Me.NumeroPage - 1).Length < 4 OrElse Me.ListDebutTourTriPage(Me.NumeroPage - 1)(2) = 0 Then
+            ' Nothing to chart, or the page kept for the signature.
+            If Me.NumeroPage = Me.FinNumeroPage Then AfficherPiedPageSignature(e, PositionY)
+            Return
+        End If
+        Info = Me.ListDebutTourTriPage(Me.NumeroPage - 1)
+
+        Tour = Me.ResManager.GetString("Tour", Me.MaCulture)
+        If Tour Is Nothing Then Tour = Me.ResManager.GetString("Tour", Me.MaCultureDefaut)
+        ' The same widths as CalculMiseEnPageLapChart.
+        LargeurCellule = e.Graphics.MeasureString("999", Me.StatutFont).Width + 3
+        LargeurEntete = e.Graphics.MeasureString(Tour & " 999", Me.StatutFont).Width
+        sf.Alignment = StringAlignment.Center
+        sf.LineAlignment = StringAlignment.Center
+        sf.Trimming = StringTrimming.EllipsisCharacter
+        sf.FormatFlags = StringFormatFlags.NoWrap
+
+        '   Ligne des positions
+        X = Me.PosXMin
+        rst = New RectangleF(X, PositionY, LargeurEntete, Me.HauteurLigne)
+        If Me.MonModeleImpression.AfficherQuadrillage Then e.Graphics.DrawRectangle(Pens.Black, rst.X, rst.Y, rst.Width, rst.Height)
+        e.Graphics.DrawString(Me.MesIntitulesChamps("Position"), Me.StatutFont, Brushes.Black, rst, sf)
+        sb.Append(Me.MesIntitulesChamps("Position"))
+        X += LargeurEntete
+        For Position As Integer = Info(2) To Info(3)
+            rst = New RectangleF(X, PositionY, LargeurCellule, Me.HauteurLigne)
+            If Me.MonModeleImpression.AfficherQuadrillage Then e.Graphics.DrawRectangle(Pens.Black, rst.X, rst.Y, rst.Width, rst.Height)
+            e.Graphics.DrawString(Position.ToString, Me.StatutFont, Brushes.Black, rst, sf)
+            sb.Append(vbTab & Position.ToString)
+            X += LargeurCellule
+        Next
+        ' Each page of the chart goes to the export file as drawn, after a blank line.
+        If Me.NumeroPage <> 1 Then swFichierExport.WriteLine("")
+        swFichierExport.WriteLine(sb.ToString)
+        PositionY += Me.HauteurLigne
+        If Not Me.MonModeleImpression.AfficherQuadrillage Then
+            e.Graphics.DrawLine(Pens.Black, Me.PosXMin, PositionY, X, PositionY)
+        End If
+        PositionY += 15
+
+        '   Une ligne par tour
+        For NumTour As Integer = Info(0) To Info(1)
+            Numeros = ObtenirOrdreTour(NumTour)
+            If NumTour = 0 Then
+                Libelle = Me.MesIntitulesChamps("PositionDepart")
+            Else
+                Libelle = Tour & " " & NumTour.ToString
+            End If
+
+            sb.Length = 0
+            If Me.MonModeleImpression.LigneImpaireGrisee AndAlso NumTour Mod 2 = 1 Then
+                e.Graphics.FillRectangle(Brushes.Gainsboro, Me.PosXMin, PositionY, X - Me.PosXMin, Me.HauteurLigne)
+            End If
+            rst = New RectangleF(Me.PosXMin, PositionY, LargeurEntete, Me.HauteurLigne)
+            If Me.MonModeleImpression.AfficherQuadrillage Then e.Graphics.DrawRectangle(Pens.Black, rst.X, rst.Y, rst.Width, rst.Height)
+            sf.Alignment = StringAlignment.Near
+            e.Graphics.DrawString(Libelle, Me.StatutFont, Brushes.Black, rst, sf)
+            sf.Alignment = StringAlignment.Center
+            sb.Append(Libelle)
+
+            rst.X += LargeurEntete
+            rst.Width = LargeurCellule
+            For Position As Integer = Info(2) To Info(3)
+                If Me.MonModeleImpression.AfficherQuadrillage Then e.Graphics.DrawRectangle(Pens.Black, rst.X, rst.Y, rst.Width, rst.Height)
+                If Position - 1 < Numeros.Count Then
+                    e.Graphics.DrawString(Numeros(Position - 1), Me.StatutFont, Brushes.Black, rst, sf)
+                    sb.Append(vbTab & Numeros(Position - 1))
+                Else
+                    sb.Append(vbTab)
+                End If
+                rst.X += LargeurCellule
+            Next
+            swFichierExport.WriteLine(sb.ToString)
+            PositionY += Me.HauteurLigne
+        Next
+
+        If Me.NumeroPage = Me.FinNumeroPage Then
+            AfficherPiedPageSignature(e, PositionY)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Numbers of the competitors in position order at the end of a lap. Lap 0 is the starting
+    ''' order, by start position.
+    ''' </summary>
+    Private Function ObtenirOrdreTour(ByVal NumTour As Integer) As List(Of String)
+        Dim Numeros As New List(Of String)
+
+        If NumTour = 0 Then
+            For Each MonConcurrent As DataSetElite.ConcurentsRow In Me.ListRowConcurrentTri(0).Where(Function(r As DataSetElite.ConcurentsRow) r.PositionDepart > 0).OrderBy(Function(r As DataSetElite.ConcurentsRow) r.PositionDepart)
+                Numeros.Add(MonConcurrent.Numero)
+            Next
+        Else
+            For Each MonPassage As DataRow In Me.DataTablePassageConcurrent.Select("NbTour=" & NumTour & " AND EstTourComplet='True' AND PiloteActif<>-1", "Position")
+                Numeros.Add(MonPassage("Numero").ToString)
+            Next
+        End If
+        Return Numeros
+    End Function
+
+#End Region
+
 
 End Class

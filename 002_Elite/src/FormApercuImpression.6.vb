@@ -609,5 +609,93 @@ NextPassage:
 
 #End Region
 
+#Region "Historique et tête de course"
+
+    ''' <summary>
+    ''' Every passage of the race for the history: the lap table without the laps that splits
+    ''' have opened and no finish passage has closed yet.
+    ''' </summary>
+    Private Sub LireHistorique()
+        Me.LirePassagesConcurrents()
+        If Me.DataTablePassageConcurrent Is Nothing Then Return
+
+        For Each MonPassage As DataRow In Me.DataTablePassageConcurrent.Select("EstTourComplet='False' AND PiloteActif<>-1")
+            MonPassage.Delete()
+        Next
+        Me.DataTablePassageConcurrent.AcceptChanges()
+    End Sub
+
+    ''' <summary>
+    ''' Leader of each lap in each group: the first competitor of the group to complete the lap.
+    ''' The result replaces DataTablePassageConcurrent with one row per group and lap, numbered in
+    ''' Id, and the group index in IndexTri, as CalculMiseEnPageTeteCourse reads it. The other
+    ''' columns of the competitor come through IdConcurrent.
+    ''' </summary>
+    Private Sub LireTeteCourse()
+        Dim TableTeteCourse As New DataTable
+        Dim MaxTour As Object
+        Dim NbTourMax As Integer
+        Dim IdsGroupe As HashSet(Of Guid)
+        Dim Ligne As DataRow
+        Dim NumeroLigne As Integer = 0
+
+        Me.LirePassagesConcurrents()
+
+        TableTeteCourse.Columns.Add("Id", GetType(System.Int32))
+        TableTeteCourse.Columns.Add("IndexTri", GetType(System.Int32))
+        TableTeteCourse.Columns.Add("IdConcurrent", GetType(System.Guid))
+        TableTeteCourse.Columns.Add("NbTour", GetType(System.Int32))
+        TableTeteCourse.Columns.Add("Numero", GetType(System.String))
+        TableTeteCourse.Columns.Add("TpsCumule", GetType(System.String))
+        TableTeteCourse.Columns.Add("intTpsCumule", GetType(System.Int32))
+        TableTeteCourse.Columns.Add("TpsTour", GetType(System.String))
+        TableTeteCourse.Columns.Add("EstMeilleurTpsTour", GetType(System.Boolean))
+        TableTeteCourse.Columns.Add("EstTpsTourSupprimer", GetType(System.Boolean))
+        TableTeteCourse.Columns.Add("Heure", GetType(System.String))
+
+        If Me.DataTablePassageConcurrent IsNot Nothing AndAlso Me.ListRowConcurrentTri IsNot Nothing Then
+            MaxTour = Me.DataTablePassageConcurrent.Compute("MAX(NbTour)", "")
+            If MaxTour Is DBNull.Value Then
+                NbTourMax = 0
+            Else
+                NbTourMax = CInt(MaxTour)
+            End If
+
+            For Groupe As Integer = 0 To Me.ListRowConcurrentTri.Count - 1
+                IdsGroupe = New HashSet(Of Guid)
+                For Each MonConcurrent As DataSetElite.ConcurentsRow In Me.ListRowConcurrentTri(Groupe)
+                    IdsGroupe.Add(MonConcurrent.Id)
+                Next
+
+                For NumTour As Integer = 1 To NbTourMax
+                    ' Complete laps in race order: the first one of the group leads that lap.
+                    For Each MonPassage As DataRow In Me.DataTablePassageConcurrent.Select("NbTour=" & NumTour & " AND EstTourComplet='True' AND PiloteActif<>-1", "intTpsCumule")
+                        If Not IdsGroupe.Contains(CType(MonPassage("Id"), Guid)) Then Continue For
+                        NumeroLigne += 1
+                        Ligne = TableTeteCourse.NewRow
+                        Ligne("Id") = NumeroLigne
+                        Ligne("IndexTri") = Groupe
+                        Ligne("IdConcurrent") = MonPassage("Id")
+                        Ligne("NbTour") = NumTour
+                        Ligne("Numero") = MonPassage("Numero")
+                        Ligne("TpsCumule") = MonPassage("TpsCumule")
+                        Ligne("intTpsCumule") = MonPassage("intTpsCumule")
+                        Ligne("TpsTour") = MonPassage("TpsTour")
+                        Ligne("EstMeilleurTpsTour") = MonPassage("EstMeilleurTpsTour")
+                        Ligne("EstTpsTourSupprimer") = MonPassage("EstTpsTourSupprimer")
+                        Ligne("Heure") = MonPassage("Heure")
+                        TableTeteCourse.Rows.Add(Ligne)
+                        Exit For
+                    Next
+                Next
+            Next
+        End If
+
+        TableTeteCourse.AcceptChanges()
+        Me.DataTablePassageConcurrent = TableTeteCourse
+    End Sub
+
+#End Region
+
 
 End Class

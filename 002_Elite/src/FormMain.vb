@@ -247,10 +247,8 @@ Partial Public Class FormMain
         For Each Vue As Form In New Form() {FormGestion, FormChronometrage, FormChampionnat, FormDatabase}
             Vue.Hide()
         Next
-        MenuGauche.tsbGestion.Checked = (IndexFormActive = FormActive.Gestion)
-        MenuGauche.tsbChronometrage.Checked = EnChrono
-        MenuGauche.tsbChampionnat.Checked = (IndexFormActive = FormActive.Championnat)
-        MenuGauche.tsbBaseDonnees.Checked = (IndexFormActive = FormActive.BaseDonnee)
+        MenuGauche.BoutonActif = Index
+        If EnChrono Then MenuGauche.MenuAncree = Not FormDemarrage.MySettings.MenuGaucheReduitEnChrono
         For Each Item As ToolStripItem In New ToolStripItem() {tsbChronoDrapeauVert, tsbChronoDrapeauJaune, tsbChronoDrapeauRouge, tsbChronoDrapeauDamier, tsbChronoStop, tsbChronoCourseEnCours, tsbChronoDefilementPassage, tsbChronoAfficherIntermediaire}
             Item.Visible = EnChrono
         Next

@@ -124,6 +124,23 @@ Imports System.Xml.Serialization
         Return AFusionChampionnat.ToArray
     End Function
 
+    ''' <summary>
+    ''' Remplit les manches du championnat avec les résultats de ses courses (FichiersCourses,
+    ''' chemins relatifs au répertoire Data), filtrés par son modèle de filtre, et la course de
+    ''' départage, puis les enregistre ; CalculClassement les reprend ensuite.
+    ''' </summary>
+    Public Sub CollecterManches()
+        Dim MesManches As New FusionChampionnatManches
+        ReDim MesManches.ResultatManche(FichiersCourses.Length - 1)
+        For i As Integer = 0 To FichiersCourses.Length - 1
+            MesManches.ResultatManche(i) = New Concurrents(Fichiers.ObtenirFichierConcurrent(Constantes.REPERTOIRE_DATA & "\" & FichiersCourses(i)))
+            FusionChampionnatManches.AppliquerFiltre(MesManches.ResultatManche(i), MonModeleFiltre)
+        Next
+        If CourseDepartage <> "" Then MesManches.CourseDepartage = New Concurrents(Fichiers.ObtenirFichierConcurrent(Constantes.REPERTOIRE_DATA & "\" & CourseDepartage))
+        ManchesFusionChampionnat = MesManches
+        FusionChampionnatManches.EcrireFusionChampionnatManche(Fichiers.ObtenirFichierChampionnatManche(PathFichier), MesManches)
+    End Sub
+
     Public Overrides Function ToString() As String
         Return NomChampionnat
     End Function

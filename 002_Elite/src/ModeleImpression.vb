@@ -246,9 +246,9 @@ Imports System.Reflection
     Public Shared Function ObtenirModeleImpression(ByVal MonEvenement As Evenement, ByVal MonDossier As Dossier, ByVal MonParametre As Object, ByVal TypeImpression As Integer, Optional ByVal NombreConcurrents As Integer = 0) As ModeleImpression
         Dim MonModeleImpression As ModeleImpression
 
-        If Not MonDossier Is Nothing Then
+        If Not MonDossier Is Nothing AndAlso Not MonDossier.MonModeleImpression Is Nothing Then
             MonModeleImpression = MonDossier.MonModeleImpression.Clone
-        ElseIf Not MonParametre Is Nothing AndAlso MonParametre.GetType Is GetType(FusionChampionnat) Then
+        ElseIf Not MonParametre Is Nothing AndAlso MonParametre.GetType Is GetType(FusionChampionnat) AndAlso Not CType(MonParametre, FusionChampionnat).MonModeleImpression Is Nothing Then
             MonModeleImpression = CType(MonParametre, FusionChampionnat).MonModeleImpression.Clone
         Else
             MonModeleImpression = New ModeleImpression

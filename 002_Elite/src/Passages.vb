@@ -302,4 +302,204 @@ Public Class Passages
         If Temps < 0 Then Temps += 86400000
         Return Temps
     End Function
+
+    ' Colonnes d'un concurrent que le rejeu des passages ne remet pas à zéro : son identité et ce
+    ' qui est saisi à la main
+    Private Shared ReadOnly ColonnesConservees() As String = {"PenaliteTpsCumule", "PenaliteNbTour", "PenaliteMeilleurTour", "PenalitePoints", "PenalitePosition",
+        "Statut", "StatutMasquer", "StatutManuel", "NonIdentifier", "AjoutAutomatique", "Commentaire", "PositionDepart", "HoraireDepart", "HoraireTempsDecale",
+        "TpsDepartDecale", "Piste", "PiloteActif", "DistanceDepart", "DistanceTour", "DistanceFinale", "NbTourFaire", "DistanceTotalFaire", "Points"}
+
+    ''' <summary>
+    ''' Canaux qui valent pour la course : les siens, ou ceux de son dossier.
+    ''' </summary>
+    Private Shared Function ObtenirCanaux(ByVal MaCourse As Course, ByVal MonDossier As Dossier) As CanauxChronometrage
+        If MaCourse.UtiliserCanauxChronometrageDossier AndAlso MonDossier IsNot Nothing Then Return MonDossier.MesCanauxChronometrage
+        Return MaCourse.MesCanauxChronometrage
+    End Function
+
+    ''' <summary>
+    ''' Remet à zéro les résultats des concurrents donnés, puis rejoue les passages IndexDebut à
+    ''' IndexFin du fichier qui sont à eux ; le numéro de tour et le temps au tour calculés sont
+    ''' réécrits dans chaque passage. Un drapeau à damier marque l'arrivée des concurrents qui
+    ''' passent la ligne après lui.
+    ''' </summary>
+    Public Shared Sub RemplirTousLesPassages(ByVal Fichier As String, ByVal MesConcurrents As Concurrents, ByVal IdsConcurrents() As Guid, ByVal MaCourse As Course, ByVal MonDossier As Dossier, ByVal IndexDebut As Integer, ByVal IndexFin As Integer)
+        Dim MesCanaux As CanauxChronometrage = ObtenirCanaux(MaCourse, MonDossier)
+        Dim Ids As New HashSet(Of Guid)(IdsConcurrents)
+
+        For Each Id As Guid In Ids
+            Dim MonConcurrent As DataSetElite.ConcurentsRow = MesConcurrents.dtConcurrents.FindById(Id)
+            If MonConcurrent Is Nothing Then Continue For
+            For Each MaColonne As DataColumn In MesConcurrents.dtConcurrents.Columns
+                If Array.IndexOf(Constantes.CHAMPS_GENERAUX, MaColonne.ColumnName) = -1 AndAlso Array.IndexOf(ColonnesConservees, MaColonne.ColumnName) = -1 AndAlso
+                   Not MaColonne.ColumnName.StartsWith("Info") AndAlso MaColonne.DefaultValue IsNot DBNull.Value Then
+                    MonConcurrent(MaColonne) = MaColonne.DefaultValue
+                End If
+            Next
+        Next
+        If Not File.Exists(Fichier) Then Exit Sub
+
+        MesCanaux.CreerCacheCanaux()
+        Dim TempsDamier As Integer = Constantes.TEMPS_MAX
+        Using MonFichier As FileStream = OuvrirFichier(Fichier, True)
+            Dim NbPassages As Integer = CInt(MonFichier.Length \ TAILLE_PASSAGE)
+            For Index As Integer = Math.Max(0, IndexDebut) To Math.Min(IndexFin, NbPassages - 1)
+                Dim MonPassage As Passage = LirePassage(MonFichier, Index)
+                If MonPassage.IdConcurrent = Guid.Empty Then
+                    ' Drapeau de la course : le damier arrête la course pour ceux qui passent après
+                    If MonPassage.Drapeau = Constantes.Drapeaux.Damier AndAlso MonPassage.TpsCumule < TempsDamier Then TempsDamier = MonPassage.TpsCumule
+                    Continue For
+                End If
+                If Not Ids.Contains(MonPassage.IdConcurrent) Then Continue For
+                Dim MonConcurrent As DataSetElite.ConcurentsRow = MesConcurrents.dtConcurrents.FindById(MonPassage.IdConcurrent)
+                If MonConcurrent Is Nothing Then Continue For
+                If MonConcurrent.DrapeauDamier Then Continue For
+
+                Dim NbTour As Integer = MonPassage.NbTour
+                Dim TpsTour As Integer = MonPassage.TpsTour
+                RemplirPassage(MonPassage, MonConcurrent, MaCourse, MonDossier, MesCanaux)
+                If MonPassage.TpsCumule >= TempsDamier AndAlso MonPassage.EstCanalStandard Then MonConcurrent.DrapeauDamier = True
+                If MonPassage.NbTour <> NbTour OrElse MonPassage.TpsTour <> TpsTour Then EcrirePassage(MonFichier, Index, MonPassage)
+            Next
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Applique un passage à son concurrent. Sur la ligne d'arrivée de sa piste : un tour de plus
+    ''' (le premier passage ne compte pour un tour qu'avec Compter1erTourComplet), le temps cumulé
+    ''' et au tour, les trois meilleurs tours (pas pour un passage ValiderSansMT) et la moyenne des
+    ''' meilleurs tours ; sur la fin d'un secteur : le temps intermédiaire et son meilleur ; sur
+    ''' l'entrée et la sortie des stands : les passages aux stands. Un passage supprimé ou non
+    ''' attribué est ignoré.
+    ''' </summary>
+    Public Shared Sub RemplirPassage(ByVal MonPassage As Passage, ByVal MonConcurrent As DataSetElite.ConcurentsRow, ByVal MaCourse As Course, ByVal MonDossier As Dossier, ByVal MesCanaux As CanauxChronometrage)
+        If MonPassage.Statut = Statut.Supprimer OrElse MonPassage.Statut = 0 Then Exit Sub
+        Dim MonCanal As New CanalChronometrage(MonPassage.IndexChronometre, MonPassage.Canal)
+        MonPassage.MonCanalChronometrage = MonCanal
+
+        ' Temps depuis le départ de la course, ou depuis le départ du concurrent en départ décalé
+        Dim TpsCumule As Integer = MonPassage.TpsCumule
+        If MaCourse.DepartDecale Then
+            TpsCumule = ObtenirTempsCumule(MonPassage, MesCanaux, MonConcurrent.HoraireDepart)
+        ElseIf MaCourse.ResetTempsCourseStop AndAlso MaCourse.DateHeureDrapeauVert <> Nothing Then
+            TpsCumule -= CInt(Math.Floor(MaCourse.DateHeureDrapeauVert.TimeOfDay.TotalMilliseconds))
+            If TpsCumule < 0 Then TpsCumule += 86400000
+        End If
+
+        MonConcurrent.IndexChronometre = MonPassage.IndexChronometre
+        MonConcurrent.Canal = MonPassage.Canal
+        MonConcurrent.TpsCumulePassage = TpsCumule
+        MonConcurrent.FlagDivers = Constantes.FlagDivers.NouveauPassage
+        MonPassage.EstCanalStandard = MesCanaux.EstCanalStandard(MonCanal, MonConcurrent.Piste)
+        Dim NumSecteur As Integer = MesCanaux.ObtenirNumSecteur(MonCanal)
+        Dim NumInfo As Integer = MesCanaux.ObtenirNumInfo(MonCanal)
+        If NumInfo > 0 Then MonConcurrent("Info" & NumInfo) = TpsCumule.ToString
+
+        If MonPassage.EstCanalStandard OrElse (MaCourse.CompterInterCommeTour AndAlso NumSecteur <> -1) Then
+            MonConcurrent.FlagDivers = MonConcurrent.FlagDivers Or Constantes.FlagDivers.PassagePiste
+            Dim TpsTour As Integer
+            If MonConcurrent.TpsCumule = Constantes.TEMPS_MAX Then
+                TpsTour = TpsCumule
+                MonConcurrent.NbTour = If(MaCourse.Compter1erTourComplet, 1, 0)
+            Else
+                TpsTour = TpsCumule - MonConcurrent.TpsCumule
+                MonConcurrent.NbTour += 1
+            End If
+            MonConcurrent.TpsCumule = TpsCumule
+            MonConcurrent.TpsCumuleReel = TpsCumule
+            MonConcurrent.TourDepuisStand += 1
+            MonPassage.NbTour = CInt(MonConcurrent.NbTour)
+            MonPassage.TpsTour = TpsTour
+
+            If MonConcurrent.NbTour >= 1 Then
+                MonConcurrent.TpsTour = TpsTour
+                For i As Integer = 12 To 2 Step -1
+                    MonConcurrent("TpsTour" & i) = MonConcurrent("TpsTour" & (i - 1))
+                Next
+                MonConcurrent.TpsTour1 = TpsTour
+                If MonPassage.Statut <> Statut.ValiderSansMT Then EnregistrerMeilleurTour(MonConcurrent, MaCourse, TpsTour, TpsCumule)
+                Dim Longueur As Single = If(MonDossier Is Nothing, 0, MonDossier.MonCircuit.LongueurCircuit)
+                If Longueur > 0 AndAlso TpsTour > 0 Then
+                    MonPassage.Vitesse = Longueur * 3600000 / TpsTour
+                    MonConcurrent.VitesseMoyTour = MonPassage.Vitesse
+                    MonConcurrent.VitesseMoyTotal = CSng(Longueur * MonConcurrent.NbTour * 3600000 / Math.Max(1, TpsCumule))
+                    If MonConcurrent.MeilleurTour <> Constantes.TEMPS_MAX Then MonConcurrent.VitesseMeilleur = Longueur * 3600000 / MonConcurrent.MeilleurTour
+                End If
+            End If
+            MonConcurrent.DistanceParcourue = MonConcurrent.DistanceDepart + Math.Max(0, MonConcurrent.NbTour) * MonConcurrent.DistanceTour
+            MonConcurrent.ResetInter = True
+        ElseIf NumSecteur <> -1 Then
+            ' Temps du secteur depuis le dernier passage sur la ligne
+            Dim NumInter As Integer = NumSecteur + 1
+            Dim Depart As Integer = If(MonConcurrent.TpsCumule = Constantes.TEMPS_MAX, 0, MonConcurrent.TpsCumule)
+            Dim TpsInter As Integer = TpsCumule - Depart
+            MonConcurrent("Inter" & NumInter) = TpsInter
+            MonConcurrent.TpsCumuleInter = TpsCumule
+            MonConcurrent.ResetInter = False
+            If TpsInter > 0 AndAlso TpsInter < CInt(MonConcurrent("MeilleurInter" & NumInter)) Then
+                MonConcurrent("MeilleurInter" & NumInter) = TpsInter
+                MonConcurrent("AuTourMeilleurInter" & NumInter) = CInt(MonConcurrent.NbTour) + 1
+                If TpsInter < MaCourse.MeilleurInter(NumSecteur) Then MaCourse.MeilleurInter(NumSecteur) = TpsInter
+            End If
+        ElseIf MesCanaux.MonCanalChronometrage(2).EstEgal(MonCanal) Then
+            ' Entrée des stands
+            MonPassage.Statut = Statut.AuxStands
+            MonConcurrent.NbStand += 1
+            MonConcurrent.EntreeStand = TpsCumule
+            MonConcurrent.TourDepuisStand = 0
+            MonConcurrent.FlagDivers = MonConcurrent.FlagDivers Or Constantes.FlagDivers.EntreeStand
+        ElseIf MesCanaux.MonCanalChronometrage(3).EstEgal(MonCanal) Then
+            ' Sortie des stands
+            MonConcurrent.SortieStand = TpsCumule
+            If MonConcurrent.EntreeStand <> 0 AndAlso TpsCumule > MonConcurrent.EntreeStand Then
+                MonConcurrent.TpsStand = TpsCumule - MonConcurrent.EntreeStand
+                MonConcurrent.TpsTotalStand += MonConcurrent.TpsStand
+            End If
+            MonConcurrent.FlagDivers = MonConcurrent.FlagDivers Or Constantes.FlagDivers.SortieStand
+        End If
+    End Sub
+
+    ' Classe un temps au tour parmi les trois meilleurs tours du concurrent, et le meilleur tour de
+    ' la course ; la moyenne porte sur les meilleurs tours connus (trois au plus).
+    Private Shared Sub EnregistrerMeilleurTour(ByVal MonConcurrent As DataSetElite.ConcurentsRow, ByVal MaCourse As Course, ByVal TpsTour As Integer, ByVal TpsCumule As Integer)
+        If TpsTour <= 0 Then Exit Sub
+        Dim Tour As Integer = CInt(MonConcurrent.NbTour)
+        With MonConcurrent
+            If TpsTour < .MeilleurTour Then
+                .MeilleurTour3e = .MeilleurTour2e : .AuTour3e = .AuTour2e : .HeureMeilleurTour3e = .HeureMeilleurTour2e
+                .MeilleurTour2e = .MeilleurTour : .AuTour2e = .AuTour : .HeureMeilleurTour2e = .HeureMeilleurTour
+                .MeilleurTour = TpsTour : .AuTour = Tour : .HeureMeilleurTour = TpsCumule
+                .PiloteMeilleurTour = .PiloteActif
+            ElseIf TpsTour < .MeilleurTour2e Then
+                .MeilleurTour3e = .MeilleurTour2e : .AuTour3e = .AuTour2e : .HeureMeilleurTour3e = .HeureMeilleurTour2e
+                .MeilleurTour2e = TpsTour : .AuTour2e = Tour : .HeureMeilleurTour2e = TpsCumule
+            ElseIf TpsTour < .MeilleurTour3e Then
+                .MeilleurTour3e = TpsTour : .AuTour3e = Tour : .HeureMeilleurTour3e = TpsCumule
+            End If
+            Dim Meilleurs As Integer() = New Integer() {.MeilleurTour, .MeilleurTour2e, .MeilleurTour3e}.Where(Function(t) t <> Constantes.TEMPS_MAX).ToArray
+            .NbMeilleurTour = Meilleurs.Length
+            .MoyenneMeilleurTour = If(Meilleurs.Length = 0, Constantes.TEMPS_MAX, CInt(Meilleurs.Average))
+        End With
+        If TpsTour < MaCourse.MeilleurTour Then MaCourse.MeilleurTour = TpsTour
+    End Sub
+
+    ''' <summary>
+    ''' Vrai quand ce passage termine la course : pour le premier du classement (ou pour chaque
+    ''' concurrent en départ décalé), le nombre de tours d'arrivée atteint (ArriveeAuto 1), le
+    ''' temps de course atteint (2), ou après ce temps, le nombre de tours fait depuis (3).
+    ''' </summary>
+    Public Shared Function VerifierArriveeAutomatique(ByVal MaCourse As Course, ByVal MonConcurrent As DataSetElite.ConcurentsRow, ByVal MonPassage As Passage) As Boolean
+        If Not MaCourse.DepartDecale AndAlso (MonConcurrent.Position <> 1 OrElse MaCourse.DrapeauCourse = Constantes.Drapeaux.Damier) Then Return False
+        Dim TempsCourse As Integer = If(MaCourse.DepartDecale, MonConcurrent.TpsCumule, MonPassage.TpsCumule - MaCourse.TempsDrapeauRouge)
+        Select Case MaCourse.ArriveeAuto
+            Case Constantes.ArriveeAuto.NbTour
+                Return MonConcurrent.NbTour >= MaCourse.ArriveeTours
+            Case Constantes.ArriveeAuto.Temps
+                Return TempsCourse >= MaCourse.ArriveeTemps
+            Case Constantes.ArriveeAuto.TempsEtTours
+                Return TempsCourse >= MaCourse.ArriveeTemps AndAlso MaCourse.ToursCourse - MaCourse.ToursCourseDepuisFinTemps >= MaCourse.ArriveeTours
+            Case Else
+                Return False
+        End Select
+    End Function
 End Class
