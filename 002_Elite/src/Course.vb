@@ -123,6 +123,37 @@ Imports System.Xml.Serialization
     Public MeilleurTour As Integer = Constantes.TEMPS_MAX
     Public MeilleurInter(Constantes.NB_CHAMPS_INTER - 1) As Integer
 
+    'Options de FormCourse
+    Public TexteMeteo As String = ""
+    ''' <summary>
+    ''' Temps minimum d'un tour, temps maximum du suivi (tracking) et temps minimum d'un arrêt au
+    ''' stand, en millisecondes ; 0 pour aucun.
+    ''' </summary>
+    Public TempsMinTour As Integer = 0
+    Public TempsMaxTracking As Integer = 0
+    Public TempsMinStand As Integer = 0
+    Public EnregistrerTpsMin As Boolean = False
+    Public AutoriserMT1erTour As Boolean = False
+    Public AutoriserMTSiBOX As Boolean = False
+    Public NePasComptabiliserTourPassageStand As Boolean = False
+    Public ArreterTempsCourseDrapeauRouge As Boolean = False
+    Public CalculerClassementTour As Boolean = False
+    Public SpecialeCircuit As Boolean = False
+    Public DepartMinutePleine As Boolean = False
+    Public NePasArreterDecodeur As Boolean = False
+    Public OffsetHeurePC As Boolean = False
+    ''' <summary>
+    ''' En secondes.
+    ''' </summary>
+    Public EcartMaxPeloton As Single = 0
+    ''' <summary>
+    ''' Tables de points par valeur d'un champ, en trois listes de même longueur : le champ, sa
+    ''' valeur et le nom de la table (REPERTOIRE_POINTS).
+    ''' </summary>
+    Public TablePointsChamps() As String = New String() {}
+    Public TablePointsValeurs() As String = New String() {}
+    Public TablePointsNoms() As String = New String() {}
+
     Public Sub New()
         ResetMeilleurTour()
     End Sub

@@ -37,4 +37,47 @@ Public Class FormChampionnat
         FormMain.ConcurrentsAfficher.Ecrire()
         InitialiserChampionnat()
     End Sub
+
+    ''' <summary>
+    ''' Crée un championnat (Creer) ou modifie le championnat choisi, l'enregistre, collecte ses
+    ''' manches quand elles ont changé et recalcule son classement, puis recharge l'arbre des
+    ''' championnats sur lui.
+    ''' </summary>
+    Public Sub AjouterModifierFusionChampionnat(ByVal Creer As Boolean)
+        Dim MonChampionnatEdite As FusionChampionnat
+        If Creer Then
+            MonChampionnatEdite = New FusionChampionnat
+        ElseIf FormMain.ChampionnatDernierNoeud <> "" Then
+            MonChampionnatEdite = FusionChampionnat.LireParamFusionChampionnat(FormMain.ChampionnatDernierNoeud)
+        Else
+            Exit Sub
+        End If
+        If MonChampionnatEdite Is Nothing Then Exit Sub
+
+        Dim ManchesModifiees As Boolean
+        Using frm As New FormChampionnatParametres(MonChampionnatEdite)
+            If frm.ShowDialog() <> DialogResult.OK Then Exit Sub
+            ManchesModifiees = frm.ManchesModifiees
+        End Using
+
+        If Creer Then
+            IO.Directory.CreateDirectory(Constantes.REPERTOIRE_CHAMPIONNAT)
+            MonChampionnatEdite.PathFichier = FusionChampionnat.CreerChampionnat(MonChampionnatEdite)
+            FormMain.ChampionnatDernierNoeud = MonChampionnatEdite.PathFichier
+        Else
+            FusionChampionnat.EcrireParamFusionChampionnat(MonChampionnatEdite.PathFichier, MonChampionnatEdite)
+        End If
+
+        ' Les manches suivent les courses choisies ; de nouvelles manches refont la liste des
+        ' concurrents, sinon leurs pénalités restent.
+        Try
+            If ManchesModifiees Then MonChampionnatEdite.CollecterManches()
+            MonChampionnatEdite.CalculClassement(ManchesModifiees)
+        Catch ex As Exception
+            Syvivex.MyTrace.TraceApp.Ecrire(ex)
+            MessageBox.Show(ex.Message, My.Resources.lang.MsgErreur, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+
+        FormMain.MenuGauche_BoutonClick(Constantes.FormActive.Championnat)
+    End Sub
 End Class

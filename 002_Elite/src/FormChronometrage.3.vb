@@ -476,8 +476,9 @@ Partial Public Class FormChronometrage
 
                 If AfficherCanauxChronometrage.EstCanalStandard(MonPassage.MonCanalChronometrage, 1) Then
                     ' A manual passage on standard channel 1 always opens the manual window. A
-                    ' cell passage opens it only if the setting asks for it.
-                    If MonPassageChronometre.Reception = 0 OrElse FormDemarrage.MySettings.AfficherFenetrePassageManuelSiCellule Then
+                    ' cell passage (no transponder) opens it only if the setting asks for it; a
+                    ' transponder passage is assigned by IdentifierPassagesTR.
+                    If MonPassageChronometre.Reception = 0 OrElse (MonPassageChronometre.TR = 0 AndAlso FormDemarrage.MySettings.AfficherFenetrePassageManuelSiCellule) Then
                         AfficherFormPassageManuel(MonIdPassage, MonPassage.TpsCumule, MonPassage.IndexChronometre, MonPassage.Canal)
                     End If
                 End If
@@ -785,6 +786,478 @@ Partial Public Class FormChronometrage
             FormMain.tsmiCopier.Enabled = False
         End If
 
+    End Sub
+
+#End Region
+
+#Region "Concurrents"
+
+    ''' <summary>
+    ''' Display filter of the ranking (a DataTable.Select expression built from a filter model),
+    ''' and the name of that model; empty without a filter.
+    ''' </summary>
+    Private FiltreConcurrents As String = ""
+    Private NomFiltreConcurrents As String = ""
+
+    ''' <summary>
+    ''' Fills the ranking grid with the competitors in ranking order: without the hidden ones while
+    ''' FormMain's hide button is down, and only those of the active filter. The selected
+    ''' competitors and the scrolling are kept.
+    ''' </summary>
+    Friend Sub AfficherConcurrentsCourse(ByVal MesConcurrents As Concurrents)
+        Dim Filtre As String = FiltreConcurrents
+        Dim MesSelections() As Guid
+        Dim PremiereLigne As Integer
+        Dim MesRows() As DataSetElite.ConcurentsRow
+
+        If MesConcurrents Is Nothing Then Exit Sub
+
+        If FormMain.tsbConcurrentMasquer.Checked Then Filtre = If(Filtre = "", "StatutMasquer=False", "StatutMasquer=False AND (" & Filtre & ")")
+
+        Try
+            MesRows = CType(MesConcurrents.dtConcurrents.Select(Filtre, "Position"), DataSetElite.ConcurentsRow())
+        Catch ex As Exception
+            ' Un modèle de filtre qui ne convient pas à cette course : tous les concurrents
+            Syvivex.MyTrace.TraceApp.Ecrire(ex)
+            MesRows = CType(MesConcurrents.dtConcurrents.Select("", "Position"), DataSetElite.ConcurentsRow())
+        End Try
+
+        MesSelections = dgvClassement.GetIdConcurrentsSelected()
+        PremiereLigne = dgvClassement.FirstDisplayedScrollingRowIndex
+
+        dgvClassement.AfficherConcurrents(MesRows, AfficherParamCourse)
+
+        dgvClassement.ClearSelection()
+        For Each MaLigne As DataGridViewRow In dgvClassement.Rows
+            If Array.IndexOf(MesSelections, CType(MaLigne.Tag, Guid)) <> -1 Then MaLigne.Selected = True
+        Next
+        If PremiereLigne > 0 AndAlso PremiereLigne < dgvClassement.RowCount Then
+            Try
+                dgvClassement.FirstDisplayedScrollingRowIndex = PremiereLigne
+            Catch ex As InvalidOperationException
+            End Try
+        End If
+
+        If AfficherParamCourse IsNot Nothing Then lblInfoClassement.Text = My.Resources.lang.Classement & " : " & AfficherParamCourse.NomCourse & " (" & MesRows.Length.ToString & ")"
+    End Sub
+
+    ''' <summary>
+    ''' Competitors of the selected rows of the ranking.
+    ''' </summary>
+    Private Function ObtenirConcurrentsSelectionnes() As DataSetElite.ConcurentsRow()
+        Dim MesConcurrents As New List(Of DataSetElite.ConcurentsRow)
+
+        If FormMain.ConcurrentsAfficher Is Nothing Then Return MesConcurrents.ToArray
+        For Each MonConcurrent As DataSetElite.ConcurentsRow In FormMain.ConcurrentsAfficher.ObtenirConcurrentParId(dgvClassement.GetIdConcurrentsSelected())
+            If MonConcurrent IsNot Nothing Then MesConcurrents.Add(MonConcurrent)
+        Next
+        Return MesConcurrents.ToArray
+    End Function
+
+    ''' <summary>
+    ''' One line of the action history of the displayed race (menu Historique des actions).
+    ''' </summary>
+    Private Sub EcrireAction(ByVal MonConcurrent As DataSetElite.ConcurentsRow, ByVal Texte As String)
+        If FormDemarrage.MySettings.MessagesModeEsclave OrElse AfficherParamCourse Is Nothing Then Exit Sub
+        Try
+            System.IO.File.AppendAllText(Fichiers.ObtenirFichierActions(AfficherParamCourse.Id), Date.Now.ToString("HH:mm:ss") & vbTab & FormMain.MesIntitulesChamps("Numero") & " " & MonConcurrent.Numero & vbTab & Texte & Environment.NewLine, System.Text.Encoding.UTF8)
+        Catch ex As Exception
+            Syvivex.MyTrace.TraceApp.Ecrire(ex)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Competitor record of the displayed race (double-click, or after an identification without a
+    ''' known competitor).
+    ''' </summary>
+    Friend Sub AfficherFicheConcurrent(ByVal IdConcurrent As Guid)
+        Dim MonConcurrent As DataSetElite.ConcurentsRow = FormMain.ConcurrentsAfficher.dtConcurrents.FindById(IdConcurrent)
+
+        If MonConcurrent Is Nothing Then Exit Sub
+        ModifierConcurrents(New DataSetElite.ConcurentsRow() {MonConcurrent}, My.Resources.lang.ModifierConcurrent)
+    End Sub
+
+    ''' <summary>
+    ''' Edits one or several competitors in the record dialog; the changes may also go to the
+    ''' folder (the other lists of the event) and to the database. A transponder identifies one
+    ''' competitor only.
+    ''' </summary>
+    Private Sub ModifierConcurrents(ByVal MesConcurrents() As DataSetElite.ConcurentsRow, ByVal Titre As String)
+        Using frmFiche As New FormFicheConcurrent(MesConcurrents, Titre)
+            If frmFiche.ShowDialog(FormMain) <> DialogResult.OK Then Exit Sub
+
+            For Each MonConcurrent As DataSetElite.ConcurentsRow In MesConcurrents
+                RetirerTranspondeursAutres(MonConcurrent)
+            Next
+            EnregistrerConcurrents(MesConcurrents, frmFiche.chkEnregistrerDossier.Checked, frmFiche.chkEnregistrerDatabase.Checked, False)
+        End Using
+
+        RecalculerClassement()
+    End Sub
+
+    Private Sub RetirerTranspondeursAutres(ByVal MonConcurrent As DataSetElite.ConcurentsRow)
+        Dim MesTR As New List(Of Integer)
+
+        For i As Integer = 1 To Constantes.NB_CHAMPS_TR
+            If CInt(MonConcurrent("TR" & i.ToString)) <> 0 Then MesTR.Add(CInt(MonConcurrent("TR" & i.ToString)))
+        Next
+        If MesTR.Count > 0 Then FormMain.ConcurrentsAfficher.RetirerTranspondeurs(MonConcurrent, MesTR.ToArray, AfficherParamCourse.MultiPiloteSyvivex, False)
+    End Sub
+
+    ''' <summary>
+    ''' Carries competitors of the race into the folder (a new competitor is added to it, a known
+    ''' one updated in every list of the event) and into the database.
+    ''' </summary>
+    Private Sub EnregistrerConcurrents(ByVal MesConcurrents() As DataSetElite.ConcurentsRow, ByVal EnregistrerDossier As Boolean, ByVal EnregistrerDatabase As Boolean, ByVal Nouveau As Boolean)
+        Dim MesConcurrentCopies As New ConcurrentsCopies
+
+        If Not EnregistrerDossier AndAlso Not EnregistrerDatabase Then Exit Sub
+        For Each MonConcurrent As DataSetElite.ConcurentsRow In MesConcurrents
+            MesConcurrentCopies.CopierConcurrent(MonConcurrent)
+        Next
+
+        Cursor = Cursors.WaitCursor
+        Try
+            If EnregistrerDossier Then
+                If Nouveau AndAlso AfficherConcurrentsDossier IsNot Nothing Then
+                    MesConcurrentCopies.CollerConcurrent(AfficherConcurrentsDossier, True, True, False, False, False, True, ConcurrentsCopies.TypeDestination.Dossier)
+                Else
+                    MesConcurrentCopies.UpdateConcurrentDansEvenement(FormMain.ConcurrentsAfficher.Fichier)
+                End If
+            End If
+            If EnregistrerDatabase Then MesConcurrentCopies.UpdateConcurrentDansDatabase()
+        Catch ex As Exception
+            Syvivex.MyTrace.TraceApp.Ecrire(ex)
+        End Try
+        Cursor = Cursors.Default
+    End Sub
+
+    ''' <summary>
+    ''' Deletes competitors of the displayed race after confirmation (menu, Delete key). Their
+    ''' passages stay in the file, without a competitor to count them.
+    ''' </summary>
+    Friend Sub SupprimerConcurrents(ByVal IdsConcurrents() As Guid)
+        If IdsConcurrents Is Nothing OrElse IdsConcurrents.Length = 0 OrElse FormMain.ConcurrentsAfficher Is Nothing OrElse AfficherParamCourse Is Nothing Then Exit Sub
+        If MessageBox.Show(My.Resources.lang.SupprimerConcurrent & " (" & IdsConcurrents.Length.ToString & ") ?", My.Resources.lang.MsgQuestion, MessageBoxButtons.YesNo, MessageBoxIcon.Question) <> DialogResult.Yes Then Exit Sub
+
+        For Each MonConcurrent As DataSetElite.ConcurentsRow In FormMain.ConcurrentsAfficher.ObtenirConcurrentParId(IdsConcurrents)
+            If MonConcurrent Is Nothing Then Continue For
+            EcrireAction(MonConcurrent, My.Resources.lang.SupprimerConcurrent)
+            MonConcurrent.Delete()
+        Next
+        FormMain.ConcurrentsAfficher.dtConcurrents.AcceptChanges()
+
+        If Array.IndexOf(IdsConcurrents, IdConcurrentPassageAfficher) <> -1 Then
+            IdConcurrentPassageAfficher = Guid.Empty
+            lblInfoPassage.Text = My.Resources.lang.ListePassages & " :"
+        End If
+
+        CalculerClassement(AfficherParamCourse, FormMain.ConcurrentsAfficher, True)
+        DataGridViewChargerPassages()
+    End Sub
+
+    ''' <summary>
+    ''' Opens (or brings back) the passage counter window, FormMain's Compteur menu.
+    ''' </summary>
+    Friend Sub AfficherFormCompteur()
+        If frmCompteur Is Nothing OrElse frmCompteur.IsDisposed Then frmCompteur = New FormCompteur
+        If Not frmCompteur.Visible Then frmCompteur.Show(FormMain)
+        frmCompteur.Activate()
+    End Sub
+
+    Friend Sub FermerFormCompteur()
+        If frmCompteur IsNot Nothing Then
+            frmCompteur.Close()
+        End If
+        ' The field is cleared so the next call builds a new window.
+        frmCompteur = Nothing
+    End Sub
+
+#End Region
+
+#Region "Menu concurrents"
+
+    Private Sub cmsChrono_Opening(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles cmsChrono.Opening
+        Dim NbSelection As Integer = dgvClassement.SelectedRows.Count
+        Dim MesStatuts() As ToolStripMenuItem = {tsmiConcurrentStatut1, tsmiConcurrentStatut2, tsmiConcurrentStatut3, tsmiConcurrentStatut4, tsmiConcurrentStatut5, tsmiConcurrentStatut6, tsmiConcurrentStatut7, tsmiConcurrentStatut8, tsmiConcurrentStatut9, tsmiConcurrentStatut10, tsmiConcurrentStatut11, tsmiConcurrentStatut12}
+        Dim MesPilotes() As ToolStripMenuItem = {tsmiConcurrentActifEquipageAucun, tsmiConcurrentActifEquipageNom1, tsmiConcurrentActifEquipageNom2, tsmiConcurrentActifEquipageNom3, tsmiConcurrentActifEquipageNom4, tsmiConcurrentActifEquipageNom5, tsmiConcurrentActifEquipageNom6, tsmiConcurrentActifEquipageNom7, tsmiConcurrentActifEquipageNom8}
+        Dim MonConcurrent As DataSetElite.ConcurentsRow = Nothing
+
+        ' A network race that is in progress is read-only on this screen.
+        If AfficherParamCourse Is Nothing OrElse (FormMain.EpreuveRepertoireReseau AndAlso AfficherParamCourse.StatutCourse = Constantes.StatutCourse.EnCours) Then
+            e.Cancel = True
+            Exit Sub
+        End If
+
+        ' One row: its own items; several rows: the bulk items; no row: add, filter and columns.
+        tsmiConcurrentModifier.Visible = (NbSelection = 1)
+        tsmiConcurrentModifierPlusieurs.Visible = (NbSelection > 1)
+        tsmiConcurrentSep1.Visible = (NbSelection >= 1)
+        tsmiConcurrentPenalite.Visible = (NbSelection = 1)
+        tsmiConcurrentPenalitePlusieurs.Visible = (NbSelection > 1)
+        tsmiPenalitePosition.Visible = (NbSelection >= 1)
+        tsmiConcurrentSep2.Visible = (NbSelection >= 1)
+        tsmiConcurrentMasquer.Visible = (NbSelection >= 1)
+        tsmiConcurrentStatut.Visible = (NbSelection >= 1)
+        tsmiConcurrentSep3.Visible = (NbSelection >= 1)
+        tsmiHoraireDepart.Visible = (NbSelection >= 1)
+        tsmiPisteParallele.Visible = (NbSelection >= 1)
+        tsmiConcurrentSep4.Visible = (NbSelection = 1)
+        tsmiConcurrentAfficherPassage.Visible = (NbSelection = 1)
+        tsmiConcurrentImprimerTourParTour.Visible = (NbSelection = 1)
+        tsmiConcurrentSep5.Visible = (NbSelection >= 1) AndAlso FormDemarrage.FonctionsCompletes
+        tsmiConcurrentActifEquipage.Visible = (NbSelection >= 1) AndAlso FormDemarrage.FonctionsCompletes
+        tsmiConcurrentSupprimer.Visible = (NbSelection >= 1)
+
+        ' Les coches montrent l'état du concurrent choisi
+        If NbSelection = 1 Then MonConcurrent = FormMain.ConcurrentsAfficher.dtConcurrents.FindById(CType(dgvClassement.SelectedRows(0).Tag, Guid))
+        tsmiConcurrentStatutAucun.Checked = MonConcurrent IsNot Nothing AndAlso MonConcurrent.Statut = Constantes.StatutConcurrent.Normal
+        For i As Integer = 0 To MesStatuts.Length - 1
+            MesStatuts(i).Checked = MonConcurrent IsNot Nothing AndAlso MonConcurrent.Statut = i + 1
+        Next
+        For i As Integer = 0 To MesPilotes.Length - 1
+            MesPilotes(i).Checked = MonConcurrent IsNot Nothing AndAlso MonConcurrent.PiloteActif = i
+        Next
+        tsmiConcurrentMasquer.Checked = MonConcurrent IsNot Nothing AndAlso MonConcurrent.StatutMasquer
+        tsmiPiste1.Checked = MonConcurrent IsNot Nothing AndAlso MonConcurrent.Piste <> 2
+        tsmiPiste2.Checked = MonConcurrent IsNot Nothing AndAlso MonConcurrent.Piste = 2
+    End Sub
+
+    Private Sub tsmiConcurrentModifier_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsmiConcurrentModifier.Click, tsmiConcurrentModifierPlusieurs.Click
+        Dim MesConcurrents() As DataSetElite.ConcurentsRow = ObtenirConcurrentsSelectionnes()
+
+        If MesConcurrents.Length = 0 Then Exit Sub
+        If MesConcurrents.Length = 1 AndAlso MesConcurrents(0).NonIdentifier Then
+            ' Un concurrent non identifié s'identifie
+            IdentifierConcurrentTR(MesConcurrents(0))
+        Else
+            ModifierConcurrents(MesConcurrents, If(MesConcurrents.Length = 1, My.Resources.lang.ModifierConcurrent, My.Resources.lang.ModifierConcurrentPlusieurs))
+        End If
+    End Sub
+
+    Private Sub tsmiConcurrentAjouter_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsmiConcurrentAjouter.Click
+        Dim MonConcurrent As DataSetElite.ConcurentsRow = FormMain.ConcurrentsAfficher.dtConcurrents.NewConcurentsRow
+
+        MonConcurrent.Id = Guid.NewGuid
+        MonConcurrent.PositionDepart = FormMain.ConcurrentsAfficher.dtConcurrents.Count + 1
+
+        Using frmFiche As New FormFicheConcurrent(New DataSetElite.ConcurentsRow() {MonConcurrent}, My.Resources.lang.AjouterConcurrent)
+            If frmFiche.ShowDialog(FormMain) <> DialogResult.OK Then Exit Sub
+
+            FormMain.ConcurrentsAfficher.dtConcurrents.AddConcurentsRow(MonConcurrent)
+            RetirerTranspondeursAutres(MonConcurrent)
+            EcrireAction(MonConcurrent, My.Resources.lang.AjouterConcurrent)
+            EnregistrerConcurrents(New DataSetElite.ConcurentsRow() {MonConcurrent}, frmFiche.chkEnregistrerDossier.Checked, frmFiche.chkEnregistrerDatabase.Checked, True)
+        End Using
+
+        RecalculerClassement()
+    End Sub
+
+    Private Sub tsmiConcurrentSupprimer_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsmiConcurrentSupprimer.Click
+        SupprimerConcurrents(dgvClassement.GetIdConcurrentsSelected())
+    End Sub
+
+    ''' <summary>
+    ''' One handler for the thirteen status items: the item sets the status, given by hand (so the
+    ''' requirements of the race do not change it), or none.
+    ''' </summary>
+    Private Sub tsmiConcurrentStatutAucun_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsmiConcurrentStatutAucun.Click, tsmiConcurrentStatut1.Click, tsmiConcurrentStatut2.Click, tsmiConcurrentStatut3.Click, tsmiConcurrentStatut4.Click, tsmiConcurrentStatut5.Click, tsmiConcurrentStatut6.Click, tsmiConcurrentStatut7.Click, tsmiConcurrentStatut8.Click, tsmiConcurrentStatut9.Click, tsmiConcurrentStatut10.Click, tsmiConcurrentStatut11.Click, tsmiConcurrentStatut12.Click
+        Dim MesStatuts() As ToolStripMenuItem = {tsmiConcurrentStatut1, tsmiConcurrentStatut2, tsmiConcurrentStatut3, tsmiConcurrentStatut4, tsmiConcurrentStatut5, tsmiConcurrentStatut6, tsmiConcurrentStatut7, tsmiConcurrentStatut8, tsmiConcurrentStatut9, tsmiConcurrentStatut10, tsmiConcurrentStatut11, tsmiConcurrentStatut12}
+        ' "Aucun" is not in the list: -1 + 1 gives Normal (0)
+        Dim NouveauStatut As Short = CShort(Array.IndexOf(MesStatuts, sender) + 1)
+
+        For Each MonConcurrent As DataSetElite.ConcurentsRow In ObtenirConcurrentsSelectionnes()
+            MonConcurrent.Statut = NouveauStatut
+            MonConcurrent.StatutManuel = (NouveauStatut <> Constantes.StatutConcurrent.Normal)
+            EcrireAction(MonConcurrent, My.Resources.lang.Statut & vbTab & If(NouveauStatut = Constantes.StatutConcurrent.Normal, My.Resources.lang.Aucun, FormMain.MesIntitulesChamps("Statut" & NouveauStatut.ToString)))
+        Next
+
+        CalculerClassement(AfficherParamCourse, FormMain.ConcurrentsAfficher, True)
+    End Sub
+
+    Private Sub tsmiConcurrentPenalite_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsmiConcurrentPenalite.Click, tsmiConcurrentPenalitePlusieurs.Click
+        Dim MesConcurrents() As DataSetElite.ConcurentsRow = ObtenirConcurrentsSelectionnes()
+        Dim Titre As String
+
+        If MesConcurrents.Length = 0 Then Exit Sub
+        If MesConcurrents.Length = 1 Then
+            Titre = My.Resources.lang.PenaliteBonus & " - " & Concurrents.RetourneInfoConcurrent(FormMain.MesIntitulesChamps, MesConcurrents(0))
+        Else
+            Titre = My.Resources.lang.PenaliteBonusPlusieurs & " (" & MesConcurrents.Length.ToString & ")"
+        End If
+
+        Using frmPenalite As New FormPenalite(Titre, If(MesConcurrents.Length = 1, MesConcurrents(0), Nothing), AfficherParamCourse.PrecisionTemps)
+            If frmPenalite.ShowDialog(FormMain) <> DialogResult.OK Then Exit Sub
+
+            For Each MonConcurrent As DataSetElite.ConcurentsRow In MesConcurrents
+                MonConcurrent.PenaliteTpsCumule = frmPenalite.PenaliteTpsCumule
+                MonConcurrent.PenaliteNbTour = frmPenalite.PenaliteNbTour
+                MonConcurrent.PenaliteMeilleurTour = frmPenalite.PenaliteMeilleurTour
+                MonConcurrent.PenalitePoints = frmPenalite.PenalitePoints
+                EcrireAction(MonConcurrent, My.Resources.lang.PenaliteBonus & vbTab & frmPenalite.ToString)
+            Next
+        End Using
+
+        CalculerClassement(AfficherParamCourse, FormMain.ConcurrentsAfficher, True)
+    End Sub
+
+    ''' <summary>
+    ''' Moves the selected competitors one place up or down: the position penalty puts a
+    ''' competitor at that position (Course.CalculClassement).
+    ''' </summary>
+    Private Sub tsmiPenalitePositionMonter_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsmiPenalitePositionMonter.Click, tsmiPenalitePositionDescendre.Click
+        Dim Decalage As Integer = If(sender Is tsmiPenalitePositionMonter, -1, 1)
+        Dim NbConcurrents As Integer = FormMain.ConcurrentsAfficher.dtConcurrents.Count
+        Dim Position As Integer
+
+        For Each MonConcurrent As DataSetElite.ConcurentsRow In ObtenirConcurrentsSelectionnes()
+            Position = If(MonConcurrent.PenalitePosition > 0, MonConcurrent.PenalitePosition, MonConcurrent.Position)
+            MonConcurrent.PenalitePosition = Math.Max(1, Math.Min(NbConcurrents, Position + Decalage))
+            EcrireAction(MonConcurrent, My.Resources.lang.PenalitePosition & vbTab & MonConcurrent.PenalitePosition.ToString)
+        Next
+
+        CalculerClassement(AfficherParamCourse, FormMain.ConcurrentsAfficher, True)
+    End Sub
+
+    ''' <summary>
+    ''' Hides the selected competitors, or shows them again when all of them are hidden.
+    ''' </summary>
+    Private Sub tsmiConcurrentMasquer_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsmiConcurrentMasquer.Click
+        Dim MesConcurrents() As DataSetElite.ConcurentsRow = ObtenirConcurrentsSelectionnes()
+
+        If MesConcurrents.Length = 0 Then Exit Sub
+        FormMain.ConcurrentsAfficher.MasquerConcurrents(MesConcurrents, MesConcurrents.Any(Function(c) Not c.StatutMasquer))
+        CalculerClassement(AfficherParamCourse, FormMain.ConcurrentsAfficher, True)
+    End Sub
+
+    Private Sub tsmiConcurrentFiltrer_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsmiConcurrentFiltrer.Click
+        Using frmFiltre As New FormFiltreConcurrent(NomFiltreConcurrents)
+            If frmFiltre.ShowDialog(FormMain) = DialogResult.OK Then AppliquerFiltreConcurrents(frmFiltre.NomModele)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Shows only the competitors of a filter model (one of its filters at least), "" for all.
+    ''' </summary>
+    Friend Sub AppliquerFiltreConcurrents(ByVal NomModele As String)
+        Dim MonModele As ModeleFiltre = Nothing
+
+        If NomModele <> "" Then MonModele = ModeleFiltre.LireModeleFiltre(Constantes.REPERTOIRE_MODELE_IMPRESSION_FILTRE & "\" & NomModele & ".xml")
+        If MonModele Is Nothing OrElse MonModele.Filtre Is Nothing OrElse MonModele.Filtre.Length = 0 Then
+            NomFiltreConcurrents = ""
+            FiltreConcurrents = ""
+            lblFiltreActif.Text = ""
+        Else
+            NomFiltreConcurrents = NomModele
+            FiltreConcurrents = "(" & String.Join(") OR (", MonModele.Filtre) & ")"
+            lblFiltreActif.Text = My.Resources.lang.FiltreConcurrent & " : " & NomModele
+        End If
+
+        AfficherConcurrentsCourse(FormMain.ConcurrentsAfficher)
+    End Sub
+
+    ''' <summary>
+    ''' Active driver of the selected crews: 0 none, 1 to 8 the name fields Nom1 to Nom8.
+    ''' </summary>
+    Private Sub tsmiConcurrentActifEquipageAucun_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsmiConcurrentActifEquipageAucun.Click, tsmiConcurrentActifEquipageNom1.Click, tsmiConcurrentActifEquipageNom2.Click, tsmiConcurrentActifEquipageNom3.Click, tsmiConcurrentActifEquipageNom4.Click, tsmiConcurrentActifEquipageNom5.Click, tsmiConcurrentActifEquipageNom6.Click, tsmiConcurrentActifEquipageNom7.Click, tsmiConcurrentActifEquipageNom8.Click
+        Dim MesPilotes() As ToolStripMenuItem = {tsmiConcurrentActifEquipageNom1, tsmiConcurrentActifEquipageNom2, tsmiConcurrentActifEquipageNom3, tsmiConcurrentActifEquipageNom4, tsmiConcurrentActifEquipageNom5, tsmiConcurrentActifEquipageNom6, tsmiConcurrentActifEquipageNom7, tsmiConcurrentActifEquipageNom8}
+        Dim Pilote As Byte = CByte(Array.IndexOf(MesPilotes, sender) + 1)
+
+        For Each MonConcurrent As DataSetElite.ConcurentsRow In ObtenirConcurrentsSelectionnes()
+            MonConcurrent.PiloteActif = Pilote
+        Next
+
+        CalculerClassement(AfficherParamCourse, FormMain.ConcurrentsAfficher, True)
+    End Sub
+
+    ''' <summary>
+    ''' Track of the selected competitors on a parallel track: the finish line of track 2 is
+    ''' channel 2, so the passages are counted again.
+    ''' </summary>
+    Private Sub tsmiPiste1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsmiPiste1.Click, tsmiPiste2.Click
+        Dim Piste As Integer = If(sender Is tsmiPiste2, 2, 1)
+
+        For Each MonConcurrent As DataSetElite.ConcurentsRow In ObtenirConcurrentsSelectionnes()
+            MonConcurrent.Piste = Piste
+        Next
+
+        RecalculerClassement()
+    End Sub
+
+    ''' <summary>
+    ''' Start time of the selected competitors (staggered starts count their passages from it).
+    ''' </summary>
+    Private Sub tsmiHoraireDepart_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsmiHoraireDepart.Click
+        Dim MesConcurrents() As DataSetElite.ConcurentsRow = ObtenirConcurrentsSelectionnes()
+        Dim Titre As String
+
+        If MesConcurrents.Length = 0 Then Exit Sub
+        Titre = My.Resources.lang.HoraireDepart & If(MesConcurrents.Length = 1, " - " & Concurrents.RetourneInfoConcurrent(FormMain.MesIntitulesChamps, MesConcurrents(0)), " (" & MesConcurrents.Length.ToString & ")")
+
+        Using frmHoraire As New FormHoraireDepart(Titre, MesConcurrents(0).HoraireDepart)
+            If frmHoraire.ShowDialog(FormMain) <> DialogResult.OK Then Exit Sub
+            For Each MonConcurrent As DataSetElite.ConcurentsRow In MesConcurrents
+                MonConcurrent.HoraireDepart = frmHoraire.HoraireDepart
+            Next
+        End Using
+
+        RecalculerClassement()
+    End Sub
+
+    ''' <summary>
+    ''' Lists the passages of the selected competitor only (the passage menu shows them all again).
+    ''' </summary>
+    Private Sub tsmiConcurrentAfficherPassage_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsmiConcurrentAfficherPassage.Click
+        If dgvClassement.SelectedRows.Count = 0 Then Exit Sub
+
+        IdConcurrentPassageAfficher = CType(dgvClassement.SelectedRows(0).Tag, Guid)
+        lblInfoPassage.Text = My.Resources.lang.ListePassages & " : " & Concurrents.RetourneInfoConcurrent(FormMain.MesIntitulesChamps, FormMain.ConcurrentsAfficher.dtConcurrents.FindById(IdConcurrentPassageAfficher))
+        ' Manual windows are closed while the list is filtered.
+        If frmPassageManuel IsNot Nothing Then FermerFormPassageManuel()
+        If frmPassageNonIdentifie IsNot Nothing Then FermerFormPassageNonIdentifie()
+
+        DataGridViewChargerPassages()
+    End Sub
+
+    ''' <summary>
+    ''' Lap by lap print of the selected competitor.
+    ''' </summary>
+    Private Sub tsmiConcurrentImprimerTourParTour_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsmiConcurrentImprimerTourParTour.Click
+        Dim MesConcurrents() As DataSetElite.ConcurentsRow = ObtenirConcurrentsSelectionnes()
+        Dim frmApercu As FormApercuImpression
+
+        If MesConcurrents.Length = 0 Then Exit Sub
+        frmApercu = New FormApercuImpression
+        Try
+            frmApercu.InitialiserImpression(Constantes.TypeModeleImpression.PASSAGE, FormMain.MonEvenementOuvert, AfficherParamDossier, AfficherParamCourse, MesConcurrents)
+            frmApercu.ShowDialog(FormMain)
+        Finally
+            frmApercu.Dispose()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Column chooser of the ranking grid; the layout is saved in the template of the ranking type.
+    ''' </summary>
+    Private Sub tsmiAjouterSupprimerColonnes_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsmiAjouterSupprimerColonnes.Click
+        Dim MonItem As ComboItemStringString
+
+        Using frmColonnes As New FormModeleColonnes(dgvClassement, 1, FormModeleColonnes.ModeAffichage.Normal, AfficherParamCourse)
+            If frmColonnes.ShowDialog(FormMain) <> DialogResult.OK Then Exit Sub
+
+            For i As Integer = 0 To frmColonnes.clbColonnes.Items.Count - 1
+                MonItem = TryCast(frmColonnes.clbColonnes.Items(i), ComboItemStringString)
+                If MonItem Is Nothing Then Continue For
+                If frmColonnes.clbColonnes.GetItemChecked(i) Then
+                    If Not dgvClassement.Columns.Contains(MonItem.Id) Then dgvClassement.AjouterColonne(MonItem.Id)
+                Else
+                    If dgvClassement.Columns.Contains(MonItem.Id) Then dgvClassement.SupprimerColonne(MonItem.Id)
+                End If
+            Next
+            dgvClassement.SauvegarderColonnes()
+        End Using
+
+        AfficherConcurrentsCourse(FormMain.ConcurrentsAfficher)
     End Sub
 
 #End Region

@@ -1,3 +1,5 @@
+Imports Drapeau = Elite.Constantes.Drapeaux
+
 Partial Public Class FormChronometrage
     Inherits System.Windows.Forms.Form
 
@@ -700,6 +702,245 @@ Partial Public Class FormChronometrage
             End If
         End If
 
+    End Sub
+
+    ''' <summary>
+    ''' True while the displayed race may be driven from this station: not a network event, and no
+    ''' other race being timed (the same test as AfficherDrapeauCourse).
+    ''' </summary>
+    Private Function CourseAfficheeChronometrable() As Boolean
+        If AfficherParamCourse Is Nothing OrElse FormMain.EpreuveRepertoireReseau Then Return False
+        Return FormDemarrage.MySettings.CourseEnCours = "" OrElse Constantes.REPERTOIRE_DATA & "\" & FormDemarrage.MySettings.CourseEnCours = AfficherParamCourse.PathFichier
+    End Function
+
+    ''' <summary>
+    ''' Time of a flag given now: the race time in the scale of the devices, or just after the last
+    ''' passage of the file when that one is later.
+    ''' </summary>
+    Private Function ObtenirTempsDrapeau() As Integer
+        Dim PassagePrecedent As Passage = Passages.LireDernierPassageFichier(AfficherFichierPassage)
+
+        If PassagePrecedent.TpsCumule > AfficherParamCourse.ObtenirTempsCourseFormatDecodeur Then Return PassagePrecedent.TpsCumule + 1
+        Return AfficherParamCourse.ObtenirTempsCourseFormatDecodeur
+    End Function
+
+    Private Sub EnregistrerCourseAffichee()
+        Try
+            Course.EcrireParamCourse(AfficherParamCourse.PathFichier, AfficherParamCourse)
+        Catch ex As Exception
+            Syvivex.MyTrace.TraceApp.Ecrire(ex)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Red flag (F7, toolbar): the race is stopped, its clock no longer runs (the time under the
+    ''' red flag is left out of the race time) until the next green flag.
+    ''' </summary>
+    Public Sub DrapeauRouge()
+
+        ' A call does nothing while the red button is disabled.
+        If Not FormMain.tsbChronoDrapeauRouge.Enabled Then Exit Sub
+        If Not CourseAfficheeChronometrable() OrElse AfficherParamCourse.StatutCourse <> Course.EnumStatutCourse.EnCours Then Exit Sub
+
+        FormMain.tsbChronoDrapeauVert.Checked = False
+        FormMain.tsbChronoDrapeauJaune.Checked = False
+        FormMain.tsbChronoDrapeauRouge.Checked = True
+        FormMain.tsbChronoDrapeauDamier.Checked = False
+        FormMain.tsbChronoStop.Checked = False
+        pbDrapeauEnCours.Image = My.Resources.DrapeauRouge48x48
+
+        ' Le temps écoulé jusqu'ici compte encore comme temps de course
+        ObtenirTempsEcoule()
+
+        If AfficherParamCourse.DrapeauCourse <> Drapeau.ROUGE Then
+            AfficherParamCourse.DrapeauCourse = Drapeau.ROUGE
+            AjouterDrapeau(Drapeau.ROUGE, ObtenirTempsDrapeau(), 0)
+
+            ' Affichage vocal du drapeau rouge
+            If AfficherParamCourse.TypeClassement = Course.EnumTypeClassement.MeilleurTour Then
+                MesParametresTvServeur.AjouterMessage(MesIntituleChampsTv("MessageDrapeauRougeMT"), "NORMAL")
+            Else
+                MesParametresTvServeur.AjouterMessage(MesIntituleChampsTv("MessageDrapeauRougeNT"), "NORMAL")
+            End If
+        End If
+
+        ArrangerCompteurDrapeauRouge()
+
+        ' Envoi du drapeau aux TV
+        MesParametresTvServeur.MajClassement()
+        MesParametresTvServeur.EnvoyerDonnees(ParametresTvServeur.EnumTypeTrame.RafraichirDonnees)
+        MesParametresTvServeur.DrapeauSecteur(Drapeau.ROUGE, 0)
+        MesParametresTvServeur.GenererDonneesBroadcastCourse()
+
+        ' Envois du drapeau rouge en UDP
+        If ClassementUdpOled IsNot Nothing Then ClassementUdpOled.EnvoyerTrame(ClassementOledMessenger.TypeTrame.DrapeauRouge, ClassementOledMessenger.ADRESSE_TOUS, "", "")
+
+        EnregistrerCourseAffichee()
+    End Sub
+
+    ''' <summary>
+    ''' Chequered flag: Temps is the flag time in the scale of the devices, -1 for now (F8,
+    ''' toolbar, end of the race time). The competitors finish at their next crossing of the line.
+    ''' It is also given by the automatic finish, so it does not depend on the button state.
+    ''' </summary>
+    Public Sub DrapeauDamier(ByVal Temps As Integer)
+
+        If Not CourseAfficheeChronometrable() OrElse AfficherParamCourse.StatutCourse <> Course.EnumStatutCourse.EnCours Then Exit Sub
+
+        FormMain.tsbChronoDrapeauVert.Checked = False
+        FormMain.tsbChronoDrapeauJaune.Checked = False
+        FormMain.tsbChronoDrapeauRouge.Checked = False
+        FormMain.tsbChronoDrapeauDamier.Checked = True
+        FormMain.tsbChronoStop.Checked = False
+        pbDrapeauEnCours.Image = My.Resources.DrapeauDamier48x48
+
+        ObtenirTempsEcoule()
+
+        If AfficherParamCourse.DrapeauCourse <> Drapeau.DAMIER Then
+            AfficherParamCourse.DrapeauCourse = Drapeau.DAMIER
+            AjouterDrapeau(Drapeau.DAMIER, If(Temps >= 0, Temps, ObtenirTempsDrapeau()), 0)
+
+            ' Affichage vocal du drapeau à damier
+            If AfficherParamCourse.TypeClassement = Course.EnumTypeClassement.MeilleurTour Then
+                MesParametresTvServeur.AjouterMessage(MesIntituleChampsTv("MessageDrapeauDamierMT"), "NORMAL")
+            Else
+                MesParametresTvServeur.AjouterMessage(MesIntituleChampsTv("MessageDrapeauDamierNT"), "NORMAL")
+            End If
+        End If
+
+        ArrangerCompteurDrapeauRouge()
+
+        ' Envoi du drapeau aux TV
+        MesParametresTvServeur.MajClassement()
+        MesParametresTvServeur.EnvoyerDonnees(ParametresTvServeur.EnumTypeTrame.RafraichirDonnees)
+        MesParametresTvServeur.DrapeauSecteur(Drapeau.DAMIER, 0)
+        MesParametresTvServeur.GenererDonneesBroadcastCourse()
+
+        EnregistrerCourseAffichee()
+    End Sub
+
+    ''' <summary>
+    ''' Stop of the timed race (FormMain's Stop button): the last passages are counted, the race is
+    ''' finished (its requirements apply), saved, and the station is free for another race.
+    ''' </summary>
+    Friend Sub ArreterCourse()
+
+        If Not FormMain.tsbChronoStop.Enabled OrElse Not CourseAfficheeChronometrable() Then Exit Sub
+        If ChronoParamCourse Is Nothing OrElse ChronoParamCourse IsNot AfficherParamCourse Then Exit Sub
+
+        ' Les passages déjà reçus sont comptés
+        MesChronometresConnexions.ActiverReception = False
+        TraiterPassagesRecus()
+        TimerClassement.Stop()
+        TimerPassage.Stop()
+        TimerLiveInternetEnduro.Stop()
+        ObtenirTempsEcoule()
+        TimerStopWatch.Reset()
+
+        AfficherParamCourse.StatutCourse = Course.EnumStatutCourse.Stop
+        CalculerClassement(AfficherParamCourse, FormMain.ConcurrentsAfficher, True)
+        EnregistrerCourseAffichee()
+
+        ' Plus de course en cours
+        FormDemarrage.MySettings.CourseEnCours = ""
+        FormDemarrage.MySettings.EcrireConfig()
+        FormMain.MaCourseEnCours.FichierDossier = ""
+        FormMain.MaCourseEnCours.FichierCourse = ""
+        FormMain.MaCourseEnCours.Ecrire()
+        FormMain.ChangerIconeCourseMenuGauche(Constantes.StatutCourse.Terminee)
+        FormMain.tsbChronoCourseEnCours.Visible = False
+        FormMain.tsmiChronoCourseReset.Enabled = True
+
+        ChronoParamCourse = Nothing
+        ChronoParamDossier = Nothing
+        ChronoConcurrents = Nothing
+        ChronoConcurrentsDossier = Nothing
+        ChronoFichierPassage = Nothing
+        ChronoCanauxChronometrage = Nothing
+
+        MesPanneauxConnexion.ActiverFeu(True)
+        MesParametresTvServeur.MajClassement()
+        MesParametresTvServeur.EnvoyerDonnees(ParametresTvServeur.EnumTypeTrame.RafraichirDonnees)
+        MesParametresTvServeur.GenererDonneesBroadcastCourse()
+
+        ArrangerCompteurDrapeauRouge()
+        AfficherTempsCourse()
+        AfficherDrapeauCourse()
+    End Sub
+
+    ''' <summary>
+    ''' Adds the time elapsed on TimerStopWatch since the last call to the running timed race (and
+    ''' to its red-flag time under the red flag), restarts the stopwatch and returns that time (ms).
+    ''' When the devices give the time of day (ResetTempsCourseStop), the race time follows the PC
+    ''' clock from the green flag instead.
+    ''' </summary>
+    Private Function ObtenirTempsEcoule() As Integer
+        Dim Ecoule As Integer = CInt(Math.Min(Integer.MaxValue, TimerStopWatch.ElapsedMilliseconds))
+
+        If TimerStopWatch.IsRunning Then TimerStopWatch.Restart()
+
+        If ChronoParamCourse IsNot Nothing Then
+            If ChronoParamCourse.StatutCourse = Course.EnumStatutCourse.EnCours Then
+                If ChronoParamCourse.ResetTempsCourseStop AndAlso ChronoParamCourse.DateHeureDrapeauVert <> Nothing Then
+                    ChronoParamCourse.TempsCourse = CInt(Math.Floor(Date.Now.Subtract(ChronoParamCourse.DateHeureDrapeauVert).TotalMilliseconds))
+                Else
+                    ChronoParamCourse.TempsCourse += Ecoule
+                End If
+                If ChronoParamCourse.DrapeauCourse = Drapeau.ROUGE Then ChronoParamCourse.TempsDrapeauRouge += Ecoule
+            End If
+            CompteurTempsCourse = ChronoParamCourse.TempsCourse
+            CompteurDrapeauRouge = ChronoParamCourse.TempsDrapeauRouge
+        End If
+
+        Return Ecoule
+    End Function
+
+    ''' <summary>
+    ''' Under the red flag the race clock of the displayed race stands still (the red-flag time is
+    ''' left out): the clock and the laps are then shown in red.
+    ''' </summary>
+    Private Sub ArrangerCompteurDrapeauRouge()
+        Dim SousDrapeauRouge As Boolean = AfficherParamCourse IsNot Nothing AndAlso AfficherParamCourse.StatutCourse = Course.EnumStatutCourse.EnCours AndAlso AfficherParamCourse.DrapeauCourse = Drapeau.ROUGE
+
+        lblTempsCourse.ForeColor = If(SousDrapeauRouge, Color.Red, Color.White)
+        lblNbTourCourse.ForeColor = If(SousDrapeauRouge, Color.Red, Color.White)
+        If ChronoParamCourse IsNot Nothing AndAlso ChronoParamCourse Is AfficherParamCourse Then CompteurDrapeauRouge = ChronoParamCourse.TempsDrapeauRouge
+    End Sub
+
+    ''' <summary>
+    ''' Yellow-flag history of the displayed race: its flag changes and the laps the yellow-flag
+    ''' watch found too fast, one line each (for FormMain's yellow-flag menus).
+    ''' </summary>
+    Friend HistoriqueDrapeauJaune As New List(Of String)
+
+    Friend Shared Function ObtenirFichierDrapeauJaune(ByVal IdCourse As Guid) As String
+        Return Constantes.REPERTOIRE_DATA & "\" & Constantes.NOM_FICHIER_DRAPEAU_JAUNE & IdCourse.ToString & ".txt"
+    End Function
+
+    ''' <summary>
+    ''' Reads the yellow-flag history of the displayed race from its file.
+    ''' </summary>
+    Private Sub DrapeauJauneLireFichier()
+        Dim Fichier As String
+
+        HistoriqueDrapeauJaune.Clear()
+        If AfficherParamCourse Is Nothing Then Exit Sub
+        Fichier = ObtenirFichierDrapeauJaune(AfficherParamCourse.Id)
+        Try
+            If IO.File.Exists(Fichier) Then HistoriqueDrapeauJaune.AddRange(IO.File.ReadAllLines(Fichier, System.Text.Encoding.UTF8))
+        Catch ex As Exception
+            Syvivex.MyTrace.TraceApp.Ecrire(ex)
+        End Try
+    End Sub
+
+    Private Sub EcrireHistoriqueDrapeauJaune(ByVal MaCourse As Course, ByVal Ligne As String)
+        If MaCourse Is Nothing OrElse FormDemarrage.MySettings.MessagesModeEsclave Then Exit Sub
+        Try
+            IO.File.AppendAllText(ObtenirFichierDrapeauJaune(MaCourse.Id), Ligne & Environment.NewLine, System.Text.Encoding.UTF8)
+        Catch ex As Exception
+            Syvivex.MyTrace.TraceApp.Ecrire(ex)
+        End Try
+        If MaCourse Is AfficherParamCourse Then HistoriqueDrapeauJaune.Add(Ligne)
     End Sub
 
 #End Region

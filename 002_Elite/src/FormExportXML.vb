@@ -13,7 +13,7 @@ Public Class FormExportXML
         ' Ajoutez une initialisation quelconque après l'appel InitializeComponent().
         AfficherTexteCulture()
         AfficherListeCourse()
-        tvListeCourse.ImageList = Image.GetImageList()
+        tvListeCourse.ImageList = Syvivex.Fonctions.Image.GetImageList()
     End Sub
 
     ''' <summary>

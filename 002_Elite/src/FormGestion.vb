@@ -73,4 +73,191 @@ Public Class FormGestion
             GetConcurrentsDossier(FormDemarrage.MySettings.TriGestionClick)
         End If
     End Sub
+
+#Region "Dossiers, courses, fusions et copies de concurrents"
+
+    ''' <summary>
+    ''' Numéro du dossier du noeud choisi : le dossier lui-même, ou celui de la course, de la
+    ''' fusion ou de la copie ; -1 pour la base de l'épreuve.
+    ''' </summary>
+    Private Function ObtenirNumeroDossierSelection() As Integer
+        Select Case Affichage
+            Case TypeNoeudGestion.Dossier
+                Return Fichiers.ObtenirNumeroDossier(FormMain.GestionDernierNoeud)
+            Case TypeNoeudGestion.Course
+                If MaCourse IsNot Nothing Then Return MaCourse.NumeroDossier
+            Case TypeNoeudGestion.Fusion
+                If MaFusion IsNot Nothing Then Return MaFusion.NumeroDossier
+            Case TypeNoeudGestion.CopieConcurrent
+                If MaCopieConcurrent IsNot Nothing Then Return MaCopieConcurrent.NumeroDossier
+        End Select
+        Return -1
+    End Function
+
+    ' Une épreuve ouverte en écriture est nécessaire pour créer ou modifier
+    Private Function EpreuveModifiable() As Boolean
+        Return FormMain.MonEvenementOuvert IsNot Nothing AndAlso Not FormMain.EpreuveLectureSeule
+    End Function
+
+    ''' <summary>
+    ''' Crée un dossier dans l'épreuve ouverte (Creer) ou modifie le dossier choisi, puis recharge
+    ''' l'arbre sur ce dossier. Le dossier chargé par le chronométrage est modifié en mémoire, pour
+    ''' que le chronométrage le voie.
+    ''' </summary>
+    Public Sub AjouterModifierDossier(ByVal Creer As Boolean)
+        If Not EpreuveModifiable() Then Exit Sub
+        Dim MonDossierEdite As Dossier
+        If Creer Then
+            MonDossierEdite = New Dossier
+        ElseIf FormChronometrage.ChronoParamDossier IsNot Nothing AndAlso FormChronometrage.ChronoParamDossier.PathFichier = FormMain.GestionDernierNoeud Then
+            MonDossierEdite = FormChronometrage.ChronoParamDossier
+        Else
+            MonDossierEdite = Dossier.LireParamDossier(FormMain.GestionDernierNoeud)
+        End If
+        If MonDossierEdite Is Nothing Then Exit Sub
+
+        Using frm As New FormDossier(MonDossierEdite)
+            If frm.ShowDialog() <> DialogResult.OK Then Exit Sub
+        End Using
+
+        If Creer Then
+            FormMain.GestionDernierNoeud = Dossier.CreerDossier(FormMain.MonEvenementOuvert.Path, MonDossierEdite)
+        Else
+            Dossier.EcrireParamDossier(MonDossierEdite.PathFichier, MonDossierEdite)
+        End If
+        FormMain.GestionAfficherDossierMenuGauche()
+    End Sub
+
+    ''' <summary>
+    ''' Crée une course dans le dossier du noeud choisi (Creer) ou modifie la course choisie, puis
+    ''' recharge l'arbre sur cette course. La course chargée par le chronométrage est modifiée en
+    ''' mémoire, pour que le chronométrage la voie.
+    ''' </summary>
+    Public Sub AjouterModifierCourse(ByVal Creer As Boolean)
+        If Not EpreuveModifiable() Then Exit Sub
+        Dim MaCourseEditee As Course
+        If Creer Then
+            Dim NumeroDossier As Integer = ObtenirNumeroDossierSelection()
+            If NumeroDossier = -1 Then Exit Sub
+            MaCourseEditee = New Course
+            MaCourseEditee.NumeroDossier = NumeroDossier
+            ' Une nouvelle course est au premier jour de l'épreuve, à l'heure actuelle
+            If FormMain.MonEvenementOuvert.DateDebutEvenement <> Nothing Then
+                MaCourseEditee.DateHeure = FormMain.MonEvenementOuvert.DateDebutEvenement.Date.Add(New TimeSpan(Date.Now.Hour, Date.Now.Minute, 0))
+                MaCourseEditee.DateHeureGrille = MaCourseEditee.DateHeure
+            End If
+        ElseIf FormChronometrage.ChronoParamCourse IsNot Nothing AndAlso FormChronometrage.ChronoParamCourse.PathFichier = FormMain.GestionDernierNoeud Then
+            MaCourseEditee = FormChronometrage.ChronoParamCourse
+        Else
+            MaCourseEditee = Course.LireParamCourse(FormMain.GestionDernierNoeud)
+        End If
+        If MaCourseEditee Is Nothing Then Exit Sub
+
+        Using frm As New FormCourse(MaCourseEditee)
+            If frm.ShowDialog() <> DialogResult.OK Then Exit Sub
+        End Using
+
+        If Creer Then
+            FormMain.GestionDernierNoeud = Course.CreerCourse(FormMain.MonEvenementOuvert.Path, MaCourseEditee)
+        Else
+            Course.EcrireParamCourse(MaCourseEditee.PathFichier, MaCourseEditee)
+        End If
+        FormMain.GestionAfficherDossierMenuGauche()
+    End Sub
+
+    ''' <summary>
+    ''' Crée une fusion dans le dossier du noeud choisi (Creer) ou modifie la fusion choisie, puis
+    ''' recharge l'arbre sur cette fusion. Le classement de la fusion se recalcule par
+    ''' Fusion.CalculClassement.
+    ''' </summary>
+    Public Sub AjouterModifierFusion(ByVal Creer As Boolean)
+        If Not EpreuveModifiable() Then Exit Sub
+        Dim MaFusionEditee As Fusion
+        If Creer Then
+            Dim NumeroDossier As Integer = ObtenirNumeroDossierSelection()
+            If NumeroDossier = -1 Then Exit Sub
+            MaFusionEditee = New Fusion
+            MaFusionEditee.NumeroDossier = NumeroDossier
+        Else
+            MaFusionEditee = Fusion.LireParamFusion(FormMain.GestionDernierNoeud)
+        End If
+        If MaFusionEditee Is Nothing Then Exit Sub
+
+        Using frm As New FormFusion(MaFusionEditee, FormMain.MonEvenementOuvert.Path)
+            If frm.ShowDialog() <> DialogResult.OK Then Exit Sub
+        End Using
+
+        If Creer Then
+            FormMain.GestionDernierNoeud = Fusion.CreerFusion(FormMain.MonEvenementOuvert.Path, MaFusionEditee)
+        Else
+            Fusion.EcrireParamFusion(MaFusionEditee.PathFichier, MaFusionEditee)
+        End If
+        FormMain.GestionAfficherDossierMenuGauche()
+    End Sub
+
+    ''' <summary>
+    ''' Crée une copie de concurrents dans le dossier du noeud choisi (Creer) ou modifie la copie
+    ''' choisie, puis recharge l'arbre sur cette copie. La copie s'exécute par
+    ''' CopieConcurrent.ExecuterCopie.
+    ''' </summary>
+    Public Sub AjouterModifierCopieConcurrent(ByVal Creer As Boolean)
+        If Not EpreuveModifiable() Then Exit Sub
+        Dim MaCopieEditee As CopieConcurrent
+        If Creer Then
+            Dim NumeroDossier As Integer = ObtenirNumeroDossierSelection()
+            If NumeroDossier = -1 Then Exit Sub
+            MaCopieEditee = New CopieConcurrent
+            MaCopieEditee.NumeroDossier = NumeroDossier
+        Else
+            MaCopieEditee = CopieConcurrent.LireParamCopieConcurrent(FormMain.GestionDernierNoeud)
+        End If
+        If MaCopieEditee Is Nothing Then Exit Sub
+
+        Using frm As New FormCopieConcurrent(MaCopieEditee, FormMain.MonEvenementOuvert.Path)
+            If frm.ShowDialog() <> DialogResult.OK Then Exit Sub
+        End Using
+
+        If Creer Then
+            FormMain.GestionDernierNoeud = CopieConcurrent.CreerCopieConcurrent(FormMain.MonEvenementOuvert.Path, MaCopieEditee)
+        Else
+            CopieConcurrent.EcrireParamCopieConcurrent(MaCopieEditee.PathFichier, MaCopieEditee)
+        End If
+        FormMain.GestionAfficherDossierMenuGauche()
+    End Sub
+
+    ''' <summary>
+    ''' Donne aux concurrents de la fusion choisie les points d'une table de points, choisie (ou
+    ''' modifiée) dans l'éditeur des tables : selon leur place parmi les concurrents visibles, ou
+    ''' selon leur statut quand la table donne des points à ce statut. Le total des points
+    ''' reprend la pénalité de points. Les concurrents sont enregistrés et affichés.
+    ''' </summary>
+    Public Sub AttribuerPointsFusion()
+        If MaFusion Is Nothing OrElse FormMain.EpreuveLectureSeule Then Exit Sub
+        Dim MaTable As TablePoints
+        Using frm As New FormTablePoints("")
+            If frm.ShowDialog() <> DialogResult.OK Then Exit Sub
+            MaTable = TablePoints.LireTablePoints(Constantes.REPERTOIRE_POINTS & "\" & frm.NomTable & ".xml")
+        End Using
+        If MaTable Is Nothing OrElse MaTable.Points Is Nothing Then Exit Sub
+
+        Dim MesConcurrents As New Concurrents(Fichiers.ObtenirFichierConcurrent(MaFusion.PathFichier))
+        Dim Rang As Integer = 0
+        For Each MonConcurrent As DataSetElite.ConcurentsRow In MesConcurrents.dtConcurrents.Select("StatutMasquer=False", "Position")
+            If MonConcurrent.Statut > Constantes.StatutConcurrent.Normal AndAlso MonConcurrent.Statut <= MaTable.Statut.Length AndAlso MaTable.Statut(MonConcurrent.Statut - 1) <> TablePoints.POINTS_NORMAUX Then
+                MonConcurrent.Points = MaTable.Statut(MonConcurrent.Statut - 1)
+            Else
+                MonConcurrent.Points = MaTable.ObtenirPoints(Rang)
+                Rang += 1
+            End If
+            MonConcurrent.TotalPoints = MonConcurrent.Points + MonConcurrent.PenalitePoints
+        Next
+        MesConcurrents.Ecrire()
+
+        If Affichage = TypeNoeudGestion.Fusion Then
+            FormMain.ConcurrentsAfficher = MesConcurrents
+            RafraichirConcurrent()
+        End If
+    End Sub
+
+#End Region
 End Class

@@ -56,6 +56,33 @@ Partial Public Class FormParametreTvDossier
     Friend WithEvents lblImagePersoLargeurMaxUnite As System.Windows.Forms.Label
     Friend WithEvents gbImagesPerso As System.Windows.Forms.GroupBox
 
+#Region "Déclaration des variables"
+    ''' <summary>
+    ''' The settings being edited. The form works on the caller's object in place: each page is
+    ''' written back into it when another page is selected, and on OK or Apply.
+    ''' </summary>
+    Friend MonParametreTvDossier As ParametresTvDossier
+    ' Image des paramètres à l'ouverture (ou au dernier Appliquer), remise en place si la fenêtre
+    ' est fermée sans OK
+    Private _CopieParametreTvDossier As ParametresTvDossier
+    ' Noeud dont la page est affichée (ses contrôles sont écrits avant d'en quitter la page)
+    Private _NoeudPrecedent As TreeNode
+    ' Canal copié par btCopierCanal, collé par btCollerCanal
+    Private _CopieCanalClassement As CanalClassement
+    ' Type de classement affiché (index dans MesTypesClassement) et son objet
+    Private _TypeClassement As Integer
+    Private _MonTypeClassement As TvTypeClassement
+    ' Nom et type du résultat calculé du type affiché (-1 : aucun)
+    Private _NomResultatCalcule As String
+    Private _TypeResultatCalcule As Integer
+    ' Canal affiché (0 à 9)
+    Private _IndexCanalEnCours As Integer
+    ' Image perso affichée (0 à 2)
+    Private _IndexImage As Integer
+    ' Id de l'élément de grille affiché dans la page Polices et couleurs (0 à 30)
+    Private _IdElementGrille As Integer
+#End Region
+
 #Region "Héritage"
     ''' <summary>
     ''' Builds the settings window around the given parameter structure and opens it on the default
@@ -71,6 +98,11 @@ Partial Public Class FormParametreTvDossier
 
         'Ajout de la structure de paramètres
         Me.MonParametreTvDossier = MonParametreTvDossier
+        ' A folder created in code or read from an older file may lack ranking types, channel
+        ' columns or grid elements: they are completed here, so that every page has its data.
+        Me.MonParametreTvDossier.Initialisation()
+        ' Image de départ, remise en place si la fenêtre est fermée sans OK
+        _CopieParametreTvDossier = Me.MonParametreTvDossier.Clone
         'Ajout de la liste d'images
         Me.tvMenu.ImageList = Image.GetImageList
         'Ajout de la liste d'images du comboBox Résultats calculés
@@ -82,9 +114,10 @@ Partial Public Class FormParametreTvDossier
         'Déclaration des Variables Publiques du Sub
         _NoeudPrecedent = Nothing
         ' The key is built as "TypeClassement" plus the number, so a default type of 2 looks for
-        ' the node "TypeClassement2". IndexOfKey returns -1 when no node has that key, and
-        ' Nodes(-1) then throws, so the form cannot open for a type without a node.
+        ' the node "TypeClassement2". Every ranking type (MT, MT3, NT, Distance) has its node; a
+        ' value outside them opens on the first node instead of throwing on Nodes(-1).
         Dim Index As Integer = Me.tvMenu.Nodes.IndexOfKey("TypeClassement" & TypeClassementDefaut)
+        If Index = -1 Then Index = 0
         ' Opens on the first child page of that type's node; the node must have at least one child
         ' or Nodes(0) throws.
         Me.tvMenu.SelectedNode = Me.tvMenu.Nodes(Index).Nodes(0)

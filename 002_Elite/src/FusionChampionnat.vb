@@ -308,6 +308,8 @@ Imports System.Xml.Serialization
             ElseIf Me.MethodeCalcul = 4 Then
                 MoyenneResultats(MonConcurrent, MaCalculFusion, Filtre)
             End If
+            ' The ranking below sorts on TotalPoints, the points with the penalty points, as in a race.
+            MonConcurrent.TotalPoints = MonConcurrent.Points + MonConcurrent.PenalitePoints
         Next
 
         AttribuerPositionConcurrents(MesConcurrentsFusion, MaCalculFusion)

@@ -37,10 +37,19 @@ Public Class ParametresTvDossier
         Next
     End Sub
 
+    ''' <summary>
+    ''' Deep copy: the copy gets its own array of ranking types, each one cloned, so editing the
+    ''' copy leaves the original unchanged (and the other way round).
+    ''' </summary>
     Function Clone() As ParametresTvDossier
         Dim Retour As ParametresTvDossier = DirectCast(Me.MemberwiseClone, ParametresTvDossier)
-        For TypeClassement = 0 To NB_TYPE_CLASSEMENT - 1
-            Retour.MesTypesClassement(TypeClassement) = MesTypesClassement(TypeClassement).Clone
+        ' MemberwiseClone shares the array itself: the copy needs a new one, or writing the clones
+        ' into it would also replace the original's types.
+        Retour.MesTypesClassement = New TvTypeClassement(MesTypesClassement.Length - 1) {}
+        For TypeClassement As Integer = 0 To MesTypesClassement.Length - 1
+            If MesTypesClassement(TypeClassement) IsNot Nothing Then
+                Retour.MesTypesClassement(TypeClassement) = MesTypesClassement(TypeClassement).Clone
+            End If
         Next
         Return Retour
     End Function
@@ -176,12 +185,46 @@ Public Class TvTypeClassement
     Public Function Clone() As TvTypeClassement
         Dim MonTvTypeClassement As TvTypeClassement = DirectCast(Me.MemberwiseClone(), TvTypeClassement)
 
+        ' MemberwiseClone shares the arrays and lists with this object: the copy gets its own
+        ' ones, filled with copies, so that editing the copy leaves this type unchanged.
+        MonTvTypeClassement.MesCanauxClassement = New CanalClassement(Me.MesCanauxClassement.Length - 1) {}
         For Canal As Integer = 0 To Me.MesCanauxClassement.Length - 1
-            MonTvTypeClassement.MesCanauxClassement(Canal) = Me.MesCanauxClassement(Canal).Clone
+            If Me.MesCanauxClassement(Canal) IsNot Nothing Then
+                MonTvTypeClassement.MesCanauxClassement(Canal) = Me.MesCanauxClassement(Canal).Clone
+            End If
         Next
-        MonTvTypeClassement.MesElementsGrille = Me.MesElementsGrille.Clone
+        If Me.MesElementsGrille IsNot Nothing Then
+            MonTvTypeClassement.MesElementsGrille = Me.MesElementsGrille.Clone
+        End If
+
+        MonTvTypeClassement.ColonnesFusionMT = ClonerColonnes(Me.ColonnesFusionMT)
+        MonTvTypeClassement.ColonnesFusionNT = ClonerColonnes(Me.ColonnesFusionNT)
+        MonTvTypeClassement.ColonnesFusionPts = ClonerColonnes(Me.ColonnesFusionPts)
+        MonTvTypeClassement.ColonnesChampionnat = ClonerColonnes(Me.ColonnesChampionnat)
+
+        MonTvTypeClassement.ImagesPerso = New ImagePerso(Me.ImagesPerso.Length - 1) {}
+        For Index As Integer = 0 To Me.ImagesPerso.Length - 1
+            If Me.ImagesPerso(Index) IsNot Nothing Then
+                MonTvTypeClassement.ImagesPerso(Index) = New ImagePerso With {
+                    .Fichier = Me.ImagesPerso(Index).Fichier,
+                    .DureeAffichage = Me.ImagesPerso(Index).DureeAffichage,
+                    .LargeurMax = Me.ImagesPerso(Index).LargeurMax}
+            End If
+        Next
 
         Return MonTvTypeClassement
+    End Function
+
+    ''' <summary>
+    ''' New list holding a copy of each column (Nothing stays Nothing).
+    ''' </summary>
+    Private Shared Function ClonerColonnes(ByVal Colonnes As List(Of ColonnesClassement)) As List(Of ColonnesClassement)
+        If Colonnes Is Nothing Then Return Nothing
+        Dim MesColonnes As New List(Of ColonnesClassement)
+        For Each MaColonne As ColonnesClassement In Colonnes
+            MesColonnes.Add(MaColonne.Clone)
+        Next
+        Return MesColonnes
     End Function
 
     Public Sub InitialisationTvTypeClassement(ByVal TypeClassement As Integer)

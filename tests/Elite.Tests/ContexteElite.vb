@@ -1,0 +1,81 @@
+Imports Elite
+
+''' <summary>
+''' Démarrage d'Elite pour les tests, derrière la vérification de licence : la configuration est
+''' lue comme au démarrage, puis les répertoires de données et de modèles pointent dans un
+''' dossier temporaire propre au test.
+''' </summary>
+Public Class ContexteElite
+    Implements IDisposable
+
+    Public ReadOnly Racine As String = Path.Combine(Path.GetTempPath, "EliteTests-" & Guid.NewGuid.ToString("N"))
+
+    Public Sub New()
+        FormDemarrage.LireConfiguration()
+        Constantes.REPERTOIRE_DATA = Path.Combine(Racine, "Data")
+        Constantes.REPERTOIRE_CHAMPIONNAT = Path.Combine(Racine, "Data", "ChampionShip")
+        Constantes.FICHIER_DATABASE = Path.Combine(Racine, "Data", "Database.bin")
+        FormDemarrage.MySettings.RepertoireModeles = Path.Combine(Racine, "Config")
+        FormDemarrage.MySettings.RepertoireMessages = Path.Combine(Racine, "Messages")
+        Directory.CreateDirectory(Constantes.REPERTOIRE_DATA)
+        Directory.CreateDirectory(Constantes.REPERTOIRE_CHAMPIONNAT)
+        Constantes.ChangementModeleEvenement(-1)
+    End Sub
+
+    ''' <summary>
+    ''' Une épreuve avec un dossier, enregistrés dans les données du test.
+    ''' </summary>
+    Public Function CreerEpreuve(ByRef MonDossier As Dossier) As Evenement
+        Dim MonEvenement As New Evenement With {.NomEvenement = "Epreuve", .DateDebutEvenement = Date.Today, .DateFinEvenement = Date.Today, .ModeleDiscipline = -1}
+        MonEvenement.CreerEvenement()
+        Evenement.EcrireParamEvenement(MonEvenement.Path, MonEvenement)
+        MonDossier = New Dossier With {.NomDossier = "Dossier"}
+        Dossier.CreerDossier(MonEvenement.Path, MonDossier)
+        Return MonEvenement
+    End Function
+
+    ''' <summary>
+    ''' Une course du dossier, avec des concurrents numérotés (transpondeur = numéro).
+    ''' </summary>
+    Public Function CreerCourse(ByVal MonEvenement As Evenement, ByVal MonDossier As Dossier, ByVal TypeClassement As Integer, ByVal Numeros() As String, ByRef MesConcurrents As Concurrents) As Course
+        Dim MaCourse As New Course With {.NomCourse = "Course " & TypeClassement, .TypeClassement = TypeClassement, .NumeroDossier = Fichiers.ObtenirNumeroDossier(MonDossier.PathFichier)}
+        Course.CreerCourse(MonEvenement.Path, MaCourse)
+        MesConcurrents = New Concurrents(Fichiers.ObtenirFichierConcurrent(MaCourse.PathFichier))
+        For Each Numero As String In Numeros
+            Dim MonConcurrent As DataSetElite.ConcurentsRow = MesConcurrents.dtConcurrents.NewConcurentsRow
+            MonConcurrent.Id = Guid.NewGuid
+            MonConcurrent.Numero = Numero
+            MonConcurrent.Nom = "Pilote " & Numero
+            MonConcurrent.Categorie = If(CInt(Numero) Mod 2 = 0, "B", "A")
+            MonConcurrent.TR1 = CInt(Numero)
+            MesConcurrents.dtConcurrents.AddConcurentsRow(MonConcurrent)
+        Next
+        MesConcurrents.Ecrire()
+        Return MaCourse
+    End Function
+
+    ''' <summary>
+    ''' Ajoute au fichier de la course un passage sur la ligne d'arrivée (chronomètre 0, canal 1).
+    ''' </summary>
+    Public Shared Sub AjouterPassage(ByVal MaCourse As Course, ByVal MesConcurrents As Concurrents, ByVal Numero As String, ByVal TpsCumule As Integer, Optional ByVal Canal As Byte = 1)
+        Dim MonPassage As New Passage With {.IdConcurrent = MesConcurrents.dtConcurrents.Select("Numero='" & Numero & "'")(0)("Id"), .IndexChronometre = 0, .Canal = Canal, .TpsCumule = TpsCumule, .Statut = Passages.Statut.Normal, .HeurePassage = Date.Now}
+        Passages.EcrirePassageAjouter(Fichiers.ObtenirFichierPassage(MaCourse.PathFichier), MonPassage, False, MaCourse, MaCourse.MesCanauxChronometrage)
+    End Sub
+
+    ''' <summary>
+    ''' Rejoue les passages de la course et la classe ; rend les numéros dans l'ordre des positions.
+    ''' </summary>
+    Public Shared Function Classer(ByVal MaCourse As Course, ByVal MesConcurrents As Concurrents) As String()
+        Dim Ids As Guid() = MesConcurrents.dtConcurrents.Rows.Cast(Of DataSetElite.ConcurentsRow).Select(Function(c) c.Id).ToArray
+        Passages.RemplirTousLesPassages(Fichiers.ObtenirFichierPassage(MaCourse.PathFichier), MesConcurrents, Ids, MaCourse, Nothing, 0, Integer.MaxValue)
+        MaCourse.CalculClassement(MesConcurrents, True)
+        Return MesConcurrents.dtConcurrents.Select("", "Position").Select(Function(r) CStr(r("Numero"))).ToArray
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Try
+            Directory.Delete(Racine, True)
+        Catch
+        End Try
+    End Sub
+End Class
