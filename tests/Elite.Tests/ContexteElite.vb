@@ -1,5 +1,8 @@
 Imports Elite
 
+' Les chemins de données d'Elite sont partagés (Constantes) : les tests passent l'un après l'autre.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ''' <summary>
 ''' Démarrage d'Elite pour les tests, derrière la vérification de licence : la configuration est
 ''' lue comme au démarrage, puis les répertoires de données et de modèles pointent dans un
