@@ -12,6 +12,8 @@ Public Class FormChampionnat
         Me.FormBorderStyle = FormBorderStyle.None
         Me.Dock = DockStyle.Fill
         dgvChampionnat.Dock = DockStyle.Fill
+        dgvChampionnat.AllowUserToAddRows = False
+        dgvChampionnat.ReadOnly = True
         Me.Controls.Add(dgvChampionnat)
     End Sub
 

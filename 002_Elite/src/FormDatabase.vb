@@ -18,6 +18,8 @@ Public Class FormDatabase
         Me.FormBorderStyle = FormBorderStyle.None
         Me.Dock = DockStyle.Fill
         dgvDatabase.Dock = DockStyle.Fill
+        dgvDatabase.AllowUserToAddRows = False
+        dgvDatabase.ReadOnly = True
         lbDossiers.Dock = DockStyle.Right
         lbDossiers.Width = 200
         Me.Controls.Add(dgvDatabase)

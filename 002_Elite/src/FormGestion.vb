@@ -22,6 +22,8 @@ Public Class FormGestion
         lblInfoSelection.AutoSize = False
         lblInfoSelection.Height = 20
         dgvGestion.Dock = DockStyle.Fill
+        dgvGestion.AllowUserToAddRows = False
+        dgvGestion.ReadOnly = True
         dgvGestion.ContextMenuStrip = cmsGestion
         cmsGestion.Items.Add(My.Resources.lang.Copier, My.Resources.Copier16x16, Sub() FormMain.tsmiCopier.PerformClick())
         cmsGestion.Items.Add(My.Resources.lang.Coller, My.Resources.Coller16x16, Sub() FormMain.tsmiColler.PerformClick())

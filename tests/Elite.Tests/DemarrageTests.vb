@@ -1,0 +1,44 @@
+Imports Elite
+
+''' <summary>
+''' Le démarrage : la licence refusée ici, puis ce qui suit une licence valide (FormDemarrage.Demarrer).
+''' </summary>
+Public Class DemarrageTests
+    Implements IDisposable
+
+    Private ReadOnly Contexte As New ContexteElite
+
+    <Fact>
+    Public Sub LicenceRefuseeSansDongle()
+        Assert.NotEqual(0, FormDemarrage.VerificationLicence())
+        Assert.False(FormDemarrage.FonctionsCompletes)
+    End Sub
+
+    <Fact>
+    Public Sub DemarrerOuvreLEpreuveEtLaCourseChoisieMontreSesConcurrents()
+        Dim MonDossier As Dossier = Nothing
+        Dim MonEvenement As Evenement = Contexte.CreerEpreuve(MonDossier)
+        Dim MesConcurrents As Concurrents = Nothing
+        Contexte.CreerCourse(MonEvenement, MonDossier, Constantes.TypeClassement.NT, {"1", "2", "3"}, MesConcurrents)
+        FormDemarrage.MySettings.DernierEvt(0) = Path.GetFileName(MonEvenement.Path)
+
+        FormDemarrage.Demarrer()
+        Dim MaFenetre As FormMain = Global.Elite.My.MyProject.Forms.FormMain
+        Application.DoEvents()
+        Try
+            Assert.True(MaFenetre.Visible)
+            Dim NoeudDossier As TreeNode = MaFenetre.MenuGauche.tvCourse.Nodes.Cast(Of TreeNode).Single(Function(n) n.Text = "Dossier")
+            Assert.Equal("Course 1", NoeudDossier.Nodes(0).Text)
+
+            MaFenetre.MenuGauche.tvCourse.SelectedNode = NoeudDossier.Nodes(0)
+            Application.DoEvents()
+            Assert.Equal({"1", "2", "3"}, Global.Elite.My.MyProject.Forms.FormGestion.dgvGestion.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("Numero").Value)).ToArray)
+        Finally
+            MaFenetre.Hide()
+        End Try
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Contexte.Dispose()
+    End Sub
+End Class
