@@ -33,6 +33,14 @@ Public Class DemarrageTests
             MaFenetre.MenuGauche.tvCourse.SelectedNode = NoeudDossier.Nodes(0)
             Application.DoEvents()
             Assert.Equal({"1", "2", "3"}, Global.Elite.My.MyProject.Forms.FormGestion.dgvGestion.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("Numero").Value)).ToArray)
+
+            ' Les vues chronométrage, championnat et base de données s'ouvrent tour à tour
+            Dim Vues() As Form = {Global.Elite.My.MyProject.Forms.FormChronometrage, Global.Elite.My.MyProject.Forms.FormChampionnat, Global.Elite.My.MyProject.Forms.FormDatabase}
+            For i As Integer = 0 To Vues.Length - 1
+                MaFenetre.MenuGauche_BoutonClick(Constantes.FormActive.Chronometrage + i)
+                Application.DoEvents()
+                Assert.True(Vues(i).Visible)
+            Next
         Finally
             MaFenetre.Hide()
         End Try
