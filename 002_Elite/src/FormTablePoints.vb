@@ -36,6 +36,8 @@ Public Class FormTablePoints
     ''' Nom de la table enregistrée à la validation.
     ''' </summary>
     Public NomTable As String = ""
+    ' Table affichée, lue de son fichier ("" pour une nouvelle table)
+    Private NomTableChargee As String = ""
 
     ''' <summary>
     ''' Opens the editor on the table of this name ("" for a new table).
@@ -135,10 +137,11 @@ Public Class FormTablePoints
             MaTable = New TablePoints
             MaTable.Type = TablePoints.TypePoints.Descendant
             MaTable.Points = New Single() {}
+            AfficherTable(MaTable, "")
         Else
             cbTables.SelectedItem = Me.NomTable
+            AfficherTable(MaTable, Me.NomTable)
         End If
-        AfficherTable(MaTable, Me.NomTable)
     End Sub
 
     Private Sub Placer(ByVal MonLabel As Label, ByVal Texte As String, ByVal X As Integer, ByVal Y As Integer, ByVal Largeur As Integer)
@@ -169,6 +172,7 @@ Public Class FormTablePoints
     ''' Met la table dans les contrôles.
     ''' </summary>
     Private Sub AfficherTable(ByVal MaTable As TablePoints, ByVal Nom As String)
+        NomTableChargee = Nom
         txtNom.Text = Nom
         cbType.SelectedIndex = Math.Max(0, Math.Min(2, CInt(MaTable.Type)))
         dgvPoints.Rows.Clear()
@@ -201,6 +205,7 @@ Public Class FormTablePoints
         If MessageBox.Show(My.Resources.lang.Supprimer & " " & cbTables.Text & " ?", My.Resources.lang.MsgQuestion, MessageBoxButtons.YesNo, MessageBoxIcon.Question) <> DialogResult.Yes Then Exit Sub
         TablePoints.SupprimerTablePoints(cbTables.Text)
         If String.Compare(NomTable, cbTables.Text, True) = 0 Then NomTable = ""
+        If String.Compare(NomTableChargee, cbTables.Text, True) = 0 Then NomTableChargee = ""
         RemplirListeTables()
     End Sub
 
@@ -268,9 +273,10 @@ Public Class FormTablePoints
             Exit Sub
         End If
         ErrorProviderNom.SetError(txtNom, "")
-        If Not Me.Validate() Then Exit Sub
+        dgvPoints.EndEdit()
+        dgvStatuts.EndEdit()
 
-        If String.Compare(Nom, NomTable, True) <> 0 AndAlso File.Exists(FichierTable(Nom)) AndAlso
+        If String.Compare(Nom, NomTableChargee, True) <> 0 AndAlso File.Exists(FichierTable(Nom)) AndAlso
            MessageBox.Show(My.Resources.lang.MsgEcraserModele1 & vbCrLf & My.Resources.lang.MsgEcraserModele2, My.Resources.lang.MsgQuestion, MessageBoxButtons.YesNo, MessageBoxIcon.Question) <> DialogResult.Yes Then Exit Sub
 
         Dim MaTable As New TablePoints

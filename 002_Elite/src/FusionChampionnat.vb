@@ -231,12 +231,13 @@ Imports System.Xml.Serialization
                     RowCourseConcurrentsInscrit = MesConcurrentsFusion.dtConcurrents.Select(Strg)
                     'Si le Concurrent n'est pas dans la course, on l'ajoute
                     If RowCourseConcurrentsInscrit.Length = 0 Then
-                        RowConcurrentsInscrit(0).Id = Guid.NewGuid
+                        ' A new Id only when the group is not the Id itself, or the row would no longer be found.
+                        If Me.RegrouperChamps <> "Id" Then RowConcurrentsInscrit(0).Id = Guid.NewGuid
                         MesConcurrentsCopies = New ConcurrentsCopies
                         MesConcurrentsCopies.CopierConcurrent(New ConcurrentCopie(RowConcurrentsInscrit(0)))
                         MesConcurrentsCopies.CollerConcurrent(MesConcurrentsFusion, False, True, False, False, False, False, ConcurrentsCopies.TypeDestination.Course)
                         ' The rows are looked up again so the code below works on the row just
-                        ' pasted. If nothing matches, this group is skipped for this round.
+                        ' pasted.
                         RowCourseConcurrentsInscrit = MesConcurrentsFusion.dtConcurrents.Select(Strg)
                     End If
 

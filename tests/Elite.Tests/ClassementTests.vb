@@ -146,7 +146,7 @@ Public Class ClassementTests
             Manche.Ecrire()
         Next
 
-        Dim MonChampionnat As New FusionChampionnat With {.NomChampionnat = "Championnat", .RegrouperChamps = "Numero",
+        Dim MonChampionnat As New FusionChampionnat With {.NomChampionnat = "Championnat",
             .FichiersCourses = {Fichiers.ObtenirRepertoireSousChaine(Fichier1, "Data"), Fichiers.ObtenirRepertoireSousChaine(Fichier2, "Data")}, .NomsCourses = {"M1", "M2"}, .TitreCourses = {"M1", "M2"}}
         MonChampionnat.PathFichier = FusionChampionnat.CreerChampionnat(MonChampionnat)
         MonChampionnat.CollecterManches()
