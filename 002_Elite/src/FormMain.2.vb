@@ -649,4 +649,91 @@ Partial Public Class FormMain
             FormGestion.AjouterModifierDossier(False)
         End If
     End Sub
+    Private Sub tsmiGestionCourseCreer_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiGestionCourseCreer.Click, tsmiGestionCourseModifier.Click
+        FormGestion.AjouterModifierCourse(sender Is tsmiGestionCourseCreer)
+    End Sub
+
+    Private Sub tsmiGestionFusionCreer_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiGestionFusionCreer.Click, tsmiGestionFusionModifier.Click
+        FormGestion.AjouterModifierFusion(sender Is tsmiGestionFusionCreer)
+    End Sub
+
+    Private Sub tsmiGestionCopieConcurrentCreer_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiGestionCopieConcurrentCreer.Click, tsmiGestionCopieConcurrentModifier.Click
+        FormGestion.AjouterModifierCopieConcurrent(sender Is tsmiGestionCopieConcurrentCreer)
+    End Sub
+
+    Private Sub tsmiGestionFusionAttribuerPoints_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiGestionFusionAttribuerPoints.Click
+        FormGestion.AttribuerPointsFusion()
+    End Sub
+
+    ''' <summary>
+    ''' Recalcule le classement de la fusion choisie depuis ses courses, puis l'affiche.
+    ''' </summary>
+    Private Sub tsmiGestionFusionRecalculer_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiGestionFusionRecalculer.Click
+        If FormGestion.MaFusion Is Nothing OrElse EpreuveLectureSeule Then Exit Sub
+        FormGestion.MaFusion.CalculClassement()
+        ConcurrentsAfficher = New Concurrents(Fichiers.ObtenirFichierConcurrent(FormGestion.MaFusion.PathFichier))
+        FormGestion.RafraichirConcurrent()
+    End Sub
+
+    Private Sub tsmiGestionCopieConcurrentExecuter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiGestionCopieConcurrentExecuter.Click
+        If FormGestion.MaCopieConcurrent Is Nothing OrElse EpreuveLectureSeule Then Exit Sub
+        FormGestion.MaCopieConcurrent.ExecuterCopie()
+    End Sub
+
+    ''' <summary>
+    ''' Copie la course choisie dans son dossier avec ses concurrents : sans résultats et remise à
+    ''' zéro (copier), ou avec ses passages et ses résultats (copier passages).
+    ''' </summary>
+    Private Sub tsmiGestionCourseCopier_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiGestionCourseCopier.Click, tsmiGestionCoursePassageCopier.Click
+        If FormGestion.MaCourse Is Nothing OrElse EpreuveLectureSeule Then Exit Sub
+        Dim AvecPassages As Boolean = (sender Is tsmiGestionCoursePassageCopier)
+        Dim Source As String = FormGestion.MaCourse.PathFichier
+        Dim MaCopie As Course = Course.LireParamCourse(Source)
+        MaCopie.Id = Guid.Empty
+        MaCopie.NomCourse &= " (2)"
+        If Not AvecPassages Then MaCopie.ResetParamCourse()
+        GestionDernierNoeud = Course.CreerCourse(MonEvenementOuvert.Path, MaCopie)
+
+        Dim MesCopies As New ConcurrentsCopies
+        For Each MonConcurrent As DataSetElite.ConcurentsRow In New Concurrents(Fichiers.ObtenirFichierConcurrent(Source)).dtConcurrents.Rows
+            MesCopies.CopierConcurrent(New ConcurrentCopie(MonConcurrent))
+        Next
+        MesCopies.CollerConcurrent(New Concurrents(Fichiers.ObtenirFichierConcurrent(GestionDernierNoeud)), False, True, AvecPassages, AvecPassages, AvecPassages, True, ConcurrentsCopies.TypeDestination.Course)
+        If AvecPassages AndAlso File.Exists(Fichiers.ObtenirFichierPassage(Source)) Then File.Copy(Fichiers.ObtenirFichierPassage(Source), Fichiers.ObtenirFichierPassage(GestionDernierNoeud), True)
+        GestionAfficherDossierMenuGauche()
+    End Sub
+
+    Private Sub tsmiGestionSupprimer_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiGestionDossierSupprimer.Click, tsmiGestionCourseSupprimer.Click, tsmiGestionFusionSupprimer.Click, tsmiGestionCopieConcurrentSupprimer.Click
+        If EpreuveLectureSeule OrElse GestionDernierNoeud = "" Then Exit Sub
+        If MessageBox.Show(My.Resources.lang.Supprimer & " ?", FormDemarrage.TitreLogiciel, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
+            SupprimerNoeudGestion(sender Is tsmiGestionDossierSupprimer)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Supprime la course, la fusion, la copie ou le dossier choisi (avec ses courses, fusions et
+    ''' copies), et leurs fichiers de concurrents et de passages.
+    ''' </summary>
+    Friend Sub SupprimerNoeudGestion(ByVal AvecContenuDossier As Boolean)
+        Dim FichiersSupprimer As New List(Of String) From {GestionDernierNoeud}
+        If AvecContenuDossier Then
+            Dim NumeroDossier As Integer = Fichiers.ObtenirNumeroDossier(GestionDernierNoeud)
+            For Each MaCourse As Course In If(Course.ObtenirToutesCourses(MonEvenementOuvert.Path, NumeroDossier), New Course() {})
+                FichiersSupprimer.Add(MaCourse.PathFichier)
+            Next
+            For Each MaFusion As Fusion In If(Fusion.ObtenirToutesFusions(MonEvenementOuvert.Path, NumeroDossier), New Fusion() {})
+                FichiersSupprimer.Add(MaFusion.PathFichier)
+            Next
+            For Each MaCopie As CopieConcurrent In If(CopieConcurrent.ObtenirToutesCopieConcurrents(MonEvenementOuvert.Path, NumeroDossier), New CopieConcurrent() {})
+                FichiersSupprimer.Add(MaCopie.PathFichier)
+            Next
+        End If
+        For Each Fichier As String In FichiersSupprimer
+            For Each FichierSupprimer As String In New String() {Fichier, Fichiers.ObtenirFichierConcurrent(Fichier), Fichiers.ObtenirFichierPassage(Fichier)}
+                If File.Exists(FichierSupprimer) Then File.Delete(FichierSupprimer)
+            Next
+        Next
+        GestionDernierNoeud = ""
+        GestionAfficherDossierMenuGauche()
+    End Sub
 End Class

@@ -75,7 +75,21 @@ Public Class ContexteElite
         Return MesConcurrents.dtConcurrents.Select("", "Position").Select(Function(r) CStr(r("Numero"))).ToArray
     End Function
 
+    Private MaFenetre As FormMain
+
+    ''' <summary>
+    ''' Le démarrage qui suit une licence valide, sur l'épreuve donnée comme dernière ouverte.
+    ''' </summary>
+    Public Function Demarrer(ByVal MonEvenement As Evenement) As FormMain
+        FormDemarrage.MySettings.DernierEvt(0) = Path.GetFileName(MonEvenement.Path)
+        FormDemarrage.Demarrer()
+        MaFenetre = Global.Elite.My.MyProject.Forms.FormMain
+        Application.DoEvents()
+        Return MaFenetre
+    End Function
+
     Public Sub Dispose() Implements IDisposable.Dispose
+        If MaFenetre IsNot Nothing Then MaFenetre.Close()
         Try
             Directory.Delete(Racine, True)
         Catch

@@ -1,0 +1,84 @@
+Imports Elite
+
+''' <summary>
+''' Les travaux de la vue gestion, par les menus de FormMain sur le noeud choisi.
+''' </summary>
+Public Class GestionTests
+    Implements IDisposable
+
+    Private ReadOnly Contexte As New ContexteElite
+    Private MonDossier As Dossier
+    Private ReadOnly MonEvenement As Evenement
+    Private MesConcurrents As Concurrents
+    Private ReadOnly MaCourse As Course
+
+    Public Sub New()
+        MonEvenement = Contexte.CreerEpreuve(MonDossier)
+        MaCourse = Contexte.CreerCourse(MonEvenement, MonDossier, Constantes.TypeClassement.NT, {"1", "2"}, MesConcurrents)
+        ContexteElite.AjouterPassage(MaCourse, MesConcurrents, "1", 60000)
+        ContexteElite.AjouterPassage(MaCourse, MesConcurrents, "2", 65000)
+        ContexteElite.Classer(MaCourse, MesConcurrents)
+    End Sub
+
+    Private Function Ouvrir(ByVal TexteNoeud As String) As FormMain
+        Dim MaFenetre As FormMain = Contexte.Demarrer(MonEvenement)
+        Dim NoeudDossier As TreeNode = MaFenetre.MenuGauche.tvCourse.Nodes.Cast(Of TreeNode).Single(Function(n) n.Text = "Dossier")
+        MaFenetre.MenuGauche.tvCourse.SelectedNode = If(TexteNoeud = "Dossier", NoeudDossier, NoeudDossier.Nodes.Cast(Of TreeNode).Single(Function(n) n.Text = TexteNoeud))
+        Application.DoEvents()
+        Return MaFenetre
+    End Function
+
+    Private ReadOnly Property NumeroDossier As Integer
+        Get
+            Return Fichiers.ObtenirNumeroDossier(MonDossier.PathFichier)
+        End Get
+    End Property
+
+    <Fact>
+    Public Sub CourseCopieeAvecSesPassagesPuisSupprimee()
+        Dim MaFenetre As FormMain = Ouvrir(MaCourse.NomCourse)
+        MaFenetre.tsmiGestionCoursePassageCopier.PerformClick()
+
+        Dim Copie As String = MaFenetre.GestionDernierNoeud
+        Assert.Equal(2, Course.ObtenirToutesCourses(MonEvenement.Path, NumeroDossier).Length)
+        Assert.Equal(File.ReadAllBytes(Fichiers.ObtenirFichierPassage(MaCourse.PathFichier)), File.ReadAllBytes(Fichiers.ObtenirFichierPassage(Copie)))
+        Assert.Equal(MesConcurrents.dtConcurrents.Select("", "Numero").Select(Function(r) r("Id")), New Concurrents(Fichiers.ObtenirFichierConcurrent(Copie)).dtConcurrents.Select("", "Numero").Select(Function(r) r("Id")))
+
+        MaFenetre.SupprimerNoeudGestion(False)
+        Assert.False(File.Exists(Copie))
+        Assert.False(File.Exists(Fichiers.ObtenirFichierPassage(Copie)))
+        Assert.Equal(MaCourse.NomCourse, Course.ObtenirToutesCourses(MonEvenement.Path, NumeroDossier).Single.NomCourse)
+    End Sub
+
+    <Fact>
+    Public Sub DossierSupprimeAvecSesCourses()
+        Dim MaFenetre As FormMain = Ouvrir("Dossier")
+        MaFenetre.SupprimerNoeudGestion(True)
+        Assert.Null(Dossier.ObtenirTousDossier(MonEvenement.Path))
+        Assert.Null(Course.ObtenirToutesCourses(MonEvenement.Path, -1))
+        Assert.False(File.Exists(Fichiers.ObtenirFichierConcurrent(MaCourse.PathFichier)))
+    End Sub
+
+    <Fact>
+    Public Sub FusionRecalculeeEtCopieExecuteeDepuisLeMenu()
+        Dim Destination As Concurrents = Nothing
+        Dim CourseDestination As Course = Contexte.CreerCourse(MonEvenement, MonDossier, Constantes.TypeClassement.NT, {}, Destination)
+        Fusion.CreerFusion(MonEvenement.Path, New Fusion With {.NomFusion = "Cumul", .TypeFusion = Fusion.TypeFusions.NT, .NumeroDossier = NumeroDossier,
+            .FichiersCourses = {Fichiers.ObtenirRepertoireSousChaine(MaCourse.PathFichier, "Data")}, .NomsCourses = {"M1"}})
+        CopieConcurrent.CreerCopieConcurrent(MonEvenement.Path, New CopieConcurrent With {.NomCopie = "Finale", .NumeroDossier = NumeroDossier, .TypeClassement = WsElite.TypeCopie.Tour,
+            .CoursesSource = {Fichiers.ObtenirRepertoireSousChaine(MaCourse.PathFichier, "Data")}, .CoursesDestination = {Fichiers.ObtenirRepertoireSousChaine(CourseDestination.PathFichier, "Data")}})
+
+        Dim MaFenetre As FormMain = Ouvrir("Cumul")
+        MaFenetre.tsmiGestionFusionRecalculer.PerformClick()
+        Assert.Equal({"1", "2"}, MaFenetre.ConcurrentsAfficher.dtConcurrents.Select("", "Position").Select(Function(r) CStr(r("Numero"))))
+
+        MaFenetre.MenuGauche.tvCourse.SelectedNode = MaFenetre.MenuGauche.tvCourse.SelectedNode.Parent.Nodes.Cast(Of TreeNode).Single(Function(n) n.Text = "Finale")
+        Application.DoEvents()
+        MaFenetre.tsmiGestionCopieConcurrentExecuter.PerformClick()
+        Assert.Equal(2, New Concurrents(Fichiers.ObtenirFichierConcurrent(CourseDestination.PathFichier)).dtConcurrents.Count)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Contexte.Dispose()
+    End Sub
+End Class
