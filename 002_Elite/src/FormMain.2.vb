@@ -736,4 +736,73 @@ Partial Public Class FormMain
         GestionDernierNoeud = ""
         GestionAfficherDossierMenuGauche()
     End Sub
+
+    Private Sub tsmiQuitter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiQuitter.Click
+        Me.Close()
+    End Sub
+
+    Private Sub tsmiExporterEvenementCourse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiExporterEvenementCourse.Click
+        If MonEvenementOuvert Is Nothing Then Exit Sub
+        Using Dialogue As New SaveFileDialog
+            Dialogue.FileName = MonEvenementOuvert.NomEvenement
+            If Dialogue.ShowDialog() = DialogResult.OK Then ExporterEvenement(Dialogue.FileName)
+        End Using
+    End Sub
+
+    Private Sub tsmiImporterEvenementCourse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiImporterEvenementCourse.Click
+        Using Dialogue As New OpenFileDialog
+            If Dialogue.ShowDialog() = DialogResult.OK Then ImporterEvenement(Dialogue.FileName)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Écrit dans une archive tous les fichiers de l'épreuve ouverte.
+    ''' </summary>
+    Friend Sub ExporterEvenement(ByVal FichierArchive As String)
+        Archive.Creer(FichierArchive, Directory.GetFiles(MonEvenementOuvert.Path))
+    End Sub
+
+    ''' <summary>
+    ''' Extrait une archive dans un répertoire temporaire, copie son épreuve dans les données
+    ''' (en remplaçant ses fichiers s'il y est déjà) et l'ouvre.
+    ''' </summary>
+    Friend Sub ImporterEvenement(ByVal FichierArchive As String)
+        Dim RepertoireTemp As String = Path.Combine(Path.GetTempPath, Guid.NewGuid.ToString)
+        Archive.Extraire(FichierArchive, RepertoireTemp)
+        If Not Directory.Exists(RepertoireTemp) Then Exit Sub
+        For Each RepertoireEvt As String In Directory.GetDirectories(RepertoireTemp)
+            Dim Destination As String = REPERTOIRE_DATA & "\" & Path.GetFileName(RepertoireEvt)
+            Directory.CreateDirectory(Destination)
+            For Each Fichier As String In Directory.GetFiles(RepertoireEvt)
+                File.Copy(Fichier, Destination & "\" & Path.GetFileName(Fichier), True)
+            Next
+            OuvrirEvenement(Destination)
+        Next
+        Directory.Delete(RepertoireTemp, True)
+    End Sub
+
+    ''' <summary>
+    ''' Le menu de l'arbre ne propose que ce qui s'applique au noeud choisi, et rien de ce qui
+    ''' modifie une épreuve en lecture seule.
+    ''' </summary>
+    Private Sub cmsGestion_Opening(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles cmsGestion.Opening
+        Dim Modifiable As Boolean = MonEvenementOuvert IsNot Nothing AndAlso Not EpreuveLectureSeule
+        Dim Noeud As Boolean = Modifiable AndAlso FormGestion.Affichage <> TypeNoeudGestion.Database
+        tsmiGestionDossierCreer.Enabled = Modifiable
+        tsmiGestionCourseCreer.Enabled = Noeud
+        tsmiGestionFusionCreer.Enabled = Noeud
+        tsmiGestionCopieConcurrentCreer.Enabled = Noeud
+        For Each Item As ToolStripMenuItem In New ToolStripMenuItem() {tsmiGestionDossierModifier, tsmiGestionDossierSupprimer, tsmiGestionDossierCopierConcurrents}
+            Item.Enabled = Noeud AndAlso FormGestion.Affichage = TypeNoeudGestion.Dossier
+        Next
+        For Each Item As ToolStripMenuItem In New ToolStripMenuItem() {tsmiGestionCourseModifier, tsmiGestionCourseSupprimer, tsmiGestionCourseCopier, tsmiGestionCoursePassageCopier}
+            Item.Enabled = Noeud AndAlso FormGestion.Affichage = TypeNoeudGestion.Course
+        Next
+        For Each Item As ToolStripMenuItem In New ToolStripMenuItem() {tsmiGestionFusionModifier, tsmiGestionFusionSupprimer, tsmiGestionFusionRecalculer, tsmiGestionFusionAttribuerPoints}
+            Item.Enabled = Noeud AndAlso FormGestion.Affichage = TypeNoeudGestion.Fusion
+        Next
+        For Each Item As ToolStripMenuItem In New ToolStripMenuItem() {tsmiGestionCopieConcurrentModifier, tsmiGestionCopieConcurrentSupprimer, tsmiGestionCopieConcurrentExecuter}
+            Item.Enabled = Noeud AndAlso FormGestion.Affichage = TypeNoeudGestion.CopieConcurrent
+        Next
+    End Sub
 End Class

@@ -78,6 +78,19 @@ Public Class GestionTests
         Assert.Equal(2, New Concurrents(Fichiers.ObtenirFichierConcurrent(CourseDestination.PathFichier)).dtConcurrents.Count)
     End Sub
 
+    <Fact>
+    Public Sub EpreuveExporteePuisImportee()
+        Dim MaFenetre As FormMain = Ouvrir("Dossier")
+        Dim FichierArchive As String = Path.Combine(Contexte.Racine, "Epreuve.arc")
+        MaFenetre.ExporterEvenement(FichierArchive)
+        Directory.Delete(MonEvenement.Path, True)
+
+        MaFenetre.ImporterEvenement(FichierArchive)
+        Assert.Equal("Epreuve", MaFenetre.MonEvenementOuvert.NomEvenement)
+        Assert.Equal(MaCourse.NomCourse, Course.ObtenirToutesCourses(MonEvenement.Path, NumeroDossier).Single.NomCourse)
+        Assert.Equal(2, New Concurrents(Fichiers.ObtenirFichierConcurrent(MaCourse.PathFichier)).dtConcurrents.Count)
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Contexte.Dispose()
     End Sub
