@@ -91,6 +91,22 @@ Public Class GestionTests
         Assert.Equal(2, New Concurrents(Fichiers.ObtenirFichierConcurrent(MaCourse.PathFichier)).dtConcurrents.Count)
     End Sub
 
+    <Fact>
+    Public Sub CourseSansNomRefusee()
+        Dim MaCourseEditee As New Course
+        Using frm As New FormCourse(MaCourseEditee)
+            frm.Show()
+            frm.txtNomCourse.Text = " "
+            frm.btOK.PerformClick()
+            Assert.NotEqual(DialogResult.OK, frm.DialogResult)
+
+            frm.txtNomCourse.Text = "Finale"
+            frm.btOK.PerformClick()
+            Assert.Equal(DialogResult.OK, frm.DialogResult)
+            Assert.Equal("Finale", MaCourseEditee.NomCourse)
+        End Using
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Contexte.Dispose()
     End Sub
