@@ -805,4 +805,16 @@ Partial Public Class FormMain
             Item.Enabled = Noeud AndAlso FormGestion.Affichage = TypeNoeudGestion.CopieConcurrent
         Next
     End Sub
+
+    ''' <summary>
+    ''' Met tous les concurrents du dossier choisi dans les concurrents copiés, prêts à coller.
+    ''' </summary>
+    Private Sub tsmiGestionDossierCopierConcurrents_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiGestionDossierCopierConcurrents.Click
+        If FormGestion.Affichage <> TypeNoeudGestion.Dossier OrElse GestionDernierNoeud = "" Then Exit Sub
+        MesConcurrentsCopies = New ConcurrentsCopies
+        For Each MonConcurrent As DataSetElite.ConcurentsRow In New Concurrents(Fichiers.ObtenirFichierConcurrent(GestionDernierNoeud)).dtConcurrents.Rows
+            MesConcurrentsCopies.CopierConcurrent(New ConcurrentCopie(MonConcurrent))
+        Next
+        tsmiColler.Enabled = MesConcurrentsCopies.Concurrent.Count > 0
+    End Sub
 End Class
