@@ -53,7 +53,7 @@ Imports System.Xml.Serialization
         Dim MesCopies As New List(Of CopieConcurrent)
         Dim MaCopie As CopieConcurrent
         For Each fichier As String In Directory.GetFiles(RepertoireEvenement, Constantes.NOM_FICHIER_COPIECONCURRENT & "*.xml")
-            MaCopie = LireParamCopieConcurrent(fichier)
+            MaCopie = LireParamCopieConcurrent(RepertoireEvenement & "\" & Path.GetFileName(fichier))
             If Not MaCopie Is Nothing AndAlso (NumeroDossier = -1 OrElse MaCopie.NumeroDossier = NumeroDossier) Then MesCopies.Add(MaCopie)
         Next
         If MesCopies.Count = 0 Then Return Nothing

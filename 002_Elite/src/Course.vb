@@ -190,7 +190,7 @@ Imports System.Xml.Serialization
         Dim MesCourses As New List(Of Course)
         Dim MaCourse As Course
         For Each fichier As String In Directory.GetFiles(RepertoireEvenement, Constantes.NOM_FICHIER_COURSE & "*.xml")
-            MaCourse = LireParamCourse(fichier)
+            MaCourse = LireParamCourse(RepertoireEvenement & "\" & Path.GetFileName(fichier))
             If Not MaCourse Is Nothing AndAlso (NumeroDossier = -1 OrElse MaCourse.NumeroDossier = NumeroDossier) Then MesCourses.Add(MaCourse)
         Next
         If MesCourses.Count = 0 Then Return Nothing

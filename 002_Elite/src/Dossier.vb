@@ -50,7 +50,7 @@ Imports System.Xml.Serialization
         Dim MesDossiers As New List(Of Dossier)
         Dim MonDossier As Dossier
         For Each fichier As String In Directory.GetFiles(RepertoireEvenement, Constantes.NOM_FICHIER_DOSSIER & "*.xml")
-            MonDossier = LireParamDossier(fichier)
+            MonDossier = LireParamDossier(RepertoireEvenement & "\" & Path.GetFileName(fichier))
             If Not MonDossier Is Nothing Then MesDossiers.Add(MonDossier)
         Next
         If MesDossiers.Count = 0 Then Return Nothing

@@ -817,4 +817,18 @@ Partial Public Class FormMain
         Next
         tsmiColler.Enabled = MesConcurrentsCopies.Concurrent.Count > 0
     End Sub
+
+    Private Sub tsbChronoDrapeau_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbChronoDrapeauVert.Click, tsbChronoDrapeauJaune.Click, tsbChronoDrapeauRouge.Click, tsbChronoDrapeauDamier.Click, tsbChronoStop.Click
+        If sender Is tsbChronoDrapeauVert Then
+            FormChronometrage.DrapeauVert(0, "")
+        ElseIf sender Is tsbChronoDrapeauJaune Then
+            FormChronometrage.DrapeauJaune(0, "")
+        ElseIf sender Is tsbChronoDrapeauRouge Then
+            FormChronometrage.DrapeauRouge()
+        ElseIf sender Is tsbChronoDrapeauDamier Then
+            FormChronometrage.DrapeauDamier(-1)
+        Else
+            FormChronometrage.ArreterCourse()
+        End If
+    End Sub
 End Class

@@ -69,7 +69,7 @@ Imports System.Xml.Serialization
         Dim MesFusions As New List(Of Fusion)
         Dim MaFusion As Fusion
         For Each fichier As String In Directory.GetFiles(RepertoireEvenement, Constantes.NOM_FICHIER_FUSION & "*.xml")
-            MaFusion = LireParamFusion(fichier)
+            MaFusion = LireParamFusion(RepertoireEvenement & "\" & Path.GetFileName(fichier))
             If Not MaFusion Is Nothing AndAlso (NumeroDossier = -1 OrElse MaFusion.NumeroDossier = NumeroDossier) Then MesFusions.Add(MaFusion)
         Next
         If MesFusions.Count = 0 Then Return Nothing

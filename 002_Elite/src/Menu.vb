@@ -165,6 +165,8 @@ Namespace Global.MyControls
         ''' </summary>
         Public Sub LoadItemTreeView(ByVal Noeuds As TreeNode())
             tvCourse.BeginUpdate()
+            ' Under Mono, clearing moves the selection and raises AfterSelect on the old nodes.
+            tvCourse.SelectedNode = Nothing
             tvCourse.Nodes.Clear()
             If Noeuds IsNot Nothing Then
                 For Each Noeud As TreeNode In Noeuds

@@ -1,0 +1,227 @@
+Imports Elite
+Imports System.Net
+Imports System.Net.Sockets
+Imports System.Reflection
+Imports System.Text
+
+''' <summary>
+''' Les travaux de la vue chronométrage, par FormChronometrage comme le programme s'en sert : les
+''' touches de FormMain (F5 vert, F7 rouge, F8 damier, F12 passage manuel), un chronomètre UDP
+''' (le test joue le décodeur de stubs/decodeur.py sur 127.0.0.1) et les fenêtres de passage.
+''' </summary>
+Public Class ChronometrageTests
+    Implements IDisposable
+
+    Private ReadOnly Contexte As New ContexteElite
+    Private MonDossier As Dossier
+    Private ReadOnly MonEvenement As Evenement
+    Private MesConcurrents As Concurrents
+    Private ReadOnly MaCourse As Course
+    Private ReadOnly Decodeur As UdpClient
+    Private ReadOnly FichierSettings As String = Path.Combine(Path.GetDirectoryName(GetType(FormMain).Assembly.Location), "Setting.xml")
+    Private ReadOnly SauvegardeSettings As Byte()
+
+    Public Sub New()
+        ' Le départ écrit la configuration (CourseEnCours) : elle est rendue telle quelle à la fin.
+        SauvegardeSettings = If(File.Exists(FichierSettings), File.ReadAllBytes(FichierSettings), Nothing)
+
+        MonEvenement = Contexte.CreerEpreuve(MonDossier)
+        MaCourse = Contexte.CreerCourse(MonEvenement, MonDossier, Constantes.TypeClassement.NT, {"1", "2"}, MesConcurrents)
+        ' Les drapeaux ne sont offerts que pour des canaux de type Karts
+        MaCourse.UtiliserCanauxChronometrageDossier = False
+        MaCourse.MesCanauxChronometrage.Type = CanauxChronometrage.TypeCanauxChronometrage.Karts
+        Course.EcrireParamCourse(MaCourse.PathFichier, MaCourse)
+
+        ' Le décodeur du test, et le chronomètre 0 d'Elite qui lui parle en UDP
+        Decodeur = New UdpClient(New IPEndPoint(IPAddress.Loopback, 0))
+        Dim PortElite As Integer
+        Using Libre As New UdpClient(New IPEndPoint(IPAddress.Loopback, 0))
+            PortElite = CType(Libre.Client.LocalEndPoint, IPEndPoint).Port
+        End Using
+        With FormDemarrage.MySettings
+            .CourseEnCours = ""
+            .AfficherFenetreConcurrentSiNonIdentifier = False
+            .MesChronometres = New Chronometres
+            With .MesChronometres.MonChronometre(0)
+                .ActiverChronometre = True
+                .UtiliserPortCom = False
+                .AdresseIp = "127.0.0.1"
+                .PortLocal = PortElite
+                .PortDistant = CType(Decodeur.Client.LocalEndPoint, IPEndPoint).Port
+            End With
+        End With
+    End Sub
+
+    Private ReadOnly Property MaFenetre As FormMain
+        Get
+            Return Global.Elite.My.MyProject.Forms.FormMain
+        End Get
+    End Property
+
+    Private ReadOnly Property Chrono As FormChronometrage
+        Get
+            Return Global.Elite.My.MyProject.Forms.FormChronometrage
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' FormMain démarré sur l'épreuve, vue chronométrage, la course choisie dans l'arbre.
+    ''' </summary>
+    Private Sub OuvrirChronometrage()
+        Contexte.Demarrer(MonEvenement)
+        MaFenetre.MenuGauche_BoutonClick(Constantes.FormActive.Chronometrage)
+        Application.DoEvents()
+        MaFenetre.MenuGauche.tvCourse.SelectedNode = TrouverNoeud(MaFenetre.MenuGauche.tvCourse.Nodes, MaCourse.PathFichier)
+        Application.DoEvents()
+        Assert.Equal(MaCourse.PathFichier, Chrono.AfficherParamCourse.PathFichier)
+    End Sub
+
+    Private Shared Function TrouverNoeud(ByVal Noeuds As TreeNodeCollection, ByVal Fichier As String) As TreeNode
+        For Each Noeud As TreeNode In Noeuds
+            If CStr(Noeud.Tag) = Fichier Then Return Noeud
+            Dim Trouve As TreeNode = TrouverNoeud(Noeud.Nodes, Fichier)
+            If Trouve IsNot Nothing Then Return Trouve
+        Next
+        Return Nothing
+    End Function
+
+    ''' <summary>
+    ''' Une touche reçue par FormMain (KeyDown, comme au clavier).
+    ''' </summary>
+    Private Sub Touche(ByVal Code As Keys)
+        GetType(Control).GetMethod("OnKeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(MaFenetre, {New KeyEventArgs(Code)})
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>
+    ''' Un passage envoyé par le décodeur (index;canal;transpondeur;temps;niveau;réception;accus;bruit).
+    ''' </summary>
+    Private Sub EnvoyerPassage(ByVal TR As Integer, ByVal Temps As Integer)
+        Dim Octets() As Byte = Encoding.ASCII.GetBytes("0;1;" & TR & ";" & Temps & ";50;100;100;10" & vbCrLf)
+        Decodeur.Send(Octets, Octets.Length, New IPEndPoint(IPAddress.Loopback, FormDemarrage.MySettings.MesChronometres.MonChronometre(0).PortLocal))
+    End Sub
+
+    ''' <summary>
+    ''' Fait tourner la boucle de messages (minuteries) jusqu'à la condition, 10 s au plus.
+    ''' </summary>
+    Private Shared Function Attendre(ByVal Condition As Func(Of Boolean)) As Boolean
+        Dim Limite As Date = Date.Now.AddSeconds(10)
+        Do
+            Application.DoEvents()
+            If Condition() Then Return True
+            Threading.Thread.Sleep(20)
+        Loop While Date.Now < Limite
+        Return Condition()
+    End Function
+
+    Private Function LirePassagesFichier() As List(Of Passage)
+        Dim MesPassages As New List(Of Passage)
+        Using MonFichier As New FileStream(Fichiers.ObtenirFichierPassage(MaCourse.PathFichier), FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
+            For i As Integer = 0 To CInt(MonFichier.Length \ Passages.TAILLE_PASSAGE) - 1
+                MesPassages.Add(Passages.LirePassage(MonFichier, i))
+            Next
+        End Using
+        Return MesPassages
+    End Function
+
+    Private Function Concurrent(ByVal Numero As String) As DataSetElite.ConcurentsRow
+        Return CType(MaFenetre.ConcurrentsAfficher.dtConcurrents.Select("Numero='" & Numero & "'")(0), DataSetElite.ConcurentsRow)
+    End Function
+
+    Private Sub DonnerDrapeauVert()
+        Assert.True(MaFenetre.tsbChronoDrapeauVert.Enabled)
+        Touche(Keys.F5)
+        Assert.Equal(Course.EnumStatutCourse.EnCours, CType(Chrono.AfficherParamCourse.StatutCourse, Course.EnumStatutCourse))
+        Assert.Same(Chrono.AfficherParamCourse, Chrono.ChronoParamCourse)
+    End Sub
+
+    <Fact>
+    Public Sub PassagesUdpEnregistresEtClassesApresDrapeauVert()
+        OuvrirChronometrage()
+        DonnerDrapeauVert()
+
+        EnvoyerPassage(2, 60000)
+        EnvoyerPassage(1, 65000)
+
+        Dim Id1 As Guid = Concurrent("1").Id
+        Dim Id2 As Guid = Concurrent("2").Id
+        Assert.True(Attendre(Function() Concurrent("2").Position = 1 AndAlso Concurrent("1").Position = 2), "classement 2 puis 1 non obtenu")
+        Dim MesPassages As List(Of Passage) = LirePassagesFichier()
+        Assert.Contains(MesPassages, Function(p) p.IdConcurrent = Id2 AndAlso p.TR = 2 AndAlso p.TpsCumule = 60000)
+        Assert.Contains(MesPassages, Function(p) p.IdConcurrent = Id1 AndAlso p.TR = 1 AndAlso p.TpsCumule = 65000)
+        Assert.Equal(60000, Concurrent("2").TpsCumule)
+    End Sub
+
+    <Fact>
+    Public Sub PassageManuelF12AttribueAuConcurrent()
+        OuvrirChronometrage()
+        DonnerDrapeauVert()
+
+        Touche(Keys.F12)
+        Dim Fenetre As FormPassageManuel = Chrono.frmPassageManuel
+        Assert.NotNull(Fenetre)
+        Assert.Equal(1, Fenetre.IndexPassageManuel.Count)
+        Dim IdPassage As Integer = Fenetre.IndexPassageManuel(0).IdPassage
+
+        Fenetre.cbConcurrent.Text = "1"
+        Fenetre.btValider.PerformClick()
+        Application.DoEvents()
+
+        Dim MonPassage As Passage = Passages.LirePassageFichier(Fichiers.ObtenirFichierPassage(MaCourse.PathFichier), IdPassage)
+        Assert.Equal(Concurrent("1").Id, MonPassage.IdConcurrent)
+        Assert.Equal(0, CInt(MonPassage.Reception))
+        Assert.NotEqual(Constantes.TEMPS_MAX, Concurrent("1").TpsCumule)
+        Assert.Equal(Constantes.TEMPS_MAX, Concurrent("2").TpsCumule)
+        Assert.Null(Chrono.frmPassageManuel)
+    End Sub
+
+    <Fact>
+    Public Sub DrapeauxRougeEtDamierChangentLaCourse()
+        OuvrirChronometrage()
+        DonnerDrapeauVert()
+
+        Touche(Keys.F7)
+        Assert.Equal(CByte(Constantes.Drapeaux.Rouge), CByte(Chrono.AfficherParamCourse.DrapeauCourse))
+        Assert.Equal(CByte(Constantes.Drapeaux.Rouge), CByte(Course.LireParamCourse(MaCourse.PathFichier).DrapeauCourse))
+
+        Touche(Keys.F8)
+        Assert.Equal(CByte(Constantes.Drapeaux.Damier), CByte(Chrono.AfficherParamCourse.DrapeauCourse))
+        Assert.Equal(CByte(Constantes.Drapeaux.Damier), CByte(Course.LireParamCourse(MaCourse.PathFichier).DrapeauCourse))
+
+        Dim Drapeaux As Byte() = LirePassagesFichier().Where(Function(p) p.IdConcurrent = Guid.Empty AndAlso p.TR = -1).Select(Function(p) p.Drapeau).ToArray
+        Assert.Equal({CByte(Constantes.Drapeaux.Vert), CByte(Constantes.Drapeaux.Rouge), CByte(Constantes.Drapeaux.Damier)}, Drapeaux)
+    End Sub
+
+    <Fact>
+    Public Sub TranspondeurInconnuNonIdentifiePuisIdentifie()
+        OuvrirChronometrage()
+        DonnerDrapeauVert()
+
+        EnvoyerPassage(999, 50000)
+        Dim Inconnu As DataSetElite.ConcurentsRow = Nothing
+        Assert.True(Attendre(Function()
+                                 Inconnu = MaFenetre.ConcurrentsAfficher.dtConcurrents.Cast(Of DataSetElite.ConcurentsRow).FirstOrDefault(Function(c) c.RowState <> DataRowState.Deleted AndAlso c.NonIdentifier)
+                                 Return Inconnu IsNot Nothing
+                             End Function), "aucun concurrent non identifié")
+        Assert.Equal(999, Inconnu.TR1)
+        Assert.Equal(Constantes.VALEUR_INCONNUE, Inconnu.Numero)
+        Dim IdInconnu As Guid = Inconnu.Id
+        Assert.Contains(LirePassagesFichier(), Function(p) p.TR = 999 AndAlso p.IdConcurrent = IdInconnu)
+
+        Dim Pilote2 As DataSetElite.ConcurentsRow = Concurrent("2")
+        Chrono.IdentifierConcurrentTRSelect(Inconnu, Pilote2, False, False)
+
+        Assert.DoesNotContain(MaFenetre.ConcurrentsAfficher.dtConcurrents.Cast(Of DataSetElite.ConcurentsRow), Function(c) c.RowState <> DataRowState.Deleted AndAlso c.NonIdentifier)
+        Assert.Equal(999, Concurrent("2").TR2)
+        Assert.Contains(LirePassagesFichier(), Function(p) p.TR = 999 AndAlso p.IdConcurrent = Pilote2.Id)
+        Assert.Equal(50000, Concurrent("2").TpsCumule)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Contexte.Dispose()
+        Decodeur.Close()
+        FormDemarrage.MySettings.CourseEnCours = ""
+        FormDemarrage.MySettings.MesChronometres = New Chronometres
+        If SauvegardeSettings IsNot Nothing Then File.WriteAllBytes(FichierSettings, SauvegardeSettings)
+    End Sub
+End Class
