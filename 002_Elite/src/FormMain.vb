@@ -389,4 +389,33 @@ Partial Public Class FormMain
         MesIntitulesChamps = New IntituleChamps(FormDemarrage.MySettings.Langue)
     End Sub
 
+    ''' <summary>
+    ''' Ouvre l'épreuve choisie ou créée dans la liste des épreuves.
+    ''' </summary>
+    Private Sub tsmiOuvrirEvenement_Click(ByVal sender As Object, ByVal e As EventArgs) Handles tsmiOuvrirEvenement.Click
+        Dim CheminEvenement As String
+        Using frm As New FormEvenement
+            If frm.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+            CheminEvenement = frm.CheminEvenement
+        End Using
+        OuvrirEvenement(CheminEvenement)
+    End Sub
+
+    ''' <summary>
+    ''' Paramètres de l'épreuve ouverte (enregistrés par le dialogue), puis son modèle de
+    ''' discipline est appliqué et la vue en cours rechargée.
+    ''' </summary>
+    Private Sub tsmiEvenementParametre_Click(ByVal sender As Object, ByVal e As EventArgs) Handles tsmiEvenementParametre.Click
+        If MonEvenementOuvert Is Nothing OrElse EpreuveLectureSeule Then Exit Sub
+        Using frm As New FormEvenement(MonEvenementOuvert)
+            If frm.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+        End Using
+        ChangementModeleEvenement(MonEvenementOuvert.ModeleDiscipline)
+        RechargeIntituleChamps()
+        Me.Text = FormDemarrage.TitreLogiciel & " - " & MonEvenementOuvert.ToString() & TexteInfo
+        ' Le nom de l'épreuve figure dans la liste des épreuves récentes
+        AfficherEventRecentsMenuItem()
+        If IndexFormActive <> 0 Then MenuGauche_BoutonClick(IndexFormActive)
+    End Sub
+
 End Class

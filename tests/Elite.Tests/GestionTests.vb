@@ -92,6 +92,18 @@ Public Class GestionTests
     End Sub
 
     <Fact>
+    Public Sub EpreuveCreeeParametreeEtOuverte()
+        Assert.Null(FormEvenement.CreerNouvelEvenement(" ", Date.Today, Date.Today, -1))
+        Dim Nouvelle As Evenement = FormEvenement.CreerNouvelEvenement("Nouvelle", Date.Today, Date.Today.AddDays(1), -1)
+        Assert.False(FormEvenement.EnregistrerParametres(Nouvelle, "Renommée", Date.Today, Date.Today.AddDays(-1), 0))
+        Assert.True(FormEvenement.EnregistrerParametres(Nouvelle, "Renommée", Date.Today, Date.Today, 0))
+
+        Dim MaFenetre As FormMain = Contexte.Demarrer(Nouvelle)
+        Assert.Equal("Renommée", MaFenetre.MonEvenementOuvert.NomEvenement)
+        Assert.Equal(0, MaFenetre.MonEvenementOuvert.ModeleDiscipline)
+    End Sub
+
+    <Fact>
     Public Sub CourseSansNomRefusee()
         Dim MaCourseEditee As New Course
         Using frm As New FormCourse(MaCourseEditee)
