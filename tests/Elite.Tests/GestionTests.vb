@@ -103,6 +103,41 @@ Public Class GestionTests
         Assert.Equal(0, MaFenetre.MonEvenementOuvert.ModeleDiscipline)
     End Sub
 
+    ' Répond au prochain dialogue T qui s'ouvre : Remplir y saisit, puis Entrée (son AcceptButton).
+    Private Shared Sub RepondreAuDialogue(Of T As Form)(ByVal Remplir As Action(Of T))
+        Dim Minuterie As New System.Windows.Forms.Timer With {.Interval = 100}
+        AddHandler Minuterie.Tick, Sub()
+                                       Dim Dialogue As T = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(f) f.Visible)
+                                       If Dialogue Is Nothing Then Exit Sub
+                                       Minuterie.Stop()
+                                       Remplir(Dialogue)
+                                       CType(Dialogue.AcceptButton, Button).PerformClick()
+                                   End Sub
+        Minuterie.Start()
+    End Sub
+
+    Private Shared Function PremierTexte(ByVal Parent As Control) As TextBox
+        For Each Controle As Control In Parent.Controls
+            Dim Trouve As TextBox = If(TypeOf Controle Is TextBox, CType(Controle, TextBox), PremierTexte(Controle))
+            If Trouve IsNot Nothing Then Return Trouve
+        Next
+        Return Nothing
+    End Function
+
+    <Fact>
+    Public Sub DossierPuisCourseCreesParLeursDialogues()
+        Dim MaFenetre As FormMain = Ouvrir("Dossier")
+        RepondreAuDialogue(Of FormDossier)(Sub(f) PremierTexte(f).Text = "Dossier 2")
+        MaFenetre.tsmiGestionDossierCreer.PerformClick()
+        Dim NouveauDossier As Dossier = Dossier.ObtenirTousDossier(MonEvenement.Path).Single(Function(d) d.NomDossier = "Dossier 2")
+
+        ' Le nouveau dossier est choisi dans l'arbre : la course y est créée
+        RepondreAuDialogue(Of FormCourse)(Sub(f) f.txtNomCourse.Text = "Course 2")
+        MaFenetre.tsmiGestionCourseCreer.PerformClick()
+        Assert.Equal("Course 2", Course.ObtenirToutesCourses(MonEvenement.Path, Fichiers.ObtenirNumeroDossier(NouveauDossier.PathFichier)).Single.NomCourse)
+        Assert.Equal("Course 2", MaFenetre.MenuGauche.tvCourse.SelectedNode.Text)
+    End Sub
+
     <Fact>
     Public Sub CourseSansNomRefusee()
         Dim MaCourseEditee As New Course
