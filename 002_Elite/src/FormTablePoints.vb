@@ -124,6 +124,7 @@ Public Class FormTablePoints
         btAnnuler.Text = My.Resources.lang.Annuler
         btAnnuler.DialogResult = DialogResult.Cancel
         btAnnuler.CausesValidation = False
+        Me.AcceptButton = btOK
         Me.CancelButton = btAnnuler
 
         Me.Controls.AddRange(New Control() {lblTable, cbTables, btSupprimerTable, lblNom, txtNom, lblType, cbType, lblNombre, numNombre,

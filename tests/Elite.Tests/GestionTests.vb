@@ -139,6 +139,25 @@ Public Class GestionTests
     End Sub
 
     <Fact>
+    Public Sub FusionRecoitLesPointsDUneTable()
+        Fusion.CreerFusion(MonEvenement.Path, New Fusion With {.NomFusion = "Cumul", .TypeFusion = Fusion.TypeFusions.NT, .NumeroDossier = NumeroDossier,
+            .FichiersCourses = {Fichiers.ObtenirRepertoireSousChaine(MaCourse.PathFichier, "Data")}, .NomsCourses = {"M1"}})
+        Dim MaFenetre As FormMain = Ouvrir("Cumul")
+        MaFenetre.tsmiGestionFusionRecalculer.PerformClick()
+
+        ' Une table nommée, ses points générés (25 au premier), puis validée
+        RepondreAuDialogue(Of FormTablePoints)(Sub(f)
+                                                   PremierTexte(f).Text = "Table"
+                                                   f.Controls.OfType(Of Button).Single(Function(b) b.Text = Global.Elite.My.Resources.lang.Generer).PerformClick()
+                                               End Sub)
+        MaFenetre.tsmiGestionFusionAttribuerPoints.PerformClick()
+        Dim Classement() As DataRow = New Concurrents(Fichiers.ObtenirFichierConcurrent(Global.Elite.My.MyProject.Forms.FormGestion.MaFusion.PathFichier)).dtConcurrents.Select("", "Position")
+        Assert.Equal(25.0F, CSng(Classement(0)("Points")))
+        Assert.Equal(25.0F, CSng(Classement(0)("TotalPoints")))
+        Assert.NotEqual(25.0F, CSng(Classement(1)("Points")))
+    End Sub
+
+    <Fact>
     Public Sub CourseSansNomRefusee()
         Dim MaCourseEditee As New Course
         Using frm As New FormCourse(MaCourseEditee)
