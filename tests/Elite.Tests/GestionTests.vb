@@ -158,6 +158,33 @@ Public Class GestionTests
     End Sub
 
     <Fact>
+    Public Sub FusionEtCopieCreeesPuisModifieesParLeursDialogues()
+        Dim Autre As Concurrents = Nothing
+        Contexte.CreerCourse(MonEvenement, MonDossier, Constantes.TypeClassement.MT, {}, Autre)
+        Dim MaFenetre As FormMain = Ouvrir("Dossier")
+        RepondreAuDialogue(Of FormFusion)(Sub(f)
+                                              PremierTexte(f).Text = "Cumul"
+                                              f.dgvCourses.Rows(0).Cells(0).Value = True
+                                          End Sub)
+        MaFenetre.tsmiGestionFusionCreer.PerformClick()
+        Assert.Equal(1, Fusion.ObtenirToutesFusions(MonEvenement.Path, NumeroDossier).Single(Function(m) m.NomFusion = "Cumul").FichiersCourses.Length)
+
+        RepondreAuDialogue(Of FormCopieConcurrent)(Sub(f)
+                                                       PremierTexte(f).Text = "Finale"
+                                                       f.clbSources.SetItemChecked(0, True)
+                                                       f.clbDestinations.SetItemChecked(1, True)
+                                                   End Sub)
+        MaFenetre.tsmiGestionCopieConcurrentCreer.PerformClick()
+        Assert.Equal("Finale", MaFenetre.MenuGauche.tvCourse.SelectedNode.Text)
+
+        RepondreAuDialogue(Of FormCopieConcurrent)(Sub(f) PremierTexte(f).Text = "Finale A")
+        MaFenetre.tsmiGestionCopieConcurrentModifier.PerformClick()
+        Dim MaCopie As CopieConcurrent = CopieConcurrent.ObtenirToutesCopieConcurrents(MonEvenement.Path, NumeroDossier).Single
+        Assert.Equal("Finale A", MaCopie.NomCopie)
+        Assert.Equal(1, MaCopie.CoursesDestination.Length)
+    End Sub
+
+    <Fact>
     Public Sub CourseSansNomRefusee()
         Dim MaCourseEditee As New Course
         Using frm As New FormCourse(MaCourseEditee)
