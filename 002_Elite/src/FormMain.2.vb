@@ -831,4 +831,33 @@ Partial Public Class FormMain
             FormChronometrage.ArreterCourse()
         End If
     End Sub
+
+    Private Sub tsmiChampionnatCreer_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiChampionnatCreer.Click, tsmiChampionnatModifier.Click
+        FormChampionnat.AjouterModifierFusionChampionnat(sender Is tsmiChampionnatCreer)
+    End Sub
+
+    ''' <summary>
+    ''' Relit les résultats des manches du championnat choisi, le reclasse et l'affiche.
+    ''' </summary>
+    Private Sub tsmiChampionnatRecalculer_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiChampionnatRecalculer.Click
+        If ChampionnatDernierNoeud = "" Then Exit Sub
+        Dim MonChampionnat As FusionChampionnat = FusionChampionnat.LireParamFusionChampionnat(ChampionnatDernierNoeud)
+        If MonChampionnat Is Nothing Then Exit Sub
+        MonChampionnat.CollecterManches()
+        MonChampionnat.CalculClassement(False)
+        MenuGauche_BoutonClick(FormActive.Championnat)
+    End Sub
+
+    Private Sub tsmiChampionnatSupprimer_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiChampionnatSupprimer.Click
+        If ChampionnatDernierNoeud = "" Then Exit Sub
+        If MessageBox.Show(My.Resources.lang.Supprimer & " ?", FormDemarrage.TitreLogiciel, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
+            SupprimerChampionnat()
+        End If
+    End Sub
+
+    Friend Sub SupprimerChampionnat()
+        FusionChampionnat.SupprimerFusionChampionnat(ChampionnatDernierNoeud)
+        ChampionnatDernierNoeud = ""
+        MenuGauche_BoutonClick(FormActive.Championnat)
+    End Sub
 End Class

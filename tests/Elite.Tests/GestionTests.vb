@@ -185,6 +185,25 @@ Public Class GestionTests
     End Sub
 
     <Fact>
+    Public Sub ChampionnatRecalculePuisSupprimeDepuisLeMenu()
+        For Each MonConcurrent As DataSetElite.ConcurentsRow In MesConcurrents.dtConcurrents.Rows
+            MonConcurrent.TotalPoints = If(MonConcurrent.Numero = "1", 20, 25)
+        Next
+        MesConcurrents.Ecrire()
+        Dim MonChampionnat As New FusionChampionnat With {.NomChampionnat = "Championnat", .FichiersCourses = {Fichiers.ObtenirRepertoireSousChaine(MaCourse.PathFichier, "Data")}, .NomsCourses = {"M1"}, .TitreCourses = {"M1"}}
+        MonChampionnat.PathFichier = FusionChampionnat.CreerChampionnat(MonChampionnat)
+
+        Dim MaFenetre As FormMain = Contexte.Demarrer(MonEvenement)
+        MaFenetre.MenuGauche_BoutonClick(Constantes.FormActive.Championnat)
+        MaFenetre.tsmiChampionnatRecalculer.PerformClick()
+        Assert.Equal({"2", "1"}, MaFenetre.ConcurrentsAfficher.dtConcurrents.Select("", "Position").Select(Function(r) CStr(r("Numero"))))
+
+        MaFenetre.SupprimerChampionnat()
+        Assert.False(File.Exists(MonChampionnat.PathFichier))
+        Assert.Null(FusionChampionnat.AfficherFusionChampionnat(Constantes.REPERTOIRE_CHAMPIONNAT))
+    End Sub
+
+    <Fact>
     Public Sub CourseSansNomRefusee()
         Dim MaCourseEditee As New Course
         Using frm As New FormCourse(MaCourseEditee)
