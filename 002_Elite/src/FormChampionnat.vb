@@ -14,6 +14,7 @@ Public Class FormChampionnat
         dgvChampionnat.Dock = DockStyle.Fill
         dgvChampionnat.AllowUserToAddRows = False
         dgvChampionnat.ReadOnly = True
+        dgvChampionnat.SelectionMode = DataGridViewSelectionMode.FullRowSelect
         Me.Controls.Add(dgvChampionnat)
     End Sub
 

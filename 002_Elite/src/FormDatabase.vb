@@ -20,6 +20,7 @@ Public Class FormDatabase
         dgvDatabase.Dock = DockStyle.Fill
         dgvDatabase.AllowUserToAddRows = False
         dgvDatabase.ReadOnly = True
+        dgvDatabase.SelectionMode = DataGridViewSelectionMode.FullRowSelect
         lbDossiers.Dock = DockStyle.Right
         lbDossiers.Width = 200
         Me.Controls.Add(dgvDatabase)

@@ -24,6 +24,7 @@ Public Class FormGestion
         dgvGestion.Dock = DockStyle.Fill
         dgvGestion.AllowUserToAddRows = False
         dgvGestion.ReadOnly = True
+        dgvGestion.SelectionMode = DataGridViewSelectionMode.FullRowSelect
         dgvGestion.ContextMenuStrip = cmsGestion
         cmsGestion.Items.Add(My.Resources.lang.Copier, My.Resources.Copier16x16, Sub() FormMain.tsmiCopier.PerformClick())
         cmsGestion.Items.Add(My.Resources.lang.Coller, My.Resources.Coller16x16, Sub() FormMain.tsmiColler.PerformClick())

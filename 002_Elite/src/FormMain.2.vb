@@ -860,4 +860,40 @@ Partial Public Class FormMain
         ChampionnatDernierNoeud = ""
         MenuGauche_BoutonClick(FormActive.Championnat)
     End Sub
+
+    ' Grille des concurrents de la vue active
+    Private Function GrilleActive() As DataGridViewConcurrent
+        Select Case IndexFormActive
+            Case FormActive.Chronometrage : Return FormChronometrage.dgvClassement
+            Case FormActive.Championnat : Return FormChampionnat.dgvChampionnat
+            Case FormActive.BaseDonnee : Return FormDatabase.dgvDatabase
+        End Select
+        Return FormGestion.dgvGestion
+    End Function
+
+    Private Sub tsmiSelectAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiSelectAll.Click
+        GrilleActive().SelectAll()
+    End Sub
+
+    ''' <summary>
+    ''' Met les concurrents choisis dans la grille de la vue active dans les concurrents copiés.
+    ''' </summary>
+    Private Sub tsmiCopier_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiCopier.Click
+        If ConcurrentsAfficher Is Nothing Then Exit Sub
+        MesConcurrentsCopies = New ConcurrentsCopies
+        For Each Id As Guid In GrilleActive().GetIdConcurrentsSelected
+            Dim MonConcurrent As DataSetElite.ConcurentsRow = ConcurrentsAfficher.dtConcurrents.FindById(Id)
+            If MonConcurrent IsNot Nothing Then MesConcurrentsCopies.CopierConcurrent(New ConcurrentCopie(MonConcurrent))
+        Next
+        tsmiColler.Enabled = MesConcurrentsCopies.Concurrent.Count > 0 AndAlso IndexFormActive = FormActive.Gestion
+    End Sub
+
+    ''' <summary>
+    ''' Colle les concurrents copiés, avec leur Id, dans la liste du noeud choisi de la gestion.
+    ''' </summary>
+    Private Sub tsmiColler_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiColler.Click
+        If ConcurrentsAfficher Is Nothing OrElse EpreuveLectureSeule OrElse IndexFormActive <> FormActive.Gestion Then Exit Sub
+        MesConcurrentsCopies.CollerConcurrent(ConcurrentsAfficher, False, True, False, False, False, True, If(FormGestion.Affichage = TypeNoeudGestion.Database, ConcurrentsCopies.TypeDestination.Database, ConcurrentsCopies.TypeDestination.Course))
+        FormGestion.RafraichirConcurrent()
+    End Sub
 End Class

@@ -204,6 +204,17 @@ Public Class GestionTests
     End Sub
 
     <Fact>
+    Public Sub ConcurrentsDeLaCourseCopiesEtCollesDansLeDossier()
+        Dim MaFenetre As FormMain = Ouvrir(MaCourse.NomCourse)
+        MaFenetre.tsmiSelectAll.PerformClick()
+        MaFenetre.tsmiCopier.PerformClick()
+        MaFenetre.MenuGauche.tvCourse.SelectedNode = MaFenetre.MenuGauche.tvCourse.SelectedNode.Parent
+        Application.DoEvents()
+        MaFenetre.tsmiColler.PerformClick()
+        Assert.Equal(MesConcurrents.dtConcurrents.Select("", "Numero").Select(Function(r) r("Id")), New Concurrents(Fichiers.ObtenirFichierConcurrent(MonDossier.PathFichier)).dtConcurrents.Select("", "Numero").Select(Function(r) r("Id")))
+    End Sub
+
+    <Fact>
     Public Sub CourseSansNomRefusee()
         Dim MaCourseEditee As New Course
         Using frm As New FormCourse(MaCourseEditee)
