@@ -696,7 +696,7 @@ Partial Public Class FormMain
 
         Dim MesCopies As New ConcurrentsCopies
         For Each MonConcurrent As DataSetElite.ConcurentsRow In New Concurrents(Fichiers.ObtenirFichierConcurrent(Source)).dtConcurrents.Rows
-            MesCopies.CopierConcurrent(New ConcurrentCopie(MonConcurrent))
+            MesCopies.CopierConcurrent(MonConcurrent)
         Next
         MesCopies.CollerConcurrent(New Concurrents(Fichiers.ObtenirFichierConcurrent(GestionDernierNoeud)), False, True, AvecPassages, AvecPassages, AvecPassages, True, ConcurrentsCopies.TypeDestination.Course)
         If AvecPassages AndAlso File.Exists(Fichiers.ObtenirFichierPassage(Source)) Then File.Copy(Fichiers.ObtenirFichierPassage(Source), Fichiers.ObtenirFichierPassage(GestionDernierNoeud), True)
@@ -813,7 +813,7 @@ Partial Public Class FormMain
         If FormGestion.Affichage <> TypeNoeudGestion.Dossier OrElse GestionDernierNoeud = "" Then Exit Sub
         MesConcurrentsCopies = New ConcurrentsCopies
         For Each MonConcurrent As DataSetElite.ConcurentsRow In New Concurrents(Fichiers.ObtenirFichierConcurrent(GestionDernierNoeud)).dtConcurrents.Rows
-            MesConcurrentsCopies.CopierConcurrent(New ConcurrentCopie(MonConcurrent))
+            MesConcurrentsCopies.CopierConcurrent(MonConcurrent)
         Next
         tsmiColler.Enabled = MesConcurrentsCopies.Concurrent.Count > 0
     End Sub
@@ -883,7 +883,7 @@ Partial Public Class FormMain
         MesConcurrentsCopies = New ConcurrentsCopies
         For Each Id As Guid In GrilleActive().GetIdConcurrentsSelected
             Dim MonConcurrent As DataSetElite.ConcurentsRow = ConcurrentsAfficher.dtConcurrents.FindById(Id)
-            If MonConcurrent IsNot Nothing Then MesConcurrentsCopies.CopierConcurrent(New ConcurrentCopie(MonConcurrent))
+            If MonConcurrent IsNot Nothing Then MesConcurrentsCopies.CopierConcurrent(MonConcurrent)
         Next
         tsmiColler.Enabled = MesConcurrentsCopies.Concurrent.Count > 0 AndAlso IndexFormActive = FormActive.Gestion
     End Sub
