@@ -117,7 +117,7 @@ Public Class FormFicheConcurrent
     ''' Converts a text to the type of the column; False when it cannot be. An empty text gives the
     ''' default value of the column.
     ''' </summary>
-    Private Function Convertir(ByVal MaColonne As DataColumn, ByVal Texte As String, ByRef Valeur As Object) As Boolean
+    Friend Shared Function Convertir(ByVal MaColonne As DataColumn, ByVal Texte As String, ByRef Valeur As Object) As Boolean
         If MaColonne.DataType Is GetType(String) Then
             If MaColonne.MaxLength > 0 AndAlso Texte.Length > MaColonne.MaxLength Then Texte = Texte.Substring(0, MaColonne.MaxLength)
             Valeur = Texte

@@ -54,8 +54,9 @@ Public Class FormGestion
         dgvGestion.AfficherConcurrents(TrierConcurrents("StatutMasquer, Position"), MonParametre)
     End Sub
 
+    ' Sans les concurrents masqués tant que le bouton de FormMain qui les masque est enfoncé
     Private Function TrierConcurrents(ByVal Tri As String) As DataSetElite.ConcurentsRow()
-        Return CType(FormMain.ConcurrentsAfficher.dtConcurrents.Select("", Tri), DataSetElite.ConcurentsRow())
+        Return CType(FormMain.ConcurrentsAfficher.dtConcurrents.Select(If(FormMain.tsbConcurrentMasquer.Checked, "StatutMasquer=False", ""), Tri), DataSetElite.ConcurentsRow())
     End Function
 
     ''' <summary>
@@ -68,6 +69,34 @@ Public Class FormGestion
             If MonConcurrent IsNot Nothing Then MonConcurrent.Delete()
         Next
         FormMain.ConcurrentsAfficher.Ecrire()
+        AfficherConcurrents()
+    End Sub
+
+    ''' <summary>
+    ''' Fiche du concurrent double-cliqué : ses changements sont enregistrés dans la liste et, si
+    ''' demandé, dans les autres listes de l'épreuve et dans la base de données.
+    ''' </summary>
+    Friend Sub dgvGestion_CellDoubleClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles dgvGestion.CellDoubleClick
+        If e.RowIndex < 0 OrElse FormMain.EpreuveLectureSeule Then Exit Sub
+        Dim MonConcurrent As DataSetElite.ConcurentsRow = FormMain.ConcurrentsAfficher.dtConcurrents.FindById(CType(dgvGestion.Rows(e.RowIndex).Tag, Guid))
+        Dim MesCopies As New ConcurrentsCopies
+        If MonConcurrent Is Nothing Then Exit Sub
+
+        Using frmFiche As New FormFicheConcurrent(New DataSetElite.ConcurentsRow() {MonConcurrent}, My.Resources.lang.ModifierConcurrent)
+            If frmFiche.ShowDialog(FormMain) <> DialogResult.OK Then Exit Sub
+            FormMain.ConcurrentsAfficher.Ecrire()
+            MesCopies.CopierConcurrent(MonConcurrent)
+            If frmFiche.chkEnregistrerDossier.Checked Then MesCopies.UpdateConcurrentDansEvenement(FormMain.ConcurrentsAfficher.Fichier)
+            If frmFiche.chkEnregistrerDatabase.Checked Then MesCopies.UpdateConcurrentDansDatabase()
+        End Using
+        AfficherConcurrents()
+    End Sub
+
+    ''' <summary>
+    ''' Remontre les concurrents du noeud choisi : une course ou une fusion dans l'ordre du
+    ''' classement, la base ou un dossier dans l'ordre de leur tri.
+    ''' </summary>
+    Friend Sub AfficherConcurrents()
         If Affichage = TypeNoeudGestion.Course OrElse Affichage = TypeNoeudGestion.Fusion Then
             RafraichirConcurrent()
         ElseIf Affichage = TypeNoeudGestion.Database Then

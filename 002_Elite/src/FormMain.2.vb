@@ -889,11 +889,221 @@ Partial Public Class FormMain
     End Sub
 
     ''' <summary>
-    ''' Colle les concurrents copiés, avec leur Id, dans la liste du noeud choisi de la gestion.
+    ''' Colle les concurrents copiés, avec leur Id, dans la liste de la vue active : le noeud
+    ''' choisi de la gestion, la course affichée du chronométrage ou la base de données. Rien
+    ''' n'est collé quand le collage est désactivé (course réseau en cours).
     ''' </summary>
     Private Sub tsmiColler_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiColler.Click
-        If ConcurrentsAfficher Is Nothing OrElse EpreuveLectureSeule OrElse IndexFormActive <> FormActive.Gestion Then Exit Sub
-        MesConcurrentsCopies.CollerConcurrent(ConcurrentsAfficher, False, True, False, False, False, True, If(FormGestion.Affichage = TypeNoeudGestion.Database, ConcurrentsCopies.TypeDestination.Database, ConcurrentsCopies.TypeDestination.Course))
-        FormGestion.RafraichirConcurrent()
+        If ConcurrentsAfficher Is Nothing OrElse EpreuveLectureSeule OrElse Not tsmiColler.Enabled Then Exit Sub
+        Select Case IndexFormActive
+            Case FormActive.Gestion
+                MesConcurrentsCopies.CollerConcurrent(ConcurrentsAfficher, False, True, False, False, False, True, If(FormGestion.Affichage = TypeNoeudGestion.Database, ConcurrentsCopies.TypeDestination.Database, ConcurrentsCopies.TypeDestination.Course))
+                FormGestion.AfficherConcurrents()
+            Case FormActive.Chronometrage
+                MesConcurrentsCopies.CollerConcurrent(ConcurrentsAfficher, False, True, False, False, False, True, ConcurrentsCopies.TypeDestination.Course)
+                FormChronometrage.RecalculerClassement()
+            Case FormActive.BaseDonnee
+                MesConcurrentsCopies.CollerConcurrent(ConcurrentsAfficher, False, True, False, False, False, True, ConcurrentsCopies.TypeDestination.Database)
+                FormDatabase.AfficherConcurrentsDatabase()
+        End Select
+    End Sub
+
+    ''' <summary>
+    ''' Ouvre la grille de saisie des concurrents affichés pour un modèle de colonnes ; les
+    ''' valeurs validées sont enregistrées et la vue active les remontre.
+    ''' </summary>
+    Private Sub ModifierConcurrentsGrille(ByVal Titre As String, ByVal TypeModele As DataGridViewConcurrent.TypeModeleColonnes, ByVal FichierModele As String, ByVal Tri As String, ByVal ColonnesModifiables() As String)
+        If ConcurrentsAfficher Is Nothing OrElse EpreuveLectureSeule Then Exit Sub
+        Using frm As New FormConcurrentsGrille(Titre, ConcurrentsAfficher, TypeModele, FichierModele, Tri, ColonnesModifiables)
+            If frm.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+        End Using
+        Select Case IndexFormActive
+            Case FormActive.Chronometrage
+                FormChronometrage.RecalculerClassement()
+            Case FormActive.BaseDonnee
+                ConcurrentsAfficher.Ecrire()
+                FormDatabase.AfficherConcurrentsDatabase()
+            Case Else
+                ConcurrentsAfficher.Ecrire()
+                FormGestion.AfficherConcurrents()
+        End Select
+    End Sub
+
+    Private Sub tsmiPositionDepartConcurrent_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiPositionDepartConcurrent.Click
+        ModifierConcurrentsGrille(tsmiPositionDepartConcurrent.Text, DataGridViewConcurrent.TypeModeleColonnes.PositionDepart, Constantes.FICHIER_TEMPLATE_POSITION, "PositionDepart, Numero", New String() {"PositionDepart"})
+    End Sub
+
+    Private Sub tsmiHoraireDepartConcurrent_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiHoraireDepartConcurrent.Click
+        ModifierConcurrentsGrille(tsmiHoraireDepartConcurrent.Text, DataGridViewConcurrent.TypeModeleColonnes.HoraireDepart, Constantes.FICHIER_TEMPLATE_HORAIRE, "HoraireDepart, PositionDepart", New String() {"HoraireDepart"})
+    End Sub
+
+    Private Sub tsmiDistanceConcurrents_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiDistanceConcurrents.Click
+        ModifierConcurrentsGrille(tsmiDistanceConcurrents.Text, DataGridViewConcurrent.TypeModeleColonnes.Distance, Constantes.FICHIER_TEMPLATE_DISTANCE, "PositionDepart, Numero", New String() {"DistanceDepart", "DistanceTour", "DistanceFinale"})
+    End Sub
+
+    Private Sub tsmiAttributionTRConcurrent_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiAttributionTRConcurrent.Click
+        ModifierConcurrentsGrille(tsmiAttributionTRConcurrent.Text, DataGridViewConcurrent.TypeModeleColonnes.IdentifierTR, Constantes.FICHIER_TEMPLATE_IDENTIFIER, "Numero", New String() {"TR1"})
+    End Sub
+
+    ''' <summary>
+    ''' Recherche un texte (les recherches précédentes sont proposées) dans la grille de la vue
+    ''' active, à partir de la ligne qui suit la ligne choisie.
+    ''' </summary>
+    Private Sub tsmiRechercherConcurrent_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiRechercherConcurrent.Click
+        Using frm As New FormModeles(MesRecherches.ToArray, If(MesRecherches.Count > 0, MesRecherches(0), ""))
+            frm.Text = tsmiRechercherConcurrent.Text
+            If frm.ShowDialog(Me) <> DialogResult.OK OrElse frm.cbListeModele.Text = "" Then Exit Sub
+            MesRecherches.Remove(frm.cbListeModele.Text)
+            MesRecherches.Insert(0, frm.cbListeModele.Text)
+        End Using
+        RechercherConcurrent(MesRecherches(0))
+    End Sub
+
+    Private ReadOnly MesRecherches As New List(Of String)
+
+    ''' <summary>
+    ''' Choisit la première ligne, après la ligne choisie puis depuis le début, dont une cellule
+    ''' contient le texte (sans tenir compte de la casse) ; False si aucune.
+    ''' </summary>
+    Friend Function RechercherConcurrent(ByVal Texte As String) As Boolean
+        Dim MaGrille As DataGridViewConcurrent = GrilleActive()
+        Dim Depart As Integer = If(MaGrille.CurrentRow Is Nothing, 0, MaGrille.CurrentRow.Index + 1)
+
+        For n As Integer = 0 To MaGrille.Rows.Count - 1
+            Dim MaLigne As DataGridViewRow = MaGrille.Rows((Depart + n) Mod MaGrille.Rows.Count)
+            For Each MaCellule As DataGridViewCell In MaLigne.Cells
+                If MaCellule.Value IsNot Nothing AndAlso MaCellule.Value.ToString.IndexOf(Texte, StringComparison.CurrentCultureIgnoreCase) <> -1 Then
+                    MaGrille.ClearSelection()
+                    MaGrille.CurrentCell = MaCellule
+                    MaLigne.Selected = True
+                    Return True
+                End If
+            Next
+        Next
+        Return False
+    End Function
+
+    ''' <summary>
+    ''' Masque les concurrents masqués (StatutMasquer) dans la gestion et le chronométrage, ou
+    ''' les remontre.
+    ''' </summary>
+    Private Sub tsbConcurrentMasquer_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbConcurrentMasquer.Click
+        ConcurrentMasquerIcone(Not tsbConcurrentMasquer.Checked)
+        If IndexFormActive = FormActive.Chronometrage Then
+            FormChronometrage.AfficherConcurrentsCourse(ConcurrentsAfficher)
+        ElseIf IndexFormActive = FormActive.Gestion AndAlso ConcurrentsAfficher IsNot Nothing AndAlso FormGestion.Affichage <> TypeNoeudGestion.CopieConcurrent Then
+            FormGestion.AfficherConcurrents()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Choisit le modèle de filtre de la base de données : le noeud de ce modèle, ou celui de
+    ''' toute la base.
+    ''' </summary>
+    Private Sub tsbDatabaseFiltre_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbDatabaseFiltre.Click
+        Dim NomModele As String = If(MenuGauche.tvCourse.SelectedNode Is Nothing OrElse MenuGauche.tvCourse.SelectedNode.Tag Is Nothing, "", MenuGauche.tvCourse.SelectedNode.Text)
+        Using frm As New FormFiltreConcurrent(NomModele)
+            If frm.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+            NomModele = frm.NomModele
+        End Using
+        For Each Noeud As TreeNode In MenuGauche.tvCourse.Nodes
+            If (NomModele = "" AndAlso Noeud.Tag Is Nothing) OrElse (Noeud.Tag IsNot Nothing AndAlso Noeud.Text = NomModele) Then
+                MenuGauche.tvCourse.SelectedNode = Noeud
+                Exit For
+            End If
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Importe dans la liste affichée (base de données, dossier ou course) les concurrents d'un
+    ''' fichier texte.
+    ''' </summary>
+    Private Sub tsmiImporterConcurrentFichier_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiImporterConcurrentFichier.Click
+        Using ofd As New OpenFileDialog
+            ofd.Filter = My.Resources.lang.FichierTexte & "|*.txt;*.csv|*.*|*.*"
+            If ofd.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+            Dim Refusees As Integer = ImporterConcurrentsFichier(ofd.FileName)
+            If Refusees > 0 Then MessageBox.Show(My.Resources.lang.MsgNombreInvalide & " (" & Refusees.ToString & ")", My.Resources.lang.MsgErreur, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Rend le nombre de lignes laissées parce qu'une de leurs valeurs ne convient pas.
+    ''' </summary>
+    Friend Function ImporterConcurrentsFichier(ByVal Fichier As String) As Integer
+        Dim VersBase As Boolean = IndexFormActive = FormActive.BaseDonnee OrElse (IndexFormActive = FormActive.Gestion AndAlso FormGestion.Affichage = TypeNoeudGestion.Database)
+        Dim Refusees As Integer
+        If ConcurrentsAfficher Is Nothing OrElse EpreuveLectureSeule Then Return 0
+        If Not VersBase AndAlso Not (IndexFormActive = FormActive.Gestion AndAlso (FormGestion.Affichage = TypeNoeudGestion.Dossier OrElse FormGestion.Affichage = TypeNoeudGestion.Course)) Then Return 0
+
+        Using frm As New FormImportConcurrent(Fichier)
+            If frm.ShowDialog(Me) <> DialogResult.OK Then Return 0
+            Refusees = FormImportConcurrent.ImporterConcurrents(ConcurrentsAfficher, Fichier, frm.Separateur, frm.Colonnes, frm.chkTitre.Checked, If(VersBase, ConcurrentsCopies.TypeDestination.Database, ConcurrentsCopies.TypeDestination.Course))
+        End Using
+        If IndexFormActive = FormActive.BaseDonnee Then FormDatabase.AfficherConcurrentsDatabase() Else FormGestion.AfficherConcurrents()
+        Return Refusees
+    End Function
+
+    ''' <summary>
+    ''' Exporte la grille de la vue active dans un fichier texte : les titres de ses colonnes puis
+    ''' une ligne par concurrent, valeurs séparées par des tabulations.
+    ''' </summary>
+    Private Sub tsmiExporterConcurrentFichier_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiExporterConcurrentFichier.Click
+        Using sfd As New SaveFileDialog
+            sfd.Filter = My.Resources.lang.FichierTexte & "|*.txt"
+            If sfd.ShowDialog(Me) = DialogResult.OK Then ExporterConcurrentsFichier(sfd.FileName)
+        End Using
+    End Sub
+
+    Friend Sub ExporterConcurrentsFichier(ByVal Fichier As String)
+        Dim MaGrille As DataGridViewConcurrent = GrilleActive()
+        Dim MesColonnes() As DataGridViewColumn = MaGrille.Columns.Cast(Of DataGridViewColumn).Where(Function(c) c.Name <> "Image").OrderBy(Function(c) c.DisplayIndex).ToArray
+        Using Writer As New StreamWriter(Fichier, False, System.Text.Encoding.Default)
+            Writer.WriteLine(String.Join(vbTab, MesColonnes.Select(Function(c) c.HeaderText)))
+            For Each MaLigne As DataGridViewRow In MaGrille.Rows
+                Writer.WriteLine(String.Join(vbTab, MesColonnes.Select(Function(c) Convert.ToString(MaLigne.Cells(c.Index).Value))))
+            Next
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Les actions sur un championnat ne sont offertes que pour un championnat choisi.
+    ''' </summary>
+    Private Sub cmsChampionnat_Opening(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles cmsChampionnat.Opening
+        For Each Item As ToolStripMenuItem In New ToolStripMenuItem() {tsmiChampionnatRecalculer, tsmiChampionnatModifier, tsmiChampionnatModifierManche, tsmiChampionnatSupprimer, tsmiChampionnatParametreImpression}
+            Item.Enabled = ChampionnatDernierNoeud <> ""
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Modifie les points d'une manche (choisie par son titre) du championnat choisi, tels qu'ils
+    ''' ont été collectés, puis le reclasse sans collecter de nouveau ses manches.
+    ''' </summary>
+    Private Sub tsmiChampionnatModifierManche_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiChampionnatModifierManche.Click
+        If ChampionnatDernierNoeud = "" Then Exit Sub
+        Dim MonChampionnat As FusionChampionnat = FusionChampionnat.LireParamFusionChampionnat(ChampionnatDernierNoeud)
+        If MonChampionnat Is Nothing OrElse MonChampionnat.TitreCourses Is Nothing OrElse MonChampionnat.TitreCourses.Length = 0 Then Exit Sub
+        Using frm As New FormModeles(MonChampionnat.TitreCourses, MonChampionnat.TitreCourses(0))
+            frm.Text = My.Resources.lang.Manche
+            If frm.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+            ModifierMancheChampionnat(MonChampionnat, Array.IndexOf(MonChampionnat.TitreCourses, frm.cbListeModele.Text))
+        End Using
+    End Sub
+
+    Friend Sub ModifierMancheChampionnat(ByVal MonChampionnat As FusionChampionnat, ByVal Manche As Integer)
+        Dim FichierManches As String = Fichiers.ObtenirFichierChampionnatManche(MonChampionnat.PathFichier)
+        Dim MesManches As FusionChampionnatManches = FusionChampionnatManches.LireFusionChampionnatManche(FichierManches)
+        If Manche = -1 OrElse MesManches Is Nothing OrElse Manche >= MesManches.ResultatManche.Length Then Exit Sub
+
+        Using frm As New FormConcurrentsGrille(tsmiChampionnatModifierManche.Text & " - " & MonChampionnat.TitreCourses(Manche), MesManches.ResultatManche(Manche), DataGridViewConcurrent.TypeModeleColonnes.ResultatFusionChampionnat, Constantes.FICHIER_TEMPLATE_RESULTATFUSIONCHAMPIONNAT, "Position", New String() {"Points", "PenalitePoints"})
+            If frm.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+        End Using
+        For Each MonConcurrent As DataSetElite.ConcurentsRow In MesManches.ResultatManche(Manche).dtConcurrents
+            MonConcurrent.TotalPoints = MonConcurrent.Points + MonConcurrent.PenalitePoints
+        Next
+        FusionChampionnatManches.EcrireFusionChampionnatManche(FichierManches, MesManches)
+        MonChampionnat.ManchesFusionChampionnat = MesManches
+        MonChampionnat.CalculClassement(False)
+        MenuGauche_BoutonClick(FormActive.Championnat)
     End Sub
 End Class

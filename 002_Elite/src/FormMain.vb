@@ -255,6 +255,7 @@ Partial Public Class FormMain
         cbiChronoListeCourse.Visible = EnChrono
         tsmiChronoCourse.Enabled = EnChrono AndAlso Not EpreuveLectureSeule
         tsbDatabaseFiltre.Visible = (IndexFormActive = FormActive.BaseDonnee)
+        tsbConcurrentMasquer.Visible = EnChrono OrElse IndexFormActive = FormActive.Gestion
         MenuGauche.tvCourse.ContextMenuStrip = Nothing
 
         Select Case IndexFormActive

@@ -230,6 +230,170 @@ Public Class GestionTests
         End Using
     End Sub
 
+    ' Le bouton de ce texte, dans le dialogue ou ses panneaux
+    Private Shared Function Bouton(ByVal Parent As Control, ByVal Texte As String) As Button
+        For Each Controle As Control In Parent.Controls
+            Dim Trouve As Button = If(TypeOf Controle Is Button AndAlso Controle.Text = Texte, CType(Controle, Button), Bouton(Controle, Texte))
+            If Trouve IsNot Nothing Then Return Trouve
+        Next
+        Return Nothing
+    End Function
+
+    Private Function ConcurrentsCourse() As DataSetElite.ConcurentsRow()
+        Return CType(New Concurrents(Fichiers.ObtenirFichierConcurrent(MaCourse.PathFichier)).dtConcurrents.Select("", "Numero"), DataSetElite.ConcurentsRow())
+    End Function
+
+    <Fact>
+    Public Sub ConcurrentsImportesDUnFichierTexteSansLaLigneInvalidePuisExportes()
+        Dim Texte As String = Path.Combine(Contexte.Racine, "Engages.txt")
+        File.WriteAllLines(Texte, {"Numero;Nom;TR1", "10;Alpha;1001", "11;Beta;x", "12;Gamma;1003"})
+        Dim MaFenetre As FormMain = Ouvrir("Dossier")
+        RepondreAuDialogue(Of FormImportConcurrent)(Sub(f)
+                                                         f.cbSeparateur.SelectedIndex = 1
+                                                         f.chkTitre.Checked = True
+                                                         For i As Integer = 0 To 2
+                                                             f.dgvColonnes.Rows(i).Cells(1).Value = {"Numero", "Nom", "TR1"}(i)
+                                                         Next
+                                                     End Sub)
+        Assert.Equal(1, MaFenetre.ImporterConcurrentsFichier(Texte))
+        Dim MonDossierConcurrents As New Concurrents(Fichiers.ObtenirFichierConcurrent(MonDossier.PathFichier))
+        Assert.Equal({"Alpha", "Gamma"}, MonDossierConcurrents.dtConcurrents.Select("", "Numero").Select(Function(r) CStr(r("Nom"))))
+        Assert.Equal(1003, MonDossierConcurrents.dtConcurrents.Select("Numero='12'").Cast(Of DataSetElite.ConcurentsRow).Single.TR1)
+
+        Dim Export As String = Path.Combine(Contexte.Racine, "Export.txt")
+        MaFenetre.ExporterConcurrentsFichier(Export)
+        Dim Lignes() As String = File.ReadAllLines(Export, System.Text.Encoding.Default)
+        Assert.Contains(MaFenetre.MesIntitulesChamps("Nom"), Lignes(0).Split(CChar(vbTab)))
+        Assert.Equal(3, Lignes.Length)
+        Assert.Contains("Gamma", Lignes(2).Split(CChar(vbTab)))
+    End Sub
+
+    <Fact>
+    Public Sub ConcurrentModifieParSaFicheDansLaCourse()
+        Dim MaFenetre As FormMain = Ouvrir(MaCourse.NomCourse)
+        Dim Gestion As FormGestion = Global.Elite.My.MyProject.Forms.FormGestion
+        Dim Ligne As Integer = Gestion.dgvGestion.Rows.Cast(Of DataGridViewRow).Single(Function(r) CType(r.Tag, Guid) = ConcurrentsCourse()(0).Id).Index
+        RepondreAuDialogue(Of FormFicheConcurrent)(Sub(f)
+                                                       Dim Champs As DataGridView = f.Controls.OfType(Of DataGridView).Single
+                                                       Champs.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Tag) = "Nom").Cells(1).Value = "Nouveau nom"
+                                                       f.AcceptButton = Bouton(f, Global.Elite.My.Resources.lang.OK)
+                                                   End Sub)
+        Gestion.dgvGestion_CellDoubleClick(Nothing, New DataGridViewCellEventArgs(0, Ligne))
+        Assert.Equal("Nouveau nom", ConcurrentsCourse()(0).Nom)
+    End Sub
+
+    <Fact>
+    Public Sub OrdreDeDepartChangeParLaGrille()
+        Dim MaFenetre As FormMain = Ouvrir(MaCourse.NomCourse)
+        RepondreAuDialogue(Of FormConcurrentsGrille)(Sub(f)
+                                                         f.dgvConcurrents.CurrentCell = f.dgvConcurrents.Rows(1).Cells(1)
+                                                         Bouton(f, Global.Elite.My.Resources.lang.Monter).PerformClick()
+                                                     End Sub)
+        Dim Premier As String = CStr(MaFenetre.ConcurrentsAfficher.dtConcurrents.Select("", "PositionDepart, Numero")(1)("Numero"))
+        MaFenetre.tsmiPositionDepartConcurrent.PerformClick()
+        Assert.Equal(Premier, ConcurrentsCourse().Single(Function(c) c.PositionDepart = 1).Numero)
+        Assert.Equal(2, ConcurrentsCourse().Single(Function(c) c.Numero <> Premier).PositionDepart)
+    End Sub
+
+    <Fact>
+    Public Sub HorairesEtDistancesSaisisDansLaGrilleDUneCourseDistance()
+        Dim Distance As Concurrents = Nothing
+        Dim CourseDistance As Course = Contexte.CreerCourse(MonEvenement, MonDossier, Constantes.TypeClassement.Distance, {"7"}, Distance)
+        Dim MaFenetre As FormMain = Ouvrir(CourseDistance.NomCourse)
+        Assert.True(MaFenetre.tsmiDistanceConcurrents.Available)
+
+        RepondreAuDialogue(Of FormConcurrentsGrille)(Sub(f) f.dgvConcurrents.Rows(0).Cells("HoraireDepart").Value = "10:30:00")
+        MaFenetre.tsmiHoraireDepartConcurrent.PerformClick()
+        RepondreAuDialogue(Of FormConcurrentsGrille)(Sub(f) f.dgvConcurrents.Rows(0).Cells("DistanceTour").Value = "2")
+        MaFenetre.tsmiDistanceConcurrents.PerformClick()
+
+        Dim MonConcurrent As DataSetElite.ConcurentsRow = New Concurrents(Fichiers.ObtenirFichierConcurrent(CourseDistance.PathFichier)).dtConcurrents(0)
+        Assert.Equal(New TimeSpan(10, 30, 0), MonConcurrent.HoraireDepart.TimeOfDay)
+        Assert.Equal(2.0F, CSng(MonConcurrent.DistanceTour))
+    End Sub
+
+    <Fact>
+    Public Sub ConcurrentsCollesDansLaBaseFiltresEtTranspondeurAttribue()
+        Directory.CreateDirectory(Constantes.REPERTOIRE_MODELE_IMPRESSION_FILTRE)
+        ModeleFiltre.EcrireModeleFiltre(Path.Combine(Constantes.REPERTOIRE_MODELE_IMPRESSION_FILTRE, "Categorie A.xml"), New ModeleFiltre With {.Filtre = {"Categorie='A'"}})
+        Dim MaFenetre As FormMain = Ouvrir(MaCourse.NomCourse)
+        MaFenetre.tsmiSelectAll.PerformClick()
+        MaFenetre.tsmiCopier.PerformClick()
+        MaFenetre.MenuGauche_BoutonClick(Constantes.FormActive.BaseDonnee)
+        MaFenetre.tsmiColler.PerformClick()
+        Dim Base As DataGridViewConcurrent = Global.Elite.My.MyProject.Forms.FormDatabase.dgvDatabase
+        Assert.Equal(2, Base.Rows.Count)
+
+        RepondreAuDialogue(Of FormFiltreConcurrent)(Sub(f) f.Controls.OfType(Of ListBox).Single.SelectedItem = "Categorie A")
+        MaFenetre.tsbDatabaseFiltre.PerformClick()
+        Assert.Equal("Pilote 1", Base.Rows.Cast(Of DataGridViewRow).Single.Cells("Nom").Value)
+
+        RepondreAuDialogue(Of FormConcurrentsGrille)(Sub(f) f.dgvConcurrents.Rows(0).Cells("TR1").Value = "555")
+        MaFenetre.tsmiAttributionTRConcurrent.PerformClick()
+        Assert.Equal(555, New Concurrents(Constantes.FICHIER_DATABASE).dtConcurrents.Select("Numero='1'").Cast(Of DataSetElite.ConcurentsRow).Single.TR1)
+    End Sub
+
+    <Fact>
+    Public Sub CollageRefuseDansUneCourseReseauEnCours()
+        MaCourse.StatutCourse = 1
+        Course.EcrireParamCourse(MaCourse.PathFichier, MaCourse)
+        Dim MaFenetre As FormMain = Ouvrir(MaCourse.NomCourse)
+        MaFenetre.tsmiSelectAll.PerformClick()
+        MaFenetre.tsmiCopier.PerformClick()
+        MaFenetre.ConcurrentsAfficher.dtConcurrents(0).Delete()
+        MaFenetre.ConcurrentsAfficher.Ecrire()
+        FormMain.EpreuveRepertoireReseau = True
+        Try
+            MaFenetre.MenuGauche.tvCourse.SelectedNode = MaFenetre.MenuGauche.tvCourse.SelectedNode.Parent
+            MaFenetre.MenuGauche.tvCourse.SelectedNode = MaFenetre.MenuGauche.tvCourse.SelectedNode.Nodes.Cast(Of TreeNode).Single(Function(n) n.Text = MaCourse.NomCourse)
+            Application.DoEvents()
+            MaFenetre.tsmiColler.PerformClick()
+        Finally
+            FormMain.EpreuveRepertoireReseau = False
+        End Try
+        Assert.Single(ConcurrentsCourse())
+    End Sub
+
+    <Fact>
+    Public Sub ConcurrentCherchePuisConcurrentsMasquesCachesEtRemontres()
+        MesConcurrents.dtConcurrents.Select("Numero='2'").Cast(Of DataSetElite.ConcurentsRow).Single.StatutMasquer = True
+        MesConcurrents.Ecrire()
+        Dim MaFenetre As FormMain = Ouvrir(MaCourse.NomCourse)
+        Dim Grille As DataGridViewConcurrent = Global.Elite.My.MyProject.Forms.FormGestion.dgvGestion
+
+        RepondreAuDialogue(Of FormModeles)(Sub(f) f.cbListeModele.Text = "pilote 2")
+        MaFenetre.tsmiRechercherConcurrent.PerformClick()
+        Assert.Equal("Pilote 2", Grille.CurrentRow.Cells("Nom").Value)
+
+        Assert.True(MaFenetre.tsbConcurrentMasquer.Visible)
+        MaFenetre.tsbConcurrentMasquer.PerformClick()
+        Assert.Equal("Pilote 1", Grille.Rows.Cast(Of DataGridViewRow).Single.Cells("Nom").Value)
+        MaFenetre.tsbConcurrentMasquer.PerformClick()
+        Assert.Equal(2, Grille.Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub MancheDuChampionnatModifieePuisReclassee()
+        For Each MonConcurrent As DataSetElite.ConcurentsRow In MesConcurrents.dtConcurrents.Rows
+            MonConcurrent.Points = If(MonConcurrent.Numero = "1", 20, 25)
+            MonConcurrent.TotalPoints = MonConcurrent.Points
+        Next
+        MesConcurrents.Ecrire()
+        Dim MonChampionnat As New FusionChampionnat With {.NomChampionnat = "Championnat", .FichiersCourses = {Fichiers.ObtenirRepertoireSousChaine(MaCourse.PathFichier, "Data")}, .NomsCourses = {"M1"}, .TitreCourses = {"M1"}}
+        MonChampionnat.PathFichier = FusionChampionnat.CreerChampionnat(MonChampionnat)
+
+        Dim MaFenetre As FormMain = Contexte.Demarrer(MonEvenement)
+        MaFenetre.MenuGauche_BoutonClick(Constantes.FormActive.Championnat)
+        MaFenetre.tsmiChampionnatRecalculer.PerformClick()
+        RepondreAuDialogue(Of FormModeles)(Sub(f) f.cbListeModele.Text = "M1")
+        RepondreAuDialogue(Of FormConcurrentsGrille)(Sub(f)
+                                                         Dim Ligne As DataGridViewRow = f.dgvConcurrents.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("Numero").Value) = "1")
+                                                         Ligne.Cells("PenalitePoints").Value = "10"
+                                                     End Sub)
+        MaFenetre.tsmiChampionnatModifierManche.PerformClick()
+        Assert.Equal({"1", "2"}, MaFenetre.ConcurrentsAfficher.dtConcurrents.Select("", "Position").Select(Function(r) CStr(r("Numero"))))
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Contexte.Dispose()
     End Sub
