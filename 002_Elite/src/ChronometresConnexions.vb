@@ -451,30 +451,11 @@ Public Class ChronometresConnexions
         End If
 
         EcrireFichierPassage(MaConnexion.Index, "<", Ligne)
-        Valeurs = LireNombres(Champs, 0)
-        If Valeurs Is Nothing OrElse Valeurs.Length < 8 Then
+        Dim MonPassage As PassageChronometre = LirePassage(Ligne, MaConnexion.Index, HeureReception)
+        If MonPassage Is Nothing Then
             TraceApp.Ecrire(TraceLevel.Warning, "Chronomètre " & (MaConnexion.Index + 1).ToString & " : ligne illisible : " & Ligne)
             Exit Sub
         End If
-
-        Dim MonPassage As New PassageChronometre
-        With MonPassage
-            ' L'index de la ligne est gardé s'il désigne un chronomètre, sinon c'est celui de la liaison.
-            If Valeurs(0) >= 0 AndAlso Valeurs(0) < Chronometres.NB_CHRONOMETRES Then
-                .IndexChronometre = CByte(Valeurs(0))
-            Else
-                .IndexChronometre = MaConnexion.Index
-            End If
-            .Canal = VersOctet(Valeurs(1))
-            .TR = Valeurs(2)
-            .Temps = Valeurs(3)
-            .Niveau = VersOctet(Valeurs(4))
-            ' Réception 0 (passage manuel) et 255 (passage logiciel) sont réservées à Elite.
-            .Reception = CByte(Math.Min(254, Math.Max(1, Valeurs(5))))
-            .Accus = VersOctet(Valeurs(6))
-            .Bruit = VersOctet(Valeurs(7))
-            .HeurePC = HeureReception
-        End With
         MaConnexion.Etat.NbPassages += 1
 
         SyncLock _SyncReception
@@ -486,6 +467,35 @@ Public Class ChronometresConnexions
             End If
         End SyncLock
     End Sub
+
+    ''' <summary>
+    ''' Un passage d'une ligne au format des chronomètres (8 nombres) ; Nothing pour une autre
+    ''' ligne. IndexDefaut est le chronomètre de la liaison (ou de la carte) qui a donné la ligne.
+    ''' </summary>
+    Public Shared Function LirePassage(ByVal Ligne As String, ByVal IndexDefaut As Byte, ByVal HeureReception As Date) As PassageChronometre
+        Dim Valeurs() As Integer = LireNombres(Ligne.Trim.Split(New Char() {";"c, ","c}), 0)
+        If Valeurs Is Nothing OrElse Valeurs.Length < 8 Then Return Nothing
+
+        Dim MonPassage As New PassageChronometre
+        With MonPassage
+            ' L'index de la ligne est gardé s'il désigne un chronomètre, sinon c'est celui de la liaison.
+            If Valeurs(0) >= 0 AndAlso Valeurs(0) < Chronometres.NB_CHRONOMETRES Then
+                .IndexChronometre = CByte(Valeurs(0))
+            Else
+                .IndexChronometre = IndexDefaut
+            End If
+            .Canal = VersOctet(Valeurs(1))
+            .TR = Valeurs(2)
+            .Temps = Valeurs(3)
+            .Niveau = VersOctet(Valeurs(4))
+            ' Réception 0 (passage manuel) et 255 (passage logiciel) sont réservées à Elite.
+            .Reception = CByte(Math.Min(254, Math.Max(1, Valeurs(5))))
+            .Accus = VersOctet(Valeurs(6))
+            .Bruit = VersOctet(Valeurs(7))
+            .HeurePC = HeureReception
+        End With
+        Return MonPassage
+    End Function
 
     ''' <summary>
     ''' Lit les champs à partir de Debut comme des entiers ; Nothing si l'un d'eux n'en est pas un.

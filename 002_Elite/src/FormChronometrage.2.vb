@@ -1029,7 +1029,8 @@ Partial Public Class FormChronometrage
 
     ''' <summary>
     ''' Shows the last passage when the grid was already showing the end of the list, so an
-    ''' operator reading older passages is not moved.
+    ''' operator reading older passages is not moved, or always while FormMain's scroll button is
+    ''' down.
     ''' </summary>
     Friend Sub AfficheDernierPassage()
         Dim Affichees As Integer
@@ -1037,7 +1038,7 @@ Partial Public Class FormChronometrage
         If dgvPassage.RowCount = 0 Then Exit Sub
         Try
             Affichees = dgvPassage.DisplayedRowCount(False)
-            If dgvPassage.FirstDisplayedScrollingRowIndex = -1 OrElse dgvPassage.FirstDisplayedScrollingRowIndex + Affichees >= dgvPassage.RowCount - 2 Then
+            If FormMain.tsbChronoDefilementPassage.Checked OrElse dgvPassage.FirstDisplayedScrollingRowIndex = -1 OrElse dgvPassage.FirstDisplayedScrollingRowIndex + Affichees >= dgvPassage.RowCount - 2 Then
                 dgvPassage.FirstDisplayedScrollingRowIndex = Math.Max(0, dgvPassage.RowCount - Math.Max(1, Affichees))
             End If
         Catch ex As InvalidOperationException

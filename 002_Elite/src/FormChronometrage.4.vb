@@ -945,4 +945,65 @@ Partial Public Class FormChronometrage
 
 #End Region
 
+#Region "Commandes de FormMain"
+
+    ''' <summary>
+    ''' Remet la course affichée, quand elle n'est pas chronométrée, dans l'état d'une course pas
+    ''' encore courue : ses passages sont effacés et ses concurrents sans résultat.
+    ''' </summary>
+    Friend Sub ReinitialiserCourse()
+        If AfficherParamCourse Is Nothing OrElse AfficherParamCourse Is ChronoParamCourse Then Exit Sub
+        AfficherParamCourse.ResetParamCourse()
+        EnregistrerCourseAffichee()
+        If IO.File.Exists(AfficherFichierPassage) Then IO.File.Delete(AfficherFichierPassage)
+        FormMain.ChangerIconeCourseMenuGauche(Constantes.StatutCourse.Pret)
+        RecalculerClassement()
+        AfficherDrapeauCourse()
+    End Sub
+
+    ''' <summary>
+    ''' Donne à chaque concurrent de la course affichée l'horaire de départ de son premier
+    ''' passage (temps du chronomètre à l'heure du jour), puis refait le classement.
+    ''' </summary>
+    Friend Sub IdentifierHorairesDepart()
+        Dim Identifies As New HashSet(Of Guid)
+
+        If AfficherParamCourse Is Nothing Then Exit Sub
+        For Each MonPassage As Passage In ListePassages.Where(Function(p) p.IdConcurrent <> Guid.Empty).OrderBy(Function(p) p.TpsCumule)
+            Dim MonConcurrent As DataSetElite.ConcurentsRow = FormMain.ConcurrentsAfficher.dtConcurrents.FindById(MonPassage.IdConcurrent)
+            If MonConcurrent Is Nothing OrElse Not Identifies.Add(MonPassage.IdConcurrent) Then Continue For
+            MonConcurrent.HoraireDepart = AfficherParamCourse.DateHeure.Date.AddMilliseconds(MonPassage.TpsCumule)
+        Next
+        RecalculerClassement()
+    End Sub
+
+    ''' <summary>
+    ''' Ajoute à la course affichée les passages d'un fichier de la carte mémoire d'un chronomètre
+    ''' (une ligne par passage au format des chronomètres, ou le journal des données brutes) ;
+    ''' rend le nombre de passages ajoutés.
+    ''' </summary>
+    Friend Function ImporterPassagesFichier(ByVal Fichier As String) As Integer
+        Dim NbPassages As Integer = 0
+
+        If AfficherParamCourse Is Nothing Then Return 0
+        For Each Ligne As String In IO.File.ReadAllLines(Fichier, System.Text.Encoding.ASCII)
+            ' Une ligne du journal : heure PC, chronomètre, sens, données
+            Dim MonPassage As ChronometresConnexions.PassageChronometre = ChronometresConnexions.LirePassage(Ligne.Substring(Ligne.LastIndexOf(vbTab) + 1), 0, Date.Now)
+            If MonPassage Is Nothing Then Continue For
+            RemplirPassageManuel(AfficherParamCourse.DrapeauCourse, MonPassage, True)
+            NbPassages += 1
+        Next
+        RecalculerClassement()
+        Return NbPassages
+    End Function
+
+    ''' <summary>
+    ''' Ecrit les passages de la course affichée au format des chronomètres, une ligne chacun.
+    ''' </summary>
+    Friend Sub ExporterPassagesFichier(ByVal Fichier As String)
+        IO.File.WriteAllLines(Fichier, ListePassages.Where(Function(p) p.Reception <> 0 AndAlso p.TR >= 0).Select(Function(p) String.Join(";", p.IndexChronometre, p.Canal, p.TR, p.TpsCumule, p.Niveau, p.Reception, p.Accus, p.Bruit)), System.Text.Encoding.ASCII)
+    End Sub
+
+#End Region
+
 End Class

@@ -80,7 +80,7 @@ Partial Public Class FormChronometrage
     ''' <summary>
     ''' Last state of each device, Nothing until it sends one.
     ''' </summary>
-    Private MesEtatsChronometres(Chronometres.NB_CHRONOMETRES - 1) As ChronometresConnexions.EtatChronometre
+    Friend MesEtatsChronometres(Chronometres.NB_CHRONOMETRES - 1) As ChronometresConnexions.EtatChronometre
     ''' <summary>
     ''' Milliseconds since the timed race was last written to its file.
     ''' </summary>

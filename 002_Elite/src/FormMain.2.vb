@@ -1106,4 +1106,173 @@ Partial Public Class FormMain
         MonChampionnat.CalculClassement(False)
         MenuGauche_BoutonClick(FormActive.Championnat)
     End Sub
+
+#Region "Chronométrage"
+
+    ''' <summary>
+    ''' Choisit dans l'arbre la course en cours de chronométrage.
+    ''' </summary>
+    Private Sub tsbChronoCourseEnCours_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbChronoCourseEnCours.Click
+        If FormDemarrage.MySettings.CourseEnCours <> "" Then SelectionnerNoeud(REPERTOIRE_DATA & "\" & FormDemarrage.MySettings.CourseEnCours)
+    End Sub
+
+    Private Sub cbiChronoListeCourse_DropDownClosed(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbiChronoListeCourse.DropDownClosed
+        Dim Item As ComboBoxIconItem = TryCast(cbiChronoListeCourse.SelectedItem, ComboBoxIconItem)
+        If Item IsNot Nothing AndAlso Item.Tag IsNot Nothing Then SelectionnerNoeud(Item.Tag.ToString)
+    End Sub
+
+    ''' <summary>
+    ''' Enfoncé, la liste des passages suit toujours le dernier passage reçu.
+    ''' </summary>
+    Private Sub tsbChronoDefilementPassage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbChronoDefilementPassage.Click
+        tsbChronoDefilementPassage.Checked = Not tsbChronoDefilementPassage.Checked
+        FormChronometrage.AfficheDernierPassage()
+    End Sub
+
+    ''' <summary>
+    ''' Montre ou cache les passages des boucles intermédiaires dans la liste des passages.
+    ''' </summary>
+    Private Sub tsbChronoAfficherIntermediaire_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbChronoAfficherIntermediaire.Click
+        FormDemarrage.MySettings.AfficherPassageIntermediaire = Not FormDemarrage.MySettings.AfficherPassageIntermediaire
+        FormDemarrage.MySettings.EcrireConfig()
+        tsbChronoAfficherIntermediaire.Checked = FormDemarrage.MySettings.AfficherPassageIntermediaire
+        FormChronometrage.DataGridViewChargerPassages()
+    End Sub
+
+    ''' <summary>
+    ''' La course en cours d'une épreuve réseau a changé (RaceTiming.xml) : la course affichée est
+    ''' relue.
+    ''' </summary>
+    Private Sub FileSystemWatcher1_Changed(ByVal sender As System.Object, ByVal e As System.IO.FileSystemEventArgs) Handles FileSystemWatcher1.Changed
+        MaCourseEnCours = CourseEnCours.Lire()
+        If IndexFormActive = FormActive.Chronometrage AndAlso ChronoDernierNoeud <> "" Then FormChronometrage.InitialiserCourse()
+    End Sub
+
+    Private Sub tsmiChronoCompteur_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiChronoCompteur.Click
+        FormChronometrage.AfficherFormCompteur()
+    End Sub
+
+    ''' <summary>
+    ''' Paramètres de la course ou du dossier affichés ; la course chronométrée est modifiée en
+    ''' mémoire, puis l'arbre et la course sont relus.
+    ''' </summary>
+    Private Sub tsmiChronoCourseModifier_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiChronoCourseModifier.Click, tsmiChronoDossierModifier.Click
+        If FormChronometrage.AfficherParamCourse Is Nothing OrElse EpreuveLectureSeule Then Exit Sub
+        If sender Is tsmiChronoCourseModifier Then
+            Using frm As New FormCourse(FormChronometrage.AfficherParamCourse)
+                If frm.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+            End Using
+            Course.EcrireParamCourse(FormChronometrage.AfficherParamCourse.PathFichier, FormChronometrage.AfficherParamCourse)
+        Else
+            Using frm As New FormDossier(FormChronometrage.AfficherParamDossier)
+                If frm.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+            End Using
+            Dossier.EcrireParamDossier(FormChronometrage.AfficherParamDossier.PathFichier, FormChronometrage.AfficherParamDossier)
+        End If
+        MenuGauche_BoutonClick(FormActive.Chronometrage)
+    End Sub
+
+    ''' <summary>
+    ''' Choisit la course qui suit la course affichée dans la liste des courses.
+    ''' </summary>
+    Private Sub tsmiChronoCourseProchaine_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiChronoCourseProchaine.Click
+        Dim Index As Integer = cbiChronoListeCourse.SelectedIndex + 1
+        If Index <= 0 OrElse Index >= cbiChronoListeCourse.Items.Count Then Exit Sub
+        SelectionnerNoeud(CType(cbiChronoListeCourse.Items(Index), ComboBoxIconItem).Tag.ToString)
+    End Sub
+
+    Private Sub tsmiChronoCourseReset_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiChronoCourseReset.Click
+        If EpreuveLectureSeule Then Exit Sub
+        If MessageBox.Show(tsmiChronoCourseReset.Text & " ?", FormDemarrage.TitreLogiciel, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then FormChronometrage.ReinitialiserCourse()
+    End Sub
+
+    Private Sub tsmiChronoIdentificationDepart_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiChronoIdentificationDepart.Click
+        FormChronometrage.IdentifierHorairesDepart()
+    End Sub
+
+    Private Sub tsmiChronoCourseRecalculerClassement_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiChronoCourseRecalculerClassement.Click
+        If FormChronometrage.AfficherParamCourse IsNot Nothing Then FormChronometrage.RecalculerClassement()
+    End Sub
+
+    Private Sub tsmiChronoTrierPassage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiChronoTrierPassage.Click
+        FormChronometrage.TrierPassage()
+    End Sub
+
+    ''' <summary>
+    ''' Paramètres des chronomètres, enregistrés ; leurs liaisons sont rouvertes quand aucune
+    ''' course n'est chronométrée.
+    ''' </summary>
+    Private Sub tsmiChronometres_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiChronometres.Click
+        Dim MesChronometres As Chronometres = FormDemarrage.MySettings.MesChronometres.Clone
+        Using frm As New FormChronometres(MesChronometres)
+            If frm.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+        End Using
+        FormDemarrage.MySettings.MesChronometres = MesChronometres
+        FormDemarrage.MySettings.EcrireConfig()
+        If FormChronometrage.ChronoParamCourse Is Nothing Then FormChronometrage.MesChronometresConnexions.OuvrirConnexions(MesChronometres)
+    End Sub
+
+    Private Sub tsmiActiverEtatChronometres_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiActiverEtatChronometres.Click
+        FormDemarrage.MySettings.ActiverEtatChronometres = Not FormDemarrage.MySettings.ActiverEtatChronometres
+        FormDemarrage.MySettings.EcrireConfig()
+        tsmiActiverEtatChronometres.Checked = FormDemarrage.MySettings.ActiverEtatChronometres
+    End Sub
+
+    Private Sub tsmiFenetreSystemesChronometrage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiFenetreSystemesChronometrage.Click
+        Dim frm As New FormSystemesChronometrage
+        frm.Show(Me)
+    End Sub
+
+    Private Sub tsmiModuleNiveauDecodeur_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiModuleNiveauDecodeur.Click, tsmiModuleFourchetteDecodeur.Click
+        If FormChronometrage.ListePassages Is Nothing Then Exit Sub
+        Dim frm As New FormNiveauDecodeur(CType(sender, ToolStripMenuItem).Text, FormChronometrage.ListePassages, sender Is tsmiModuleFourchetteDecodeur)
+        frm.Show(Me)
+    End Sub
+
+    ''' <summary>
+    ''' Surveillance du drapeau jaune : un tour trop rapide sous drapeau jaune est noté dans
+    ''' l'historique de la course.
+    ''' </summary>
+    Private Sub tsmiInformationDrapeauJaune_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiInformationDrapeauJaune.Click
+        FormDemarrage.MySettings.ActiverPourcentageMeilleurTempsDrapeauJaune = Not FormDemarrage.MySettings.ActiverPourcentageMeilleurTempsDrapeauJaune
+        FormDemarrage.MySettings.EcrireConfig()
+        tsmiInformationDrapeauJaune.Checked = FormDemarrage.MySettings.ActiverPourcentageMeilleurTempsDrapeauJaune
+    End Sub
+
+    ''' <summary>
+    ''' Historiques de la course affichée : drapeau jaune, messages envoyés aux affichages, actions.
+    ''' </summary>
+    Private Sub tsmiHistoriqueSurveillanceDrapeauJaune_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiHistoriqueSurveillanceDrapeauJaune.Click, tsmiHistoriqueMessages.Click, tsmiHistoriqueActions.Click
+        Dim Lignes As IEnumerable(Of String) = {}
+        If FormChronometrage.AfficherParamCourse Is Nothing Then Exit Sub
+        If sender Is tsmiHistoriqueSurveillanceDrapeauJaune Then
+            Lignes = FormChronometrage.HistoriqueDrapeauJaune
+        ElseIf sender Is tsmiHistoriqueMessages Then
+            If FormChronometrage.MesParametresTvServeur IsNot Nothing Then Lignes = FormChronometrage.MesParametresTvServeur.Messages
+        ElseIf File.Exists(Fichiers.ObtenirFichierActions(FormChronometrage.AfficherParamCourse.Id)) Then
+            Lignes = File.ReadAllLines(Fichiers.ObtenirFichierActions(FormChronometrage.AfficherParamCourse.Id), System.Text.Encoding.UTF8)
+        End If
+        Dim frm As New FormHistorique(CType(sender, ToolStripMenuItem).Text & " - " & FormChronometrage.AfficherParamCourse.ToString, Lignes)
+        frm.Show(Me)
+    End Sub
+
+    ''' <summary>
+    ''' Passages de la carte mémoire d'un chronomètre, ajoutés à la course affichée.
+    ''' </summary>
+    Private Sub tsmiImporterPassageCarteSD_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiImporterPassageCarteSD.Click
+        If FormChronometrage.AfficherParamCourse Is Nothing OrElse EpreuveLectureSeule Then Exit Sub
+        Using ofd As New OpenFileDialog
+            If ofd.ShowDialog(Me) = DialogResult.OK Then FormChronometrage.ImporterPassagesFichier(ofd.FileName)
+        End Using
+    End Sub
+
+    Private Sub tsmiExporterPassageFichier_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiExporterPassageFichier.Click
+        If FormChronometrage.AfficherParamCourse Is Nothing Then Exit Sub
+        Using sfd As New SaveFileDialog
+            sfd.Filter = My.Resources.lang.FichierTexte & "|*.txt"
+            If sfd.ShowDialog(Me) = DialogResult.OK Then FormChronometrage.ExporterPassagesFichier(sfd.FileName)
+        End Using
+    End Sub
+
+#End Region
 End Class

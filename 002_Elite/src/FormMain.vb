@@ -253,6 +253,9 @@ Partial Public Class FormMain
             Item.Visible = EnChrono
         Next
         cbiChronoListeCourse.Visible = EnChrono
+        tsbChronoAfficherIntermediaire.Checked = FormDemarrage.MySettings.AfficherPassageIntermediaire
+        tsmiActiverEtatChronometres.Checked = FormDemarrage.MySettings.ActiverEtatChronometres
+        tsmiInformationDrapeauJaune.Checked = FormDemarrage.MySettings.ActiverPourcentageMeilleurTempsDrapeauJaune
         tsmiChronoCourse.Enabled = EnChrono AndAlso Not EpreuveLectureSeule
         tsbDatabaseFiltre.Visible = (IndexFormActive = FormActive.BaseDonnee)
         tsbConcurrentMasquer.Visible = EnChrono OrElse IndexFormActive = FormActive.Gestion

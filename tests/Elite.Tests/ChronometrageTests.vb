@@ -217,6 +217,91 @@ Public Class ChronometrageTests
         Assert.Equal(50000, Concurrent("2").TpsCumule)
     End Sub
 
+    <Fact>
+    Public Sub CourseDemarreeArreteeEtReinitialiseeDepuisLaBarrePuisCourseSuivante()
+        Dim Autres As Concurrents = Nothing
+        Dim Suivante As Course = Contexte.CreerCourse(MonEvenement, MonDossier, Constantes.TypeClassement.MT, {"3"}, Autres)
+        OuvrirChronometrage()
+        MaFenetre.tsbChronoDrapeauVert.PerformClick()
+        Assert.Equal(Course.EnumStatutCourse.EnCours, CType(Chrono.AfficherParamCourse.StatutCourse, Course.EnumStatutCourse))
+        Assert.Equal(Fichiers.ObtenirRepertoireSousChaine(MaCourse.PathFichier, "Data"), FormDemarrage.MySettings.CourseEnCours)
+
+        MaFenetre.tsbChronoStop.PerformClick()
+        Assert.Equal(Course.EnumStatutCourse.Stop, CType(Course.LireParamCourse(MaCourse.PathFichier).StatutCourse, Course.EnumStatutCourse))
+        Assert.Equal("", FormDemarrage.MySettings.CourseEnCours)
+        Assert.Null(Chrono.ChronoParamCourse)
+
+        Chrono.ReinitialiserCourse()
+        Assert.Equal(Course.EnumStatutCourse.Attente, CType(Course.LireParamCourse(MaCourse.PathFichier).StatutCourse, Course.EnumStatutCourse))
+        Assert.False(File.Exists(Fichiers.ObtenirFichierPassage(MaCourse.PathFichier)))
+
+        MaFenetre.tsmiChronoCourseProchaine.PerformClick()
+        Application.DoEvents()
+        Assert.Equal(Suivante.PathFichier, Chrono.AfficherParamCourse.PathFichier)
+    End Sub
+
+    <Fact>
+    Public Sub CompteurCompteLesPassagesRecus()
+        OuvrirChronometrage()
+        MaFenetre.tsmiChronoCompteur.PerformClick()
+        Assert.NotNull(Chrono.frmCompteur)
+        DonnerDrapeauVert()
+
+        EnvoyerPassage(2, 60000)
+        Assert.True(Attendre(Function() Chrono.frmCompteur.lblCompteurPassage.Text = "1"), "passage non compté")
+        Assert.Equal("2", Chrono.frmCompteur.lblNumero1.Text)
+    End Sub
+
+    <Fact>
+    Public Sub ChronometresParametresEtEnregistres()
+        OuvrirChronometrage()
+        GestionTests.RepondreAuDialogue(Of FormChronometres)(Sub(f)
+                                                                 f.dgvChronometres.Rows(1).Cells("Actif").Value = True
+                                                                 f.dgvChronometres.Rows(1).Cells("PortDistant").Value = "2100"
+                                                                 f.dgvChronometres.Rows(1).Cells("Protocole").Value = Chronometre.ListeProtocole(Chronometre.EnumProtocoleChronometre.AmbTranx)
+                                                             End Sub)
+        MaFenetre.tsmiChronometres.PerformClick()
+        With FormDemarrage.MySettings.MesChronometres.MonChronometre(1)
+            Assert.True(.ActiverChronometre)
+            Assert.Equal(2100, .PortDistant)
+            Assert.Equal(Chronometre.EnumProtocoleChronometre.AmbTranx, .Protocole)
+        End With
+        Assert.Contains("<PortDistant>2100</PortDistant>", File.ReadAllText(FichierSettings))
+    End Sub
+
+    <Fact>
+    Public Sub HistoriquesMontrentDrapeauxEtActions()
+        OuvrirChronometrage()
+        DonnerDrapeauVert()
+        Touche(Keys.F6)
+        Chrono.dgvClassement.Rows(0).Selected = True
+        Chrono.tsmiPenalitePositionDescendre.PerformClick()
+
+        MaFenetre.tsmiHistoriqueSurveillanceDrapeauJaune.PerformClick()
+        MaFenetre.tsmiHistoriqueActions.PerformClick()
+        Dim Historiques() As FormHistorique = Application.OpenForms.OfType(Of FormHistorique).ToArray
+        Assert.Equal(2, Historiques(0).txtHistorique.Lines.Length)
+        Assert.Contains(Global.Elite.My.Resources.lang.PenalitePosition, Historiques(1).txtHistorique.Text)
+        For Each Historique As Form In Historiques
+            Historique.Close()
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub PassagesDUneCarteImportesPuisExportes()
+        OuvrirChronometrage()
+        Dim Carte As String = Path.Combine(Contexte.Racine, "Carte.txt")
+        File.WriteAllLines(Carte, {"0;1;1;61000;40;90;80;5", "10:00:00" & vbTab & "1" & vbTab & "<" & vbTab & "0;1;2;62000;40;90;80;5", "ETAT;0;0;5;1000", "0;1;x;63000;40;90;80;5"})
+
+        Assert.Equal(2, Chrono.ImporterPassagesFichier(Carte))
+        Assert.Equal(61000, Concurrent("1").TpsCumule)
+        Assert.Equal(62000, Concurrent("2").TpsCumule)
+
+        Dim Export As String = Path.Combine(Contexte.Racine, "Export.txt")
+        Chrono.ExporterPassagesFichier(Export)
+        Assert.Equal({"0;1;1;61000;40;90;80;5", "0;1;2;62000;40;90;80;5"}, File.ReadAllLines(Export))
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Contexte.Dispose()
         Decodeur.Close()

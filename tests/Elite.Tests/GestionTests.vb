@@ -104,7 +104,7 @@ Public Class GestionTests
     End Sub
 
     ' Répond au prochain dialogue T qui s'ouvre : Remplir y saisit, puis Entrée (son AcceptButton).
-    Private Shared Sub RepondreAuDialogue(Of T As Form)(ByVal Remplir As Action(Of T))
+    Friend Shared Sub RepondreAuDialogue(Of T As Form)(ByVal Remplir As Action(Of T))
         Dim Minuterie As New System.Windows.Forms.Timer With {.Interval = 100}
         AddHandler Minuterie.Tick, Sub()
                                        Dim Dialogue As T = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(f) f.Visible)
