@@ -1274,5 +1274,42 @@ Partial Public Class FormMain
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Met l'horloge des chronomètres à l'heure du jour du serveur de temps (SNTP) donné par
+    ''' HoteSynchronisationHorloge.
+    ''' </summary>
+    Private Sub tsmiSynchronisationHorloge_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiSynchronisationHorloge.Click
+        Try
+            Dim Heure As Date = ObtenirHeureServeur(FormDemarrage.MySettings.HoteSynchronisationHorloge)
+            FormChronometrage.MesChronometresConnexions.EnvoyerDonneesChronometres(ChronometresConnexions.EnumCommandeChronometre.HeureJour, -1, CInt(Math.Floor(Heure.TimeOfDay.TotalMilliseconds)).ToString(Globalization.CultureInfo.InvariantCulture))
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, My.Resources.lang.MsgErreur, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Heure locale d'un serveur de temps SNTP ("hôte" ou "hôte:port", port 123 par défaut).
+    ''' </summary>
+    Friend Shared Function ObtenirHeureServeur(ByVal Hote As String) As Date
+        Dim Parties() As String = Hote.Split(":"c)
+        Dim Requete(47) As Byte
+        Dim Reponse() As Byte
+        Dim Distant As Net.IPEndPoint = Nothing
+
+        ' Version 3, mode client
+        Requete(0) = &H1B
+        Using Client As New Net.Sockets.UdpClient
+            Client.Client.ReceiveTimeout = 3000
+            Client.Connect(Parties(0), If(Parties.Length > 1, CInt(Parties(1)), 123))
+            Client.Send(Requete, Requete.Length)
+            Reponse = Client.Receive(Distant)
+        End Using
+
+        ' Heure d'émission du serveur : secondes depuis 1900 et leur fraction sur 32 bits (octets 40 à 47)
+        Dim Secondes As Double = (CUInt(Reponse(40)) << 24) Or (CUInt(Reponse(41)) << 16) Or (CUInt(Reponse(42)) << 8) Or Reponse(43)
+        Dim Fraction As Double = (CUInt(Reponse(44)) << 24) Or (CUInt(Reponse(45)) << 16) Or (CUInt(Reponse(46)) << 8) Or Reponse(47)
+        Return New Date(1900, 1, 1, 0, 0, 0, DateTimeKind.Utc).AddMilliseconds(Secondes * 1000 + Fraction * 1000 / 4294967296.0).ToLocalTime
+    End Function
+
 #End Region
 End Class

@@ -256,6 +256,7 @@ Partial Public Class FormMain
         tsbChronoAfficherIntermediaire.Checked = FormDemarrage.MySettings.AfficherPassageIntermediaire
         tsmiActiverEtatChronometres.Checked = FormDemarrage.MySettings.ActiverEtatChronometres
         tsmiInformationDrapeauJaune.Checked = FormDemarrage.MySettings.ActiverPourcentageMeilleurTempsDrapeauJaune
+        tsmiSynchronisationHorloge.Visible = FormDemarrage.MySettings.HoteSynchronisationHorloge <> ""
         tsmiChronoCourse.Enabled = EnChrono AndAlso Not EpreuveLectureSeule
         tsbDatabaseFiltre.Visible = (IndexFormActive = FormActive.BaseDonnee)
         tsbConcurrentMasquer.Visible = EnChrono OrElse IndexFormActive = FormActive.Gestion

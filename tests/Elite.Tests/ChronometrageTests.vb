@@ -302,10 +302,41 @@ Public Class ChronometrageTests
         Assert.Equal({"0;1;1;61000;40;90;80;5", "0;1;2;62000;40;90;80;5"}, File.ReadAllLines(Export))
     End Sub
 
+    <Fact>
+    Public Sub HorlogeDesChronometresMiseALHeureDuServeurDeTemps()
+        Dim Instant As New Date(2026, 6, 1, 12, 34, 56, 789, DateTimeKind.Utc)
+        Using ServeurTemps As New UdpClient(New IPEndPoint(IPAddress.Loopback, 0))
+            FormDemarrage.MySettings.HoteSynchronisationHorloge = "127.0.0.1:" & CType(ServeurTemps.Client.LocalEndPoint, IPEndPoint).Port
+            OuvrirChronometrage()
+            Assert.True(MaFenetre.tsmiSynchronisationHorloge.Available)
+            ' Le serveur de temps répond une fois avec l'instant (secondes depuis 1900, fraction sur 32 bits)
+            Dim Reponse = Threading.Tasks.Task.Run(Sub()
+                                                       Dim Client As IPEndPoint = Nothing
+                                                       ServeurTemps.Receive(Client)
+                                                       Dim Trame(47) As Byte
+                                                       Dim Secondes As UInteger = CUInt(Math.Floor((Instant - New Date(1900, 1, 1, 0, 0, 0, DateTimeKind.Utc)).TotalSeconds))
+                                                       Dim Fraction As UInteger = CUInt(0.789 * 4294967296.0)
+                                                       BitConverter.GetBytes(Secondes).Reverse.ToArray.CopyTo(Trame, 40)
+                                                       BitConverter.GetBytes(Fraction).Reverse.ToArray.CopyTo(Trame, 44)
+                                                       ServeurTemps.Send(Trame, Trame.Length, Client)
+                                                   End Sub)
+            MaFenetre.tsmiSynchronisationHorloge.PerformClick()
+            Reponse.Wait()
+        End Using
+
+        Decodeur.Client.ReceiveTimeout = 5000
+        Dim Trames As String = ""
+        Do Until Trames.Contains("HEURE")
+            Trames = Encoding.ASCII.GetString(Decodeur.Receive(Nothing))
+        Loop
+        Assert.Contains("HEURE;" & CInt(Math.Floor(Instant.ToLocalTime.TimeOfDay.TotalMilliseconds)).ToString, Trames)
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Contexte.Dispose()
         Decodeur.Close()
         FormDemarrage.MySettings.CourseEnCours = ""
+        FormDemarrage.MySettings.HoteSynchronisationHorloge = ""
         FormDemarrage.MySettings.MesChronometres = New Chronometres
         If SauvegardeSettings IsNot Nothing Then File.WriteAllBytes(FichierSettings, SauvegardeSettings)
     End Sub
