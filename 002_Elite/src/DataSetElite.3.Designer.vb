@@ -711,6 +711,7 @@ Partial Public Class DataSetElite
             Me.columnAjoutAutomatique.DefaultValue = CType(false, Boolean)
             Me.columnPiloteActif.DefaultValue = CType(0, Byte)
             Me.columnTempsMaximum.DefaultValue = CType(false, Boolean)
+            Me.columnHoraireDepart.DefaultValue = CType(Global.System.DateTime.Parse("0001-01-01T00:00:00"),Date)
             Me.columnHoraireDepart.DateTimeMode = Global.System.Data.DataSetDateTime.Unspecified
             Me.columnHoraireTempsDecale.DefaultValue = CType(0, Integer)
             Me.columnNbTourFaire.DefaultValue = CType(0, Integer)

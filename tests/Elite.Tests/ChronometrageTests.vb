@@ -332,6 +332,37 @@ Public Class ChronometrageTests
         Assert.Contains("HEURE;" & CInt(Math.Floor(Instant.ToLocalTime.TimeOfDay.TotalMilliseconds)).ToString, Trames)
     End Sub
 
+    <Fact>
+    Public Sub HoraireDeDepartIdentifieParLePremierPassage()
+        OuvrirChronometrage()
+        DonnerDrapeauVert()
+        EnvoyerPassage(1, 36000000)
+        Assert.True(Attendre(Function() Concurrent("1").TpsCumule <> Constantes.TEMPS_MAX), "passage non reçu")
+
+        MaFenetre.tsmiChronoIdentificationDepart.PerformClick()
+        Assert.Equal(New TimeSpan(10, 0, 0), Concurrent("1").HoraireDepart.TimeOfDay)
+        Assert.Equal(1, Concurrent("2").HoraireDepart.Year)
+    End Sub
+
+    <Fact>
+    Public Sub FenetresDesChronometresEtDesNiveauxDeReception()
+        OuvrirChronometrage()
+        DonnerDrapeauVert()
+        EnvoyerPassage(2, 60000)
+        Assert.True(Attendre(Function() Concurrent("2").TpsCumule = 60000), "passage non reçu")
+
+        MaFenetre.tsmiModuleFourchetteDecodeur.PerformClick()
+        Dim Niveaux As FormNiveauDecodeur = Application.OpenForms.OfType(Of FormNiveauDecodeur).Single
+        Assert.Equal({"2", "2", "1", "50 - 50"}, {"TR1", "Numero", "NbPassages", "Niveau"}.Select(Function(c) CStr(Niveaux.dgvNiveaux.Rows(0).Cells(c).Value)))
+        Niveaux.Close()
+
+        MaFenetre.tsmiFenetreSystemesChronometrage.PerformClick()
+        Dim Systemes As FormSystemesChronometrage = Application.OpenForms.OfType(Of FormSystemesChronometrage).Single
+        Assert.Equal(1, Systemes.dgvEtats.Rows.Count)
+        Systemes.Close()
+        Assert.False(FormDemarrage.MySettings.FenetreSystemeChronometrageTaille.IsEmpty)
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Contexte.Dispose()
         Decodeur.Close()
