@@ -61,6 +61,14 @@ Public Class FormDemarrage
     Public Shared Sub LireConfiguration()
         MySettings = Settings.LireConfig()
         MySettingsFFM = SettingsFFM.LireConfig()
+        AppliquerLangue()
+    End Sub
+
+    ''' <summary>
+    ''' Les textes de l'interface suivent la langue de la configuration ; une langue sans
+    ''' traduction donne les textes neutres.
+    ''' </summary>
+    Public Shared Sub AppliquerLangue()
         Dim Culture As New CultureInfo(MySettings.Langue)
         Thread.CurrentThread.CurrentUICulture = Culture
         My.Resources.lang.Culture = Culture
@@ -128,5 +136,6 @@ Public Class FormDemarrage
         Constantes.ChangementModeleEvenement(-1)
         AddHandler FormMain.FormClosed, Sub() FormDemarrage.Close()
         FormMain.Show()
+        If MySettings.VerifierMAJ Then FormMain.DemarrerMiseAJour()
     End Sub
 End Class

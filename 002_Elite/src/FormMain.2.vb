@@ -1312,4 +1312,143 @@ Partial Public Class FormMain
     End Function
 
 #End Region
+
+#Region "Paramètres, aide et modules"
+
+    ''' <summary>
+    ''' Langue de l'interface, enregistrée et appliquée aux textes du chronométrage et aux
+    ''' intitulés des champs.
+    ''' </summary>
+    Private Sub tsmiLangue_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiLangueAnglais.Click, tsmiLangueFrancais.Click, tsmiLangueEspagnol.Click, tsmiLangueAllemand.Click, tsmiLangueRusse.Click, tsmiLanguePortugais.Click, tsmiLanguePaysBas.Click, tsmiLangueChine.Click, tsmiLangueJaponais.Click
+        Dim MesLangues() As ToolStripMenuItem = {tsmiLangueAnglais, tsmiLangueFrancais, tsmiLangueEspagnol, tsmiLangueAllemand, tsmiLangueRusse, tsmiLanguePortugais, tsmiLanguePaysBas, tsmiLangueChine, tsmiLangueJaponais}
+        ChangerLangue({"en", "fr", "es", "de", "ru", "pt", "nl", "zh", "ja"}(Array.IndexOf(MesLangues, sender)))
+    End Sub
+
+    Friend Sub ChangerLangue(ByVal Langue As String)
+        FormDemarrage.MySettings.Langue = Langue
+        FormDemarrage.MySettings.EcrireConfig()
+        FormDemarrage.AppliquerLangue()
+        RechargeIntituleChamps()
+        FormChronometrage.AfficheTexteCulture()
+    End Sub
+
+    Private Sub tsmiAide_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiAide.Click
+        Help.ShowHelp(Me, ObtenirFichierAide)
+    End Sub
+
+    Private Sub tsmiInformationElite_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiInformationElite.Click
+        MessageBox.Show(TexteInformation(), My.Resources.lang.MsgInformation, MessageBoxButtons.OK, MessageBoxIcon.Information)
+    End Sub
+
+    ''' <summary>
+    ''' Le logiciel (avec sa clé), sa version et ses fonctions.
+    ''' </summary>
+    Friend Function TexteInformation() As String
+        Return FormDemarrage.TitreLogiciel & vbNewLine & "Version " & My.Application.Info.Version.ToString & vbNewLine &
+               Constantes.TypeClientDongle.FonctionsCompletes.ToString & " : " & FormDemarrage.FonctionsCompletes.ToString
+    End Function
+
+    Private Sub tsmiMiseAJour_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiMiseAJour.Click
+        DemarrerMiseAJour()
+    End Sub
+
+    ''' <summary>
+    ''' Lance le programme de mise à jour, dans la langue de l'interface.
+    ''' </summary>
+    Friend Sub DemarrerMiseAJour()
+        Try
+            Process.Start(My.Application.Info.DirectoryPath & "\" & Constantes.PROGRAMME_UPDATE, FormDemarrage.MySettings.Langue)
+        Catch ex As Exception
+            Syvivex.MyTrace.TraceApp.Ecrire(ex)
+            MessageBox.Show(ex.Message, My.Resources.lang.MsgErreur, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Recherche de mise à jour au démarrage, ou non.
+    ''' </summary>
+    Private Sub tsmiMiseAJourAutomatique_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiMiseAJourAutomatique.Click
+        FormDemarrage.MySettings.VerifierMAJ = Not FormDemarrage.MySettings.VerifierMAJ
+        FormDemarrage.MySettings.EcrireConfig()
+        tsmiMiseAJourAutomatique.Checked = FormDemarrage.MySettings.VerifierMAJ
+    End Sub
+
+    Private Sub tsmiReparerElite_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiReparerElite.Click
+        If MonEvenementOuvert Is Nothing OrElse EpreuveLectureSeule Then Exit Sub
+        Cursor = Cursors.WaitCursor
+        ReparerEvenement()
+        Cursor = Cursors.Default
+        MenuGauche_BoutonClick(IndexFormActive)
+    End Sub
+
+    ''' <summary>
+    ''' Refait, pour chaque course de l'épreuve ouverte qui n'est pas chronométrée, ses résultats
+    ''' à partir de son fichier de passages : les passages sont rendus à leurs concurrents et le
+    ''' classement est recalculé et enregistré. Rend le nombre de courses refaites.
+    ''' </summary>
+    Friend Function ReparerEvenement() As Integer
+        Dim MesCourses() As Course = Course.ObtenirToutesCourses(MonEvenementOuvert.Path, -1)
+        Dim NbCourses As Integer = 0
+
+        If MesCourses Is Nothing Then Return 0
+        For Each MaCourse As Course In MesCourses
+            If FormChronometrage.ChronoParamCourse IsNot Nothing AndAlso FormChronometrage.ChronoParamCourse.PathFichier = MaCourse.PathFichier Then Continue For
+            Try
+                Dim MesConcurrents As New Concurrents(Fichiers.ObtenirFichierConcurrent(MaCourse.PathFichier))
+                Dim MonDossier As Dossier = Dossier.LireParamDossier(Fichiers.ObtenirFichierParametreDossier(MaCourse.PathFichier, MaCourse.NumeroDossier.ToString))
+                MaCourse.ResetMeilleurTour()
+                Passages.RemplirTousLesPassages(Fichiers.ObtenirFichierPassage(MaCourse.PathFichier), MesConcurrents, MesConcurrents.dtConcurrents.Select.Select(Function(r) CType(r, DataSetElite.ConcurentsRow).Id).ToArray, MaCourse, MonDossier, 0, Integer.MaxValue)
+                MaCourse.CalculClassement(MesConcurrents, True)
+                Course.EcrireParamCourse(MaCourse.PathFichier, MaCourse)
+                NbCourses += 1
+            Catch ex As Exception
+                Syvivex.MyTrace.TraceApp.Ecrire(ex)
+            End Try
+        Next
+        Return NbCourses
+    End Function
+
+    ''' <summary>
+    ''' Ecart au premier, ou pourcentage du résultat du premier, de chaque concurrent classé de la
+    ''' course affichée (gestion ou chronométrage).
+    ''' </summary>
+    Private Sub tsmiModuleCalculEcartResultat_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiModuleCalculEcartResultat.Click, tsmiModuleCalculPourcentageResultat.Click
+        Dim MaCourse As Course = If(IndexFormActive = FormActive.Chronometrage, FormChronometrage.AfficherParamCourse, If(IndexFormActive = FormActive.Gestion AndAlso FormGestion.Affichage = TypeNoeudGestion.Course, FormGestion.MaCourse, Nothing))
+        If MaCourse Is Nothing OrElse ConcurrentsAfficher Is Nothing Then Exit Sub
+        Dim frm As New FormHistorique(CType(sender, ToolStripMenuItem).Text & " - " & MaCourse.ToString, CalculerResultatsModule(MaCourse, ConcurrentsAfficher, sender Is tsmiModuleCalculPourcentageResultat))
+        frm.Show(Me)
+    End Sub
+
+    ''' <summary>
+    ''' Une ligne par concurrent classé (position, numéro, nom, résultat, puis l'écart au premier
+    ''' ou le pourcentage de son résultat) ; le résultat est la distance, le meilleur tour ou le
+    ''' temps cumulé selon le classement de la course. En classement au nombre de tours, un
+    ''' concurrent qui a moins de tours que le premier a son retard en tours.
+    ''' </summary>
+    Friend Shared Function CalculerResultatsModule(ByVal MaCourse As Course, ByVal MesConcurrents As Concurrents, ByVal Pourcentage As Boolean) As List(Of String)
+        Dim Champ As String = If(MaCourse.TypeClassement = Constantes.TypeClassement.Distance, "DistanceParcourue", If(MaCourse.TypeClassement = Constantes.TypeClassement.NT, "TotalTpsCumule", If(MaCourse.TypeClassement = Constantes.TypeClassement.Moyenne3MT, "MoyenneMeilleurTour", "TotalMeilleurTour")))
+        Dim MesLignes As New List(Of String)
+        Dim Premier As DataSetElite.ConcurentsRow = Nothing
+
+        For Each MonConcurrent As DataSetElite.ConcurentsRow In MesConcurrents.dtConcurrents.Select("StatutMasquer=False AND Statut=0", "Position")
+            Dim Valeur As Double = CDbl(MonConcurrent(Champ))
+            If Champ <> "DistanceParcourue" AndAlso (Valeur <= 0 OrElse Valeur = Constantes.TEMPS_MAX) Then Continue For
+            If Premier Is Nothing Then Premier = MonConcurrent
+            Dim Reference As Double = CDbl(Premier(Champ))
+            Dim Resultat As String
+            If Champ = "TotalTpsCumule" AndAlso MonConcurrent.NbTour < Premier.NbTour Then
+                Resultat = "-" & (Premier.NbTour - MonConcurrent.NbTour).ToString & " " & FormMain.MesIntitulesChamps("AbreviationTours")
+            ElseIf Pourcentage Then
+                Resultat = If(Reference = 0, "", (Valeur * 100 / Reference).ToString("0.00") & " %")
+            ElseIf Champ = "DistanceParcourue" Then
+                Resultat = (Valeur - Reference).ToString("0.0")
+            Else
+                Resultat = "+" & ConversionHeure.FromMillseconde(CInt(Valeur - Reference), ConversionHeure.AfficherFormat.SansLesZeros, CType(MaCourse.PrecisionTemps, ConversionHeure.PrecisionTemps))
+            End If
+            MesLignes.Add(String.Join(vbTab, MonConcurrent.Position.ToString, MonConcurrent.Numero, MonConcurrent.Nom, Concurrents.GetChampsConcurrents(FormMain.MesIntitulesChamps, MonConcurrent, Champ, MaCourse.PrecisionTemps, False, False, True).ToString, Resultat))
+        Next
+        Return MesLignes
+    End Function
+
+#End Region
 End Class
