@@ -210,6 +210,7 @@ Partial Public Class FormMain
     ''' </summary>
     Private Sub FormMain_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         MesIntitulesChamps = New IntituleChamps(FormDemarrage.MySettings.Langue)
+        tsmiMiseAJourAutomatique.Checked = FormDemarrage.MySettings.VerifierMAJ
 
         MenuGauche = New Menu
         MenuGauche.Dock = DockStyle.Fill
