@@ -1316,6 +1316,19 @@ Partial Public Class FormMain
 #Region "Paramètres, aide et modules"
 
     ''' <summary>
+    ''' Options du programme ; les intitulés des champs s'enregistrent dans leur éditeur, même
+    ''' sans validation des options, et les répertoires des modèles ont pu changer.
+    ''' </summary>
+    Private Sub tsmiOptions_Click(ByVal sender As Object, ByVal e As EventArgs) Handles tsmiOptions.Click
+        Dim Resultat As DialogResult
+        Using frm As New FormOptions
+            Resultat = frm.ShowDialog(Me)
+        End Using
+        If Resultat = DialogResult.OK Then ChangementModeleEvenement(If(MonEvenementOuvert Is Nothing, -1, MonEvenementOuvert.ModeleDiscipline))
+        RechargeIntituleChamps()
+    End Sub
+
+    ''' <summary>
     ''' Langue de l'interface, enregistrée et appliquée aux textes du chronométrage et aux
     ''' intitulés des champs.
     ''' </summary>
