@@ -220,11 +220,9 @@ Partial Public Class FormApercuImpression
     ''' </summary>
     Private Const HAUTEUR_IMAGE_MAX As Single = 150
     ''' <summary>
-    ''' True under Mono, whose printer output loses the texts drawn in a rectangle: printed
-    ''' pages then go to the printer as images (the preview is drawn directly).
+    ''' True under Mono, whose printer needs the page in points (PrintDocument_PrintPage).
     ''' </summary>
-    Private Shared ReadOnly IMPRESSION_PAR_IMAGE As Boolean = Type.GetType("Mono.Runtime") IsNot Nothing
-    Private Const DPI_IMPRESSION_IMAGE As Integer = 300
+    Private Shared ReadOnly IMPRESSION_MONO As Boolean = Type.GetType("Mono.Runtime") IsNot Nothing
     Private Const ECART_ENTETE As Single = 10
 
 #Region "Mise en place"
@@ -955,30 +953,15 @@ Partial Public Class FormApercuImpression
     End Sub
 
     Private Sub PrintDocument_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument.PrintPage
-        Dim PagePrinter As Printing.PrintPageEventArgs
-
-        If Not (ImpressionVersImprimante AndAlso IMPRESSION_PAR_IMAGE) Then
-            ImprimerPage(e)
-            Return
+        If ImpressionVersImprimante AndAlso IMPRESSION_MONO Then
+            ' Under Mono the printer places the texts at one point per unit, and loses the texts
+            ' drawn in a rectangle, unless the page counts in points: scaled by 0.72 the unit is
+            ' again a hundredth of an inch, and texts, lines and images land where the preview
+            ' shows them, the texts kept as texts.
+            e.Graphics.PageUnit = GraphicsUnit.Point
+            e.Graphics.ScaleTransform(0.72F, 0.72F)
         End If
-
-        ' Under Mono the printer drops every text drawn in a rectangle, so the page is drawn on
-        ' a bitmap and the bitmap is sent to the printer. The bitmap counts 100 pixels per inch,
-        ' as the page counts its units, and is scaled up to DPI_IMPRESSION_IMAGE so the texts
-        ' stay sharp: fonts in points then keep their printed size.
-        Using Bmp As New Bitmap(CInt(e.PageBounds.Width * DPI_IMPRESSION_IMAGE / 100), CInt(e.PageBounds.Height * DPI_IMPRESSION_IMAGE / 100))
-            Bmp.SetResolution(100, 100)
-            Using g As Graphics = Graphics.FromImage(Bmp)
-                g.Clear(Color.White)
-                g.PageUnit = GraphicsUnit.Pixel
-                g.ScaleTransform(DPI_IMPRESSION_IMAGE / 100.0F, DPI_IMPRESSION_IMAGE / 100.0F)
-                g.TextRenderingHint = Drawing.Text.TextRenderingHint.AntiAlias
-                PagePrinter = New Printing.PrintPageEventArgs(g, e.MarginBounds, e.PageBounds, e.PageSettings)
-                ImprimerPage(PagePrinter)
-                e.HasMorePages = PagePrinter.HasMorePages
-            End Using
-            e.Graphics.DrawImage(Bmp, e.PageBounds)
-        End Using
+        ImprimerPage(e)
     End Sub
 
     ''' <summary>
@@ -997,6 +980,7 @@ Partial Public Class FormApercuImpression
                 Using Bmp As New Bitmap(1, 1)
                     Using g As Graphics = Graphics.FromImage(Bmp)
                         g.PageUnit = e.Graphics.PageUnit
+                        g.Transform = e.Graphics.Transform
                         DessinerPage(New Printing.PrintPageEventArgs(g, e.MarginBounds, e.PageBounds, e.PageSettings))
                     End Using
                 End Using
@@ -1442,10 +1426,18 @@ Partial Public Class FormApercuImpression
     End Sub
 
     Private Sub tsmiPressePapier_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsmiPressePapier.Click
-        FermerFichierExport()
-        If NomFichierExport Is Nothing OrElse Not File.Exists(NomFichierExport) Then Return
-        PressePapier.Copier(File.ReadAllText(NomFichierExport, System.Text.Encoding.UTF8))
+        Dim Texte As String = ObtenirTexteExport()
+        If Texte IsNot Nothing Then PressePapier.Copier(Texte)
     End Sub
+
+    ''' <summary>
+    ''' The text written by the last drawing of the pages, Nothing before any.
+    ''' </summary>
+    Friend Function ObtenirTexteExport() As String
+        FermerFichierExport()
+        If NomFichierExport Is Nothing OrElse Not File.Exists(NomFichierExport) Then Return Nothing
+        Return File.ReadAllText(NomFichierExport, System.Text.Encoding.UTF8)
+    End Function
 
 #End Region
 

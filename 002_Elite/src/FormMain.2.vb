@@ -1464,4 +1464,32 @@ Partial Public Class FormMain
     End Function
 
 #End Region
+
+#Region "Impressions"
+
+    Private Sub tsmiImprimerClassement_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsmiImprimerClassement.Click
+        ImpressionsFormMain.AfficherApercu(ImpressionsFormMain.ApercuClassement())
+    End Sub
+
+    Private Sub tsbImprimerClassementRapide_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsbImprimerClassementRapide.Click
+        ImpressionsFormMain.AfficherApercu(ImpressionsFormMain.ApercuClassement(True))
+    End Sub
+
+    Private Sub tsmiImprimerGrilleDepart_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsmiImprimerGrilleDepart.Click
+        ImpressionsFormMain.AfficherApercu(ImpressionsFormMain.ApercuGrilleDepart())
+    End Sub
+
+    Private Sub tsmiImprimerPassageConcurrent_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsmiImprimerPassageConcurrent.Click, tsmiImprimerLapChart.Click, tsmiImprimerHistorique.Click, tsmiImprimerTeteCourse.Click
+        Dim MonType As Constantes.TypeModeleImpression = Constantes.TypeModeleImpression.PASSAGE
+        If sender Is tsmiImprimerLapChart Then MonType = Constantes.TypeModeleImpression.LAPCHART
+        If sender Is tsmiImprimerHistorique Then MonType = Constantes.TypeModeleImpression.HISTORIQUE
+        If sender Is tsmiImprimerTeteCourse Then MonType = Constantes.TypeModeleImpression.TETE_COURSE
+        ImpressionsFormMain.AfficherApercu(ImpressionsFormMain.ApercuCourse(MonType))
+    End Sub
+
+    Private Sub tsmiChampionnatParametreImpression_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsmiChampionnatParametreImpression.Click
+        ImpressionsFormMain.ModifierModeleImpressionChampionnat()
+    End Sub
+
+#End Region
 End Class

@@ -211,6 +211,10 @@ Partial Public Class FormMain
     Private Sub FormMain_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         MesIntitulesChamps = New IntituleChamps(FormDemarrage.MySettings.Langue)
         tsmiMiseAJourAutomatique.Checked = FormDemarrage.MySettings.VerifierMAJ
+        ' Impression, import et export servent dans toutes les vues
+        For Each Item As ToolStripItem In New ToolStripItem() {tsbSeparateur4, tsbImprimer, tsbImprimerClassementRapide, tsbSeparateur5, tsbImporter, tsbExporter}
+            Item.Visible = True
+        Next
 
         MenuGauche = New Menu
         MenuGauche.Dock = DockStyle.Fill
@@ -250,7 +254,7 @@ Partial Public Class FormMain
         Next
         MenuGauche.BoutonActif = Index
         If EnChrono Then MenuGauche.MenuAncree = Not FormDemarrage.MySettings.MenuGaucheReduitEnChrono
-        For Each Item As ToolStripItem In New ToolStripItem() {tsbChronoDrapeauVert, tsbChronoDrapeauJaune, tsbChronoDrapeauRouge, tsbChronoDrapeauDamier, tsbChronoStop, tsbChronoCourseEnCours, tsbChronoDefilementPassage, tsbChronoAfficherIntermediaire}
+        For Each Item As ToolStripItem In New ToolStripItem() {tsbChronoDrapeauVert, tsbChronoDrapeauJaune, tsbChronoDrapeauRouge, tsbChronoDrapeauDamier, tsbChronoStop, tsbChronoCourseEnCours, tsbChronoDefilementPassage, tsbChronoAfficherIntermediaire, tsbSeparateur6, tsbTVAfficherResultat, tsbTVBloquerAffichage, tsbTVAfficherMessage, tsbBroadcast, tsbBroadcastPassage, tsbLynxCamera}
             Item.Visible = EnChrono
         Next
         cbiChronoListeCourse.Visible = EnChrono

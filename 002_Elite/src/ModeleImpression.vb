@@ -250,6 +250,9 @@ Imports System.Reflection
             MonModeleImpression = MonDossier.MonModeleImpression.Clone
         ElseIf Not MonParametre Is Nothing AndAlso MonParametre.GetType Is GetType(FusionChampionnat) AndAlso Not CType(MonParametre, FusionChampionnat).MonModeleImpression Is Nothing Then
             MonModeleImpression = CType(MonParametre, FusionChampionnat).MonModeleImpression.Clone
+        ElseIf FormDemarrage.MySettings IsNot Nothing AndAlso FormDemarrage.MySettings.ModeleImpressionDefaut IsNot Nothing Then
+            ' Without a folder or championship model, the default model of the options.
+            MonModeleImpression = FormDemarrage.MySettings.ModeleImpressionDefaut.Clone
         Else
             MonModeleImpression = New ModeleImpression
         End If
