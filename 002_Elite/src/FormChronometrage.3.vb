@@ -1229,7 +1229,8 @@ Partial Public Class FormChronometrage
         If MesConcurrents.Length = 0 Then Exit Sub
         frmApercu = New FormApercuImpression
         Try
-            frmApercu.InitialiserImpression(Constantes.TypeModeleImpression.PASSAGE, FormMain.MonEvenementOuvert, AfficherParamDossier, AfficherParamCourse, MesConcurrents)
+            frmApercu.InitialiserImpression(Constantes.TypeModeleImpression.PASSAGE, FormMain.MonEvenementOuvert, AfficherParamDossier, AfficherParamCourse, CType(FormMain.ConcurrentsAfficher.dtConcurrents.Select("", "Position"), DataSetElite.ConcurentsRow()))
+            frmApercu.DefinirFiltreConcurrents(MesConcurrents.Select(Function(c) c.Id).ToArray)
             frmApercu.ShowDialog(FormMain)
         Finally
             frmApercu.Dispose()
