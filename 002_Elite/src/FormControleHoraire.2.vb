@@ -22,10 +22,10 @@ Partial Public Class FormControleHoraire
     Private Sub btConfigurationColler_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btConfigurationColler.Click
 
         If RowCopyCH IsNot Nothing AndAlso RowCopyCH.Count > 0 Then
-            ' RowCopyCH holds three values per copied row. Its count must be a multiple of 3, or I
-            ' + 1 and I + 2 go out of range.
-            For I As Integer = 0 To RowCopyCH.Count - 1 Step 3
-                dgvConfigurationListeCH.Rows.Add(0, RowCopyCH(I), RowCopyCH(I + 1), RowCopyCH(I + 2))
+            ' RowCopyCH holds four values per copied row, in the grid's column order after the
+            ' index. Its count must be a multiple of 4, or I + 1 to I + 3 go out of range.
+            For I As Integer = 0 To RowCopyCH.Count - 1 Step 4
+                dgvConfigurationListeCH.Rows.Add(0, RowCopyCH(I), RowCopyCH(I + 1), RowCopyCH(I + 2), RowCopyCH(I + 3))
             Next
         End If
 
@@ -387,7 +387,7 @@ Partial Public Class FormControleHoraire
 
 
     Private Sub bwImport_ProgressChanged(ByVal sender As System.Object, ByVal e As System.ComponentModel.ProgressChangedEventArgs) Handles bwImport.ProgressChanged
-        pbProgression.Value = e.ProgressPercentage
+        pbProgression.Value = Math.Max(0, Math.Min(100, e.ProgressPercentage))
 
     End Sub
 
@@ -399,7 +399,7 @@ Partial Public Class FormControleHoraire
 
     End Sub
 
-    Private Sub ImportCH(ByVal Fichiers() As String, ByVal Worker As BackgroundWorker)
+    Friend Sub ImportCH(ByVal Fichiers() As String, ByVal Worker As BackgroundWorker)
 
         Dim NumCH As Integer
         Dim MonConcurrent As DataSetElite.ConcurentsRow
@@ -419,7 +419,7 @@ Partial Public Class FormControleHoraire
             ' Taille totale des fichiers
             TailleTotale = 0
             For i As Integer = 0 To Fichiers.Length - 1
-                FsPassage = New StreamReader(OpenFileDialog.FileNames(i), Encoding.Default)
+                FsPassage = New StreamReader(Fichiers(i), Encoding.Default)
                 TailleTotale += FsPassage.BaseStream.Length
                 FsPassage.Close()
             Next
@@ -430,9 +430,10 @@ Partial Public Class FormControleHoraire
             For i As Integer = 0 To Fichiers.Length - 1
 
                 ' The file name after its first two characters must be an integer, so CH103.txt
-                ' gives 103. Files earlier in the list have already been rewritten, and the
-                ' penalty recalculation below is skipped.
-                If Integer.TryParse(IO.Path.GetFileNameWithoutExtension(OpenFileDialog.FileNames(i)).Substring(2), NumberStyles.Integer, CultureInfo.InvariantCulture, NumCH) = False Then
+                ' gives 103; the manual files' "-MAN" suffix is left out (CH05-MAN.txt gives 5).
+                ' Files earlier in the list have already been rewritten, and the penalty
+                ' recalculation below is skipped.
+                If Integer.TryParse(IO.Path.GetFileNameWithoutExtension(Fichiers(i)).Substring(2).Split("-"c)(0), NumberStyles.Integer, CultureInfo.InvariantCulture, NumCH) = False Then
                     MessageBox.Show(My.Resources.lang.MsgFormatFichierCH & vbNewLine & My.Resources.lang.MsgFormatFichierCH2, My.Resources.lang.MsgErreur, MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Exit Sub
                 End If
@@ -447,9 +448,9 @@ Partial Public Class FormControleHoraire
                     RowFauxDepart.Delete()
                 Next
 
-                FsPassage = New StreamReader(OpenFileDialog.FileNames(i), Encoding.Default)
+                FsPassage = New StreamReader(Fichiers(i), Encoding.Default)
                 ' Rewritten lines go to a .tmp file next to the original, which then replaces it.
-                FsPassage2 = New StreamWriter(OpenFileDialog.FileNames(i) & ".tmp", False, Encoding.Default)
+                FsPassage2 = New StreamWriter(Fichiers(i) & ".tmp", False, Encoding.Default)
 
                 LigneCH = FsPassage.ReadLine
                 While LigneCH IsNot Nothing

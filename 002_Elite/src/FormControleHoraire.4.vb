@@ -455,7 +455,40 @@ Partial Public Class FormControleHoraire
         PrintDocument.DefaultPageSettings.Landscape = senderImpression Is btPassagesImprimer
     End Sub
 
+    ''' <summary>
+    ''' True under Mono, whose printer output loses the texts drawn in a rectangle: printed pages
+    ''' then go to the printer as images (a preview is drawn directly).
+    ''' </summary>
+    Private Shared ReadOnly IMPRESSION_PAR_IMAGE As Boolean = Type.GetType("Mono.Runtime") IsNot Nothing
+    Private Const DPI_IMPRESSION_IMAGE As Integer = 300
+
     Private Sub PrintDocument_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument.PrintPage
+        If Not IMPRESSION_PAR_IMAGE OrElse PrintDocument.PrintController.IsPreview Then
+            ImprimerPage(e)
+            Return
+        End If
+
+        ' The bitmap counts 100 pixels per inch, as the page counts its units, and is scaled up to
+        ' DPI_IMPRESSION_IMAGE so that the texts stay sharp and the fonts keep their size.
+        Using Bmp As New Bitmap(CInt(e.PageBounds.Width * DPI_IMPRESSION_IMAGE / 100), CInt(e.PageBounds.Height * DPI_IMPRESSION_IMAGE / 100))
+            Bmp.SetResolution(100, 100)
+            Using g As Graphics = Graphics.FromImage(Bmp)
+                g.Clear(Color.White)
+                g.PageUnit = GraphicsUnit.Pixel
+                g.ScaleTransform(DPI_IMPRESSION_IMAGE / 100.0F, DPI_IMPRESSION_IMAGE / 100.0F)
+                g.TextRenderingHint = Drawing.Text.TextRenderingHint.AntiAlias
+                Dim PageImage As New Printing.PrintPageEventArgs(g, e.MarginBounds, e.PageBounds, e.PageSettings)
+                ImprimerPage(PageImage)
+                e.HasMorePages = PageImage.HasMorePages
+            End Using
+            e.Graphics.DrawImage(Bmp, e.PageBounds)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Draws the next page of the list chosen by senderImpression on e.Graphics.
+    ''' </summary>
+    Private Sub ImprimerPage(ByVal e As System.Drawing.Printing.PrintPageEventArgs)
         Dim nbColonnes As Integer
         Dim dgv As DataGridView = ObtenirGrilleImpression(senderImpression, nbColonnes)
 

@@ -75,8 +75,9 @@ Partial Class FormControleHoraire
 
     ''' <summary>
     ''' Saves the CH data with the ID/number choice, the ranking options into the program settings,
-    ''' and, once the standings were calculated, the race's competitors and the special names that
-    ''' title their Info columns. The grids with their own Save button are not saved here.
+    ''' and, once the standings were calculated, the race's competitors, ranked again by the race,
+    ''' and the special names that title their Info columns. The grids with their own Save button
+    ''' are not saved here.
     ''' </summary>
     Private Sub Enregistrer()
         Me.Cursor = Cursors.WaitCursor
@@ -96,6 +97,8 @@ Partial Class FormControleHoraire
             If MaCourse IsNot Nothing Then
                 MaCourse.NomsCourses = NomsSpeciales
                 Course.EcrireParamCourse(FichierCourse, MaCourse)
+                ' The race ranking takes in the CH penalties and statuses just written.
+                MaCourse.CalculClassement(MesConcurrents, False)
             End If
             MesConcurrents.Ecrire()
             ClassementCalcule = False
@@ -482,9 +485,9 @@ Partial Class FormControleHoraire
                 With dgvConfigurationListeCH.SelectedRows(0)
                     ' The copy is inserted above, which pushes the original down by one before it
                     ' is removed. Example: row 3 selected, copy at 2, original now at 4,
-                    ' RemoveAt(4), row 2 selected. Only the checkpoint and time cells are carried
-                    ' over, and the index cell is renumbered by RowsAdded.
-                    dgvConfigurationListeCH.Rows.Insert(indexLigneSelectionnee - 1, 0, .Cells("ColConfigurationCHReel").Value, .Cells("ColConfigurationTemps").Value)
+                    ' RemoveAt(4), row 2 selected. Every cell but the index is carried over, in
+                    ' column order, and the index cell is renumbered by RowsAdded.
+                    dgvConfigurationListeCH.Rows.Insert(indexLigneSelectionnee - 1, 0, .Cells("ColConfigurationCHReel").Value, .Cells("ColConfigurationBoucleCH").Value, .Cells("ColConfigurationTemps").Value, .Cells("ColConfigurationAutoriserPointageAvance").Value)
                 End With
                 dgvConfigurationListeCH.Rows.RemoveAt(indexLigneSelectionnee + 1)
                 dgvConfigurationListeCH.ClearSelection()
@@ -504,7 +507,7 @@ Partial Class FormControleHoraire
                     ' Inserting at index + 2 places the copy below the next row while the original
                     ' stays at index. After RemoveAt(index) the copy slides to index + 1. Example:
                     ' 4 real rows, row 1 selected, insert at 3, remove 1, copy ends at 2.
-                    dgvConfigurationListeCH.Rows.Insert(indexLigneSelectionnee + 2, 0, .Cells("ColConfigurationCHReel").Value, .Cells("ColConfigurationTemps").Value)
+                    dgvConfigurationListeCH.Rows.Insert(indexLigneSelectionnee + 2, 0, .Cells("ColConfigurationCHReel").Value, .Cells("ColConfigurationBoucleCH").Value, .Cells("ColConfigurationTemps").Value, .Cells("ColConfigurationAutoriserPointageAvance").Value)
                 End With
                 dgvConfigurationListeCH.Rows.RemoveAt(indexLigneSelectionnee)
                 dgvConfigurationListeCH.ClearSelection()
@@ -610,12 +613,13 @@ Partial Class FormControleHoraire
 
     Private Sub btConfigurationCopier_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btConfigurationCopier.Click
         RowCopyCH = New ArrayList
-        ' The loop stops before the new-entry row. RowCopyCH is flat, with three values per
-        ' selected row (checkpoint, time, early clocking allowed), in grid order rather than
-        ' selection order. Whatever reads it must take the values in groups of three.
+        ' The loop stops before the new-entry row. RowCopyCH is flat, with four values per
+        ' selected row (checkpoint, loop, time, early clocking allowed), in grid order rather than
+        ' selection order. Whatever reads it must take the values in groups of four.
         For i = 0 To dgvConfigurationListeCH.RowCount - 2
             If dgvConfigurationListeCH.Rows(i).Selected Then
                 RowCopyCH.Add(dgvConfigurationListeCH.Rows(i).Cells("ColConfigurationCHReel").Value)
+                RowCopyCH.Add(dgvConfigurationListeCH.Rows(i).Cells("ColConfigurationBoucleCH").Value)
                 RowCopyCH.Add(dgvConfigurationListeCH.Rows(i).Cells("ColConfigurationTemps").Value)
                 RowCopyCH.Add(dgvConfigurationListeCH.Rows(i).Cells("ColConfigurationAutoriserPointageAvance").Value)
             End If
