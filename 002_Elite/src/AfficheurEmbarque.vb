@@ -72,6 +72,18 @@ Public Class AfficheurEmbarque
         End If
     End Sub
 
+    ''' <summary>
+    ''' Réglages des afficheurs embarqués enregistrés avec les modèles (OnBoardDisplay.xml du
+    ''' répertoire de configuration) ; sans fichier, les réglages par défaut.
+    ''' </summary>
+    Public Shared Function LireFichier() As AfficheurEmbarque
+        Return If(DirectCast(XmlSerialiser.Lire(Constantes.REPERTOIRE_CONFIG & "\" & "OnBoardDisplay.xml", GetType(AfficheurEmbarque)), AfficheurEmbarque), New AfficheurEmbarque)
+    End Function
+
+    Public Sub EcrireFichier()
+        XmlSerialiser.Ecrire(Constantes.REPERTOIRE_CONFIG & "\" & "OnBoardDisplay.xml", Me)
+    End Sub
+
     Public Function ObtenirCouleur(ByVal Categorie As String) As Integer
         If _CategorieCouleur.ContainsKey(Categorie) Then
             Return _CategorieCouleur(Categorie).Couleur

@@ -19,17 +19,18 @@ Public Class Broadcast
         Dim MonModeleColonnes As PoliceTexte() = XmlSerialiser.Lire(fichier, GetType(PoliceTexte()))
         If MonModeleColonnes Is Nothing Then
 
-            Dim REPERTOIRE_MODELE As String = Fichiers.ObtenirRepertoireSousChaine(fichier, "Config")
+            ' Répertoire du fichier, terminé par "\" : "...\BestLap\" ne se trouve pas dans "...\BestLap3\"
+            Dim REPERTOIRE_MODELE As String = fichier.Substring(0, fichier.LastIndexOf("\"c) + 1)
 
-            If REPERTOIRE_MODELE.IndexOf(REPERTOIRE_MODELE_BROADCASTING_MT) <> -1 Then
+            If REPERTOIRE_MODELE.IndexOf(REPERTOIRE_MODELE_BROADCASTING_MT & "\") <> -1 Then
                 MonModeleColonnes = GetDefaultModeleMT()
-            ElseIf REPERTOIRE_MODELE.IndexOf(REPERTOIRE_MODELE_BROADCASTING_MT3) <> -1 Then
+            ElseIf REPERTOIRE_MODELE.IndexOf(REPERTOIRE_MODELE_BROADCASTING_MT3 & "\") <> -1 Then
                 MonModeleColonnes = GetDefaultModeleMT3()
-            ElseIf REPERTOIRE_MODELE.IndexOf(REPERTOIRE_MODELE_BROADCASTING_NT) <> -1 Then
+            ElseIf REPERTOIRE_MODELE.IndexOf(REPERTOIRE_MODELE_BROADCASTING_NT & "\") <> -1 Then
                 MonModeleColonnes = GetDefaultModeleNT()
-            ElseIf REPERTOIRE_MODELE.IndexOf(REPERTOIRE_MODELE_BROADCASTING_DISTANCE) <> -1 Then
+            ElseIf REPERTOIRE_MODELE.IndexOf(REPERTOIRE_MODELE_BROADCASTING_DISTANCE & "\") <> -1 Then
                 MonModeleColonnes = GetDefaultModeleDistance()
-            ElseIf REPERTOIRE_MODELE.IndexOf(REPERTOIRE_MODELE_BROADCASTING_CHAMPIONNAT) <> -1 Then
+            ElseIf REPERTOIRE_MODELE.IndexOf(REPERTOIRE_MODELE_BROADCASTING_CHAMPIONNAT & "\") <> -1 Then
                 MonModeleColonnes = GetDefaultModeleChampionnat()
             Else
                 MonModeleColonnes = GetDefaultModelePassage()

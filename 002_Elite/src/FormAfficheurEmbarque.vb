@@ -96,7 +96,7 @@ Public Class FormAfficheurEmbarque
         Next iCpt
 
         ' Affectation des catégories à la combobox
-        Me.colCategorie.Items.AddRange(categoriesUniques.ToArray)
+        AjouterCategories(categoriesUniques.ToArray)
 
         ' Affecatation des lignes dans la dataGrid
         Me.dgvAfficheurEmbarque.RowCount = _AfficheurEmbarque.ListeCategorieCouleur.Count + 1
@@ -107,6 +107,16 @@ Public Class FormAfficheurEmbarque
             Me.dgvAfficheurEmbarque.Rows(iCpt).Cells(Me.colCouleur.Index).Value = _AfficheurEmbarque.ListeCategorieCouleur(iCpt).Couleur
         Next iCpt
 
+    End Sub
+
+    ' Ajoute des catégories à la liste de la colonne. Sous Mono, la grille garde le contrôle
+    ' d'édition de liste créé quand les listes de la fenêtre sont liées, et la synchronisation avec
+    ' lui échoue (ArgumentNullException) une fois les éléments ajoutés : elle est ignorée.
+    Private Sub AjouterCategories(ByVal Categories() As Object)
+        Try
+            Me.colCategorie.Items.AddRange(Categories)
+        Catch ex As ArgumentNullException
+        End Try
     End Sub
 
     Private Sub EcrireDonnees()
@@ -141,7 +151,7 @@ Public Class FormAfficheurEmbarque
         ' A combo cell only accepts values present in its Items, so typed text is added to the
         ' list before the value is assigned.
         If dgvAfficheurEmbarque.CurrentCell.ColumnIndex = colCategorie.Index AndAlso Not colCategorie.Items.Contains(e.FormattedValue) Then
-            colCategorie.Items.Add(e.FormattedValue)
+            AjouterCategories({e.FormattedValue})
             dgvAfficheurEmbarque.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = e.FormattedValue
         End If
     End Sub

@@ -123,7 +123,7 @@ Partial Public Class FormChronometrage
             LirePassageConcurrent(AfficherFichierPassage)
 
             'Réinitialiser les données du broadcast des inscrits
-            MesParametresTvServeur.InitialiserConcurrentsCourse(FormMain.ConcurrentsAfficher, AfficherParamCourse, AfficherParamDossier)
+            If FormMain.tsbTVAfficherResultat.Checked = False Then MesParametresTvServeur.InitialiserConcurrentsCourse(FormMain.ConcurrentsAfficher, AfficherParamCourse, AfficherParamDossier)
             MesParametresTvServeur.InitialiserConcurrentsBroadcast(FormMain.ConcurrentsAfficher, AfficherParamDossier, AfficherParamCourse)
 
             If Not ClassementUdpOled Is Nothing AndAlso FormDemarrage.MySettings.ActiverOledMessenger Then

@@ -362,7 +362,7 @@ Partial Public Class FormChronometrage
 
             ' Afficheurs embarqués
             If .ActiverOledMessenger Then
-                ClassementUdpOled = New ClassementOledMessenger(.AdresseIpOledMessenger, .PortOledMessenger)
+                ClassementUdpOled = New ClassementOledMessenger(.AdresseIpOledMessenger, .PortOledMessenger, AfficheurEmbarque.LireFichier())
             End If
 
             ' Caméra de photo-finish : seuls les modules activés sont utilisés
@@ -436,6 +436,20 @@ Partial Public Class FormChronometrage
     ''' </summary>
     Private Sub MesChronometresConnexions_EtatRecu(ByVal MonEtatChronometre As ChronometresConnexions.EtatChronometre) Handles MesChronometresConnexions.EtatRecu
         FileEtatsRecus.Enqueue(MonEtatChronometre)
+    End Sub
+
+    ''' <summary>
+    ''' tsbTVAfficherResultat : Afficher, la TV montre la course affichée dans la vue et la garde quand
+    ''' une autre course est choisie ; sinon elle revient à la course chronométrée (ou affichée).
+    ''' </summary>
+    Friend Sub AfficherResultatTv(ByVal Afficher As Boolean)
+        If MesParametresTvServeur Is Nothing OrElse AfficherParamCourse Is Nothing Then Exit Sub
+        If Afficher OrElse ChronoParamCourse Is Nothing Then
+            MesParametresTvServeur.InitialiserConcurrentsCourse(FormMain.ConcurrentsAfficher, AfficherParamCourse, AfficherParamDossier)
+        Else
+            MesParametresTvServeur.InitialiserConcurrentsCourse(ChronoConcurrents, ChronoParamCourse, ChronoParamDossier)
+        End If
+        MesParametresTvServeur.EnvoyerDonnees(ParametresTvServeur.EnumTypeTrame.InitialisationComplet)
     End Sub
 
     Private Sub MesParametresTvServeur_ChangementNombreClients(ByVal NombreClients As Integer) Handles MesParametresTvServeur.ChangementNombreClients

@@ -1463,6 +1463,21 @@ Partial Public Class FormMain
         Return MesLignes
     End Function
 
+    ''' <summary>
+    ''' Contrôle horaire (CH) enduro ou rallye de la course choisie : celle de la gestion, ou celle
+    ''' affichée dans le chronométrage, avec ses concurrents affichés, que le calcul du classement
+    ''' CH modifie ; l'arbre et la course sont ensuite relus (noms des spéciales, classement).
+    ''' </summary>
+    Private Sub tsmiCHEnduro_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiCHEnduro.Click, tsmiCHRallye.Click
+        Dim MaCourse As Course = If(IndexFormActive = FormActive.Chronometrage, FormChronometrage.AfficherParamCourse, FormGestion.MaCourse)
+        If MaCourse Is Nothing OrElse ConcurrentsAfficher Is Nothing OrElse EpreuveLectureSeule Then Exit Sub
+        Using frm As New FormControleHoraire(sender Is tsmiCHEnduro, ConcurrentsAfficher, DataSetCH.Lire(MaCourse.PathFichier))
+            frm.ShowDialog(Me)
+        End Using
+        MenuGauche_BoutonClick(IndexFormActive)
+    End Sub
+
+
 #End Region
 
 #Region "Impressions"
@@ -1489,6 +1504,62 @@ Partial Public Class FormMain
 
     Private Sub tsmiChampionnatParametreImpression_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsmiChampionnatParametreImpression.Click
         ImpressionsFormMain.ModifierModeleImpressionChampionnat()
+    End Sub
+
+#End Region
+
+#Region "Affichages"
+
+    Private Sub tsmiTV_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiTV.Click
+        If Not FormParametresTv.Modifier(Me) Then
+            MessageBox.Show(My.Resources.lang.MsgPortComErreur, My.Resources.lang.MsgErreur, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End If
+    End Sub
+
+    Private Sub tsmiPanneau_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiPanneau.Click
+        FormPanneaux.Modifier(Me)
+    End Sub
+
+    Private Sub tsmiOledMessenger_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiOledMessenger.Click
+        FormOledMessenger.Modifier(Me)
+    End Sub
+
+    Private Sub tsmiBroadcasting_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiBroadcasting.Click
+        FormBroadcast.Modifier(Me)
+    End Sub
+
+    Private Sub tsmiLynxCamera_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiLynxCamera.Click
+        FormLynxCamera.Modifier(Me)
+    End Sub
+
+    Private Sub tsbLynxCamera_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbLynxCamera.Click
+        tsbLynxCamera.Checked = FormLynxCamera.BasculerLiaison()
+    End Sub
+
+    Private Sub tsbTVAfficherMessage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbTVAfficherMessage.Click
+        FormMessageTv.AfficherMessage(Me)
+    End Sub
+
+    ' Le résultat de la course affichée reste sur les TV tant que le bouton est enfoncé
+    Private Sub tsbTVAfficherResultat_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbTVAfficherResultat.Click
+        tsbTVAfficherResultat.Checked = Not tsbTVAfficherResultat.Checked
+        FormChronometrage.AfficherResultatTv(tsbTVAfficherResultat.Checked)
+    End Sub
+
+    ' Les TV gardent leur écran tant que le bouton est enfoncé (image de la TV fermée)
+    Private Sub tsbTVBloquerAffichage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbTVBloquerAffichage.Click
+        If FormChronometrage.MesParametresTvServeur Is Nothing Then Exit Sub
+        tsbTVBloquerAffichage.Checked = Not tsbTVBloquerAffichage.Checked
+        tsbTVBloquerAffichage.Image = If(tsbTVBloquerAffichage.Checked, My.Resources.Resources.TvFerme24x24, My.Resources.Resources.TvOuvert24x24)
+        FormChronometrage.MesParametresTvServeur.AffichageBloque = tsbTVBloquerAffichage.Checked
+    End Sub
+
+    Private Sub tsbBroadcast_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbBroadcast.Click
+        tsbBroadcast.Checked = FormBroadcast.BasculerClassement()
+    End Sub
+
+    Private Sub tsbBroadcastPassage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbBroadcastPassage.Click
+        tsbBroadcastPassage.Checked = FormBroadcast.BasculerPassage()
     End Sub
 
 #End Region

@@ -262,6 +262,8 @@ Partial Public Class FormMain
         tsmiActiverEtatChronometres.Checked = FormDemarrage.MySettings.ActiverEtatChronometres
         tsmiInformationDrapeauJaune.Checked = FormDemarrage.MySettings.ActiverPourcentageMeilleurTempsDrapeauJaune
         tsmiSynchronisationHorloge.Visible = FormDemarrage.MySettings.HoteSynchronisationHorloge <> ""
+        tsbBroadcast.Checked = FormDemarrage.MySettings.BroadCast.ActiverClassement
+        tsbBroadcastPassage.Checked = FormDemarrage.MySettings.BroadCast.ActiverPassage
         tsmiChronoCourse.Enabled = EnChrono AndAlso Not EpreuveLectureSeule
         tsbDatabaseFiltre.Visible = (IndexFormActive = FormActive.BaseDonnee)
         tsbConcurrentMasquer.Visible = EnChrono OrElse IndexFormActive = FormActive.Gestion
@@ -289,6 +291,7 @@ Partial Public Class FormMain
                 SelectionnerNoeud(DatabaseDernierNoeud)
         End Select
         If MaVue IsNot Nothing Then MaVue.Show()
+        tsbLynxCamera.Checked = EnChrono AndAlso FormChronometrage.LynxCamera IsNot Nothing
     End Sub
 
     ' Sélectionne dans l'arbre le noeud de ce Tag, ou le premier noeud

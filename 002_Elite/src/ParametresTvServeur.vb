@@ -120,6 +120,7 @@ Public Class ParametresTvServeur
     Private _DrapeauxSecteurs As New SortedDictionary(Of Integer, Byte)
 
     Private _MesMessages As New List(Of String)
+    Private _AffichageBloque As Boolean
     Private _CanalClients As New Dictionary(Of IPEndPoint, Integer)
     Private _MesIntitules As New Dictionary(Of String, IntituleChamps)
 
@@ -152,6 +153,22 @@ Public Class ParametresTvServeur
         End Get
         Set(ByVal value As Broadcast)
             _MonBroadcast = If(value, New Broadcast)
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' TV display locked (tsbTVBloquerAffichage): the displays keep the screen they show, EnvoyerDonnees
+    ''' sends nothing (messages, flags and tracking still go out). Unlocked, the displays get the
+    ''' complete initialisation, with the passings that came meanwhile.
+    ''' </summary>
+    Public Property AffichageBloque As Boolean
+        Get
+            Return _AffichageBloque
+        End Get
+        Set(ByVal value As Boolean)
+            Dim Debloque As Boolean = _AffichageBloque AndAlso Not value
+            _AffichageBloque = value
+            If Debloque Then EnvoyerDonnees(EnumTypeTrame.InitialisationComplet)
         End Set
     End Property
 
@@ -269,6 +286,7 @@ Public Class ParametresTvServeur
     ''' </summary>
     Public Sub EnvoyerDonnees(ByVal TypeTrame As EnumTypeTrame)
         Dim Trames As List(Of String)
+        If _AffichageBloque Then Exit Sub
         SyncLock _MonObjetLock
             If TypeTrame = EnumTypeTrame.InitialisationComplet Then
                 ' Les paramètres TV du dossier ont pu être modifiés depuis l'initialisation
