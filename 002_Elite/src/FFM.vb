@@ -142,7 +142,7 @@ Public Class FFM
                 Dim Recherchelst As List(Of String) = New List(Of String)(Licence)
                 Table = New Dictionary(Of String, String)
 
-                Reader = New System.IO.StreamReader(FormDemarrage.MySettingsFFM.CheminDatabase)
+                Reader = New System.IO.StreamReader(FormDemarrage.MySettingsFFM.CheminDatabase, System.Text.Encoding.Default)
                 Dim str As String = Reader.ReadLine
 
                 ' Stops reading as soon as every requested licence has been found.
@@ -230,5 +230,147 @@ Public Class FFM
             System.IO.File.Move(fichier & ".tmp", fichier)
         End Try
     End Sub
+
+#Region "Transferts FTP"
+
+    ''' <summary>
+    ''' Fichiers du serveur des listes d'engagés ; aucun quand le serveur n'est pas donné ou ne
+    ''' répond pas dans son temps d'attente.
+    ''' </summary>
+    Friend Shared Function ListerEngages() As String()
+        Dim Serveur As FTP.ConnexionFTP = FormDemarrage.MySettingsFFM.ServeurFTP(Constantes.TypeServerFTP.ImportListeEngage)
+        Dim Liste() As String = New String() {}
+        If Serveur.Hote = "" Then Return Liste
+
+        Dim Fin As New System.Threading.ManualResetEvent(False)
+        Dim MonFTP As New FTP(Serveur)
+        AddHandler MonFTP.ListeFichierTerminer, Sub(Noms() As String)
+                                                    Liste = Noms
+                                                    Fin.Set()
+                                                End Sub
+        MonFTP.ListeFichierFTP()
+        Fin.WaitOne(Math.Max(1, Serveur.TimeOut) * 2000)
+        Return Liste
+    End Function
+
+    ''' <summary>
+    ''' Télécharge la base des licences (NomFichierDatabase) du serveur de la base vers
+    ''' CheminDatabase, le dossier du programme quand il n'est pas donné. L'ancienne base n'est
+    ''' remplacée qu'après un transfert réussi.
+    ''' </summary>
+    Friend Shared Function ImporterDatabase() As Boolean
+        With FormDemarrage.MySettingsFFM
+            Dim Serveur As FTP.ConnexionFTP = .ServeurFTP(Constantes.TypeServerFTP.ImportDataBase)
+            If Serveur.Hote = "" OrElse .NomFichierDatabase = "" Then Return False
+            If .CheminDatabase = "" Then
+                .CheminDatabase = My.Application.Info.DirectoryPath & "\" & .NomFichierDatabase
+                .EcrireConfig()
+            End If
+            Dim Destination As String = .CheminDatabase
+            TransfertsFTP.AjouterEtape(Serveur, False, Destination & ".tmp", .NomFichierDatabase, Sub(Reussi) RemplacerFichier(Destination & ".tmp", Destination, Reussi))
+        End With
+        Return True
+    End Function
+
+    Private Shared Sub RemplacerFichier(ByVal Source As String, ByVal Destination As String, ByVal Reussi As Boolean)
+        If Reussi Then
+            If System.IO.File.Exists(Destination) Then System.IO.File.Delete(Destination)
+            System.IO.File.Move(Source, Destination)
+        ElseIf System.IO.File.Exists(Source) Then
+            System.IO.File.Delete(Source)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Télécharge la liste des engagés NomFichier du serveur des engagés, la met en forme
+    ''' (MiseEnformeFichierEngage), y joint les données des licences (JoindreLicences) puis la
+    ''' passe à Importer.
+    ''' </summary>
+    Friend Shared Function ImporterListeEngages(ByVal NomFichier As String, ByVal Importer As Action(Of String)) As Boolean
+        Dim Serveur As FTP.ConnexionFTP = FormDemarrage.MySettingsFFM.ServeurFTP(Constantes.TypeServerFTP.ImportListeEngage)
+        If Serveur.Hote = "" OrElse NomFichier = "" Then Return False
+
+        Dim Repertoire As String = System.IO.Path.Combine(System.IO.Path.GetTempPath, Guid.NewGuid.ToString("N"))
+        Dim Fichier As String = Repertoire & "\" & System.IO.Path.GetFileName(NomFichier)
+        System.IO.Directory.CreateDirectory(Repertoire)
+        TransfertsFTP.AjouterEtape(Serveur, False, Fichier, NomFichier, Sub(Reussi)
+                                                                            Try
+                                                                                If Reussi Then
+                                                                                    MiseEnformeFichierEngage(Fichier)
+                                                                                    JoindreLicences(Fichier)
+                                                                                    Importer(Fichier)
+                                                                                End If
+                                                                            Finally
+                                                                                System.IO.Directory.Delete(Repertoire, True)
+                                                                            End Try
+                                                                        End Sub)
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' Ajoute à chaque ligne de la liste des engagés mise en forme les champs de sa licence dans la
+    ''' base FFM (sans la licence, déjà en premier champ). Les lignes sont complétées de champs
+    ''' vides, pour que chaque colonne garde sa place d'une ligne à l'autre.
+    ''' </summary>
+    Friend Shared Sub JoindreLicences(ByVal Fichier As String)
+        Dim Lignes() As String = System.IO.File.ReadAllLines(Fichier, System.Text.Encoding.Default).Where(Function(l) l <> "").ToArray
+        If Lignes.Length = 0 Then Exit Sub
+        Dim Champs()() As String = Lignes.Select(Function(l) l.Split(";"c)).ToArray
+        Dim Table As Dictionary(Of String, String) = RechercherLicenceConcurrent(Champs.Select(Function(c) c(0)).Distinct.ToArray)
+        If Table Is Nothing OrElse Table.Count = 0 Then Exit Sub
+
+        Dim NbChampsEngage As Integer = Champs.Max(Function(c) c.Length)
+        Dim NbChampsLicence As Integer = Table.Values.Max(Function(l) l.Split(";"c).Length) - 1
+        For i As Integer = 0 To Lignes.Length - 1
+            Dim DonneesLicence() As String = If(Table.ContainsKey(Champs(i)(0)), Table(Champs(i)(0)).Split(";"c).Skip(1).ToArray, New String() {})
+            Lignes(i) = String.Join(";", Champs(i).Concat(Enumerable.Repeat("", NbChampsEngage - Champs(i).Length)).Concat(DonneesLicence).Concat(Enumerable.Repeat("", NbChampsLicence - DonneesLicence.Length)))
+        Next
+        System.IO.File.WriteAllLines(Fichier, Lignes, System.Text.Encoding.Default)
+    End Sub
+
+    ''' <summary>
+    ''' Écrit les résultats de la course, fusion ou copie de FichierObjet, puis les envoie sous le
+    ''' nom CodeCategorie_CodeSession_date de l'épreuve.txt : au serveur des résultats, sauf pour la
+    ''' lettre sports info seule (YYY), et au serveur de la lettre sports info. Un code vide
+    ''' n'envoie rien. Première ligne : les codes, l'épreuve, sa date et l'adresse EmailExportFTP ;
+    ''' puis un concurrent par ligne, dans l'ordre du classement.
+    ''' </summary>
+    Friend Shared Function ExporterResultats(ByVal FichierObjet As String, ByVal CodeSession As String, ByVal CodeCategorie As String) As Boolean
+        Dim Serveurs As New List(Of FTP.ConnexionFTP)
+        If CodeSession = "" OrElse CodeCategorie = "" Then Return False
+        With FormDemarrage.MySettingsFFM
+            If CodeCategorie <> "YYY" Then Serveurs.Add(.ServeurFTP(Constantes.TypeServerFTP.ExportResultat))
+            Serveurs.Add(.ServeurFTP(Constantes.TypeServerFTP.ExportLettreSport))
+        End With
+        Serveurs.RemoveAll(Function(s) s.Hote = "")
+        If Serveurs.Count = 0 Then Return False
+
+        Dim MonEvenement As Evenement = Evenement.LireParamEvenement(Fichiers.ObtenirRepertoireEvenement(FichierObjet))
+        Dim NomFichier As String = CodeCategorie & "_" & CodeSession & "_" & MonEvenement.DateDebutEvenement.ToString("yyyyMMdd") & ".txt"
+        Dim Fichier As String = System.IO.Path.Combine(System.IO.Path.GetTempPath, Guid.NewGuid.ToString("N") & ".txt")
+
+        Using Writer As New System.IO.StreamWriter(Fichier, False, System.Text.Encoding.Default)
+            Writer.WriteLine(String.Join(";", CodeCategorie, CodeSession, MonEvenement.NomEvenement, MonEvenement.DateDebutEvenement.ToString("yyyyMMdd"), FormDemarrage.MySettingsFFM.EmailExportFTP))
+            For Each MonConcurrent As DataSetElite.ConcurentsRow In New Concurrents(Fichiers.ObtenirFichierConcurrent(FichierObjet)).dtConcurrents.Select("StatutMasquer=False", "Position")
+                With MonConcurrent
+                    Writer.WriteLine(String.Join(";", .Position.ToString, .Numero, .Licence, .Nom, .Categorie, .TotalNbTour.ToString("0.##", Globalization.CultureInfo.InvariantCulture),
+                                                 TempsResultat(.TotalTpsCumule), .Ecart1er, TempsResultat(.TotalMeilleurTour), .Statut.ToString))
+                End With
+            Next
+        End Using
+
+        For i As Integer = 0 To Serveurs.Count - 1
+            TransfertsFTP.AjouterEtape(Serveurs(i), True, Fichier, NomFichier, If(i = Serveurs.Count - 1, Sub(Reussi) System.IO.File.Delete(Fichier), Nothing))
+        Next
+        Return True
+    End Function
+
+    ' Un temps du fichier des résultats, vide sans temps
+    Private Shared Function TempsResultat(ByVal Temps As Integer) As String
+        If Temps <= 0 OrElse Temps = Constantes.TEMPS_MAX Then Return ""
+        Return ConversionHeure.FromMillseconde(Temps, ConversionHeure.AfficherFormat.SansLesZeros, ConversionHeure.PrecisionTemps.Millieme)
+    End Function
+
+#End Region
 
 End Class

@@ -39,6 +39,11 @@ Public Class FTP
     Public AnnulerTransfert As Boolean
     Public TransfertEnCours As Boolean
     ''' <summary>
+    ''' Set by the last upload or download when TransfertTerminer is raised: True only when the
+    ''' whole file reached its final name, so callers can tell a success from an error or a cancel.
+    ''' </summary>
+    Public TransfertReussi As Boolean
+    ''' <summary>
     ''' All events are raised on the worker thread, so Windows Forms handlers must marshal to
     ''' the UI thread before touching controls.
     ''' </summary>
@@ -117,6 +122,7 @@ Public Class FTP
         Me.KeepAlive = KeepAlive
         Me.AnnulerTransfert = False
         Me.TransfertEnCours = True
+        Me.TransfertReussi = False
         Me.MonThreadFTP = New System.Threading.Thread(AddressOf ThreadUploadFichierFTP)
         Me.MonThreadFTP.Start()
     End Sub
@@ -221,6 +227,7 @@ Public Class FTP
                         Reponse = Requete.GetResponse
                         Reponse.Close()
                         Reponse = Nothing
+                        Me.TransfertReussi = True
                     Catch exren As Exception
                         MyTrace.TraceApp.Ecrire(TraceLevel.Info, "FTP Rename " & exren.Message & vbCrLf & exren.StackTrace)
                     Finally
@@ -277,6 +284,7 @@ Public Class FTP
         Me.KeepAlive = KeepAlive
         Me.AnnulerTransfert = False
         Me.TransfertEnCours = True
+        Me.TransfertReussi = False
         Me.MonThreadFTP = New System.Threading.Thread(AddressOf ThreadDownloadFichierFTP)
         Me.MonThreadFTP.Start()
     End Sub
@@ -358,6 +366,7 @@ Public Class FTP
             End If
             ' On cancel the partial local file is removed. After an error it is kept.
             If Me.AnnulerTransfert Then IO.File.Delete(Me.FichierDestination)
+            Me.TransfertReussi = Not ErreurDownload AndAlso Not Me.AnnulerTransfert
             Me.TransfertEnCours = False
         End Try
         MyTrace.TraceApp.Ecrire(TraceLevel.Info, "Download Fin " & Me.FichierSource)

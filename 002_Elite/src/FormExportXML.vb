@@ -84,7 +84,7 @@ Public Class FormExportXML
     ''' </summary>
     ''' <param name="IdGuid">False = ID numérique / True = ID Guid</param>
     ''' <remarks></remarks>
-    Private Sub GenererFichiersFFSA(ByVal IdGuid As Boolean)
+    Friend Sub GenererFichiersFFSA(ByVal IdGuid As Boolean)
         'Déclaration des objets
         Dim XmlNomFichier As XmlDocument
         Dim J0Nom As String
@@ -726,7 +726,7 @@ Public Class FormExportXML
     ''' </summary>
     ''' <param name="Fichier">Nom du fichier</param>
     ''' <remarks></remarks>
-    Private Sub GenererFichiersFIM(ByVal Fichier As String)
+    Friend Sub GenererFichiersFIM(ByVal Fichier As String)
         Dim InfoFichier As String()
         Dim LesFichiers() As String
         Dim myXmlDocument As XmlDocument

@@ -1477,6 +1477,18 @@ Partial Public Class FormMain
         MenuGauche_BoutonClick(IndexFormActive)
     End Sub
 
+    ''' <summary>
+    ''' Module triathlon de la course choisie dans la vue gestion ; ses concurrents et la course,
+    ''' que le module a pu recalculer, sont remontrés à sa fermeture.
+    ''' </summary>
+    Private Sub tsmiModuleTriathlon_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiModuleTriathlon.Click
+        If FormGestion.Affichage <> TypeNoeudGestion.Course OrElse FormGestion.MaCourse Is Nothing OrElse ConcurrentsAfficher Is Nothing Then Exit Sub
+        Using frm As New FormTriathlon(ConcurrentsAfficher, Triathlon.Lire(FormGestion.MaCourse.PathFichier))
+            frm.ShowDialog(Me)
+        End Using
+        FormGestion.MaCourse = Course.LireParamCourse(FormGestion.MaCourse.PathFichier)
+        FormGestion.AfficherConcurrents()
+    End Sub
 
 #End Region
 
@@ -1560,6 +1572,123 @@ Partial Public Class FormMain
 
     Private Sub tsbBroadcastPassage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbBroadcastPassage.Click
         tsbBroadcastPassage.Checked = FormBroadcast.BasculerPassage()
+    End Sub
+
+#End Region
+
+#Region "Réseau et FFM"
+
+    ''' <summary>
+    ''' Démarre par MonFTP le transfert qui attend (TransfertsFTP) quand aucun n'est en cours ; la
+    ''' barre d'état le montre tant qu'il dure.
+    ''' </summary>
+    Private Sub TransfertFTPSuivant()
+        Dim MonFTPSuivant As FTP = TransfertsFTP.ConnexionSuivante()
+        If MonFTPSuivant IsNot Nothing Then
+            MonFTP = MonFTPSuivant
+            tspbCourseFTP.Value = 0
+            tsslCourseFTP.Text = TransfertsFTP.FichierEnCours
+            TransfertsFTP.DemarrerTransfert(MonFTP)
+        End If
+        tsslCourseFTP.Visible = TransfertsFTP.EnCours
+        tspbCourseFTP.Visible = TransfertsFTP.EnCours
+    End Sub
+
+    ' Les évènements de MonFTP arrivent sur le fil du transfert : tout passe par le fil de la fenêtre
+    Private Sub MonFTP_ProgressionTransfert(ByVal Pourcentage As Integer) Handles MonFTP.ProgressionTransfert
+        TransfertsFTP.Invoquer(Me, Sub() tspbCourseFTP.Value = Math.Max(0, Math.Min(100, Pourcentage)))
+    End Sub
+
+    Private Sub MonFTP_TransfertTerminer() Handles MonFTP.TransfertTerminer
+        Dim MonFTPTermine As FTP = MonFTP
+        TransfertsFTP.Invoquer(Me, Sub()
+                                        TransfertsFTP.TerminerTransfert(MonFTPTermine)
+                                        TransfertFTPSuivant()
+                                    End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' La course affichée au chronométrage, envoyée sur le serveur FTP des courses.
+    ''' </summary>
+    Private Sub tsmiExporterCourseFichierFTP_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiExporterCourseFichierFTP.Click
+        If FormChronometrage.AfficherParamCourse Is Nothing Then Exit Sub
+        If TransfertsFTP.ExporterCourseFTP(FormChronometrage.AfficherParamCourse) Then
+            TransfertFTPSuivant()
+        Else
+            MessageBox.Show(My.Resources.lang.MsgPortComErreur, My.Resources.lang.MsgErreur, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' La course affichée au chronométrage, écrite dans un fichier (le répertoire réseau est proposé).
+    ''' </summary>
+    Private Sub tsmiExporterCourseFichier_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiExporterCourseFichier.Click
+        If FormChronometrage.AfficherParamCourse Is Nothing Then Exit Sub
+        Using sfd As New SaveFileDialog
+            sfd.InitialDirectory = FormDemarrage.MySettings.PathReseau
+            sfd.FileName = TransfertsFTP.ObtenirNomFichierExportCourse(FormChronometrage.AfficherParamCourse)
+            sfd.Filter = "gz|*.gz"
+            If sfd.ShowDialog(Me) = DialogResult.OK Then TransfertsFTP.ExporterCourseFichier(FormChronometrage.AfficherParamCourse, sfd.FileName)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Une course exportée par un autre poste, prise dans le répertoire réseau, ajoutée au dossier
+    ''' choisi de l'épreuve ouverte.
+    ''' </summary>
+    Private Sub tsmiImporterCourseReseau_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiImporterCourseReseau.Click
+        If MonEvenementOuvert Is Nothing OrElse EpreuveLectureSeule Then Exit Sub
+        Using ofd As New OpenFileDialog
+            ofd.InitialDirectory = FormDemarrage.MySettings.PathReseau
+            ofd.Filter = "gz|*.gz"
+            If ofd.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+            Dim NumeroDossier As Integer = TransfertsFTP.ObtenirDossierImport(MonEvenementOuvert.Path, GestionDernierNoeud)
+            If NumeroDossier = -1 OrElse TransfertsFTP.ImporterCourse(ofd.FileName, MonEvenementOuvert.Path, NumeroDossier) = "" Then Exit Sub
+        End Using
+        If IndexFormActive <> 0 Then MenuGauche_BoutonClick(IndexFormActive)
+    End Sub
+
+    Private Sub tsmiImporterDatabaseFFM_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiImporterDatabaseFFM.Click
+        If FFM.ImporterDatabase() Then
+            TransfertFTPSuivant()
+        Else
+            MessageBox.Show(My.Resources.lang.MsgPortComErreur, My.Resources.lang.MsgErreur, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Une liste d'engagés du serveur FFM, importée dans la liste affichée avec les données des licences.
+    ''' </summary>
+    Private Sub tsmiImporterConcurrentFFM_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiImporterConcurrentFFM.Click
+        If ConcurrentsAfficher Is Nothing OrElse EpreuveLectureSeule Then Exit Sub
+        Using frm As New FormModeles(FFM.ListerEngages(), "")
+            frm.Text = My.Resources.lang.ResourceManager.GetString("ListeEngager", My.Resources.lang.Culture)
+            If frm.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+            If FFM.ImporterListeEngages(frm.cbListeModele.Text.Trim, Sub(Fichier) ImporterConcurrentsFichier(Fichier)) Then TransfertFTPSuivant()
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Les résultats de la course, fusion ou copie choisie en gestion, envoyés à la FFM.
+    ''' </summary>
+    Private Sub tsmiExporterConcurrentFFM_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiExporterConcurrentFFM.Click
+        If MonEvenementOuvert Is Nothing OrElse GestionDernierNoeud = "" OrElse FormGestion.Affichage = TypeNoeudGestion.Dossier OrElse FormGestion.Affichage = TypeNoeudGestion.Database Then Exit Sub
+        Using frm As New FormExportFFM(FormGestion.Affichage, MonEvenementOuvert.ModeleDiscipline)
+            If frm.ShowDialog(Me) = DialogResult.OK AndAlso FFM.ExporterResultats(GestionDernierNoeud, frm.CodeSession, frm.CodeCategorie) Then TransfertFTPSuivant()
+        End Using
+    End Sub
+
+    Private Sub tsmiCodeCategorieFFM_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiCodeCategorieFFM.Click
+        Using frm As New FormCodeCategorieFFM
+            frm.ShowDialog(Me)
+        End Using
+    End Sub
+
+    Private Sub tsmiExportXML_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiExportXML.Click
+        If MonEvenementOuvert Is Nothing Then Exit Sub
+        Using frm As New FormExportXML
+            frm.ShowDialog(Me)
+        End Using
     End Sub
 
 #End Region

@@ -15,11 +15,16 @@ Partial Public Class FormTriathlon
     Dim TitreFont, TexteFont, PageFont As Font
     Dim NbLigneParPage, NbPagesTotal, NumeroPage As Integer
 
-    Private Sub PrintDocument_BeginPrint(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintEventArgs)
+    Private Sub PrintDocument_BeginPrint(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintEventArgs) Handles PrintDocument.BeginPrint
         ' Initialisation de l'impression
         IndexImpression = 0
         ' Reset so that each print or preview starts again from the first row and the first page.
         NumeroPage = 1
+        If TitreFont Is Nothing Then
+            TitreFont = New Font(Me.Font.FontFamily, 11, FontStyle.Bold)
+            TexteFont = New Font(Me.Font.FontFamily, 8)
+            PageFont = New Font(Me.Font.FontFamily, 8)
+        End If
 
         PrintDocument.DefaultPageSettings.Margins = _
             New Printing.Margins(0, 0, 0, 0)
@@ -33,7 +38,13 @@ Partial Public Class FormTriathlon
 
     End Sub
 
-    Private Sub PrintDocument_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs)
+    Private Sub PrintDocument_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument.PrintPage
+        If Type.GetType("Mono.Runtime") IsNot Nothing AndAlso Not PrintDocument.PrintController.IsPreview Then
+            ' Under Mono the printer loses the texts drawn in a rectangle unless the page counts in
+            ' points, scaled by 0.72 back to hundredths of an inch (as FormApercuImpression does).
+            e.Graphics.PageUnit = GraphicsUnit.Point
+            e.Graphics.ScaleTransform(0.72F, 0.72F)
+        End If
         ' Coordonnées de la zone d'impression
         PosXMin = e.MarginBounds.Left
         ' Margins are zero, so MarginBounds covers the whole sheet. Subtracting twice the hard
@@ -77,7 +88,7 @@ Partial Public Class FormTriathlon
         Dim format As New StringFormat()
         format.Alignment = StringAlignment.Near
 
-        Dim Titre As String = ObtenirTitreImpression()
+        Dim Titre As String = ObtenirTitreImpression(senderImpression)
         Dim TailleTexte As SizeF = e.Graphics.MeasureString(Titre, TitreFont)
         Dim Rectangle As New RectangleF(PosXMin, PosYMin, LargeurPage, TailleTexte.Height * 2)
         e.Graphics.DrawString(Titre, TitreFont, Brushes.Black, Rectangle, format)
@@ -132,7 +143,7 @@ Partial Public Class FormTriathlon
             LargeurColonneScroll = dgv.Columns.Item(dgv.ColumnCount - 1).Width
         Else
             dgv = dgvPassagesListeZone
-            NbColonneAffichage = dgvPassagesListeZone.ColumnCount
+            NbColonneAffichage = dgvPassagesListeZone.ColumnCount - 1
             ' Column widths are scaled against the grid width minus its last column. For example,
             ' with a 140 px column, an 800 px grid, a 100 px last column and a 1000-point page,
             ' the column prints 140 / 700 * 1000 = 200 points wide.

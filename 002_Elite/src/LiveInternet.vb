@@ -376,12 +376,9 @@ Public Class LiveInternet
 					' again later would get a page of its own.
 					ConcurrentTmp = RowConcurrents(0).Categorie
 
-					For i = 0 To RowConcurrents.Length - 1
-						If ConcurrentTmp <> RowConcurrents(i).Categorie OrElse i = RowConcurrents.Length - 1 Then
-							If i = RowConcurrents.Length - 1 Then
-								TableConcurrent.Add(RowConcurrents(i))
-							End If
-
+					' One pass past the last row writes the page of the last category.
+					For i = 0 To RowConcurrents.Length
+						If i = RowConcurrents.Length OrElse ConcurrentTmp <> RowConcurrents(i).Categorie Then
 							'Ecrire le classement pour chaque catégorie
 							swConcurrent = New IO.StreamWriter(My.Application.Info.DirectoryPath & "\p" & NumFichier & ".html", False, Text.Encoding.UTF8)
 
@@ -392,6 +389,7 @@ Public Class LiveInternet
 							swConcurrent.Close()
 
 							NumFichier += 1
+							If i = RowConcurrents.Length Then Exit For
 							ConcurrentTmp = RowConcurrents(i).Categorie
 							TableConcurrent.Clear()
 						End If
@@ -1000,6 +998,7 @@ Public Class LiveInternet
 		Dim ConcurrentsEnduro As New Concurrents(Fichiers.ObtenirFichierConcurrent(Me.FichierConcurrent))
 
 		Dim swFichierTemp As IO.FileStream = Nothing
+		Dim FichierCourse As String
 		Dim FinFichierTemp As Integer
 		Dim NumEnregistrement As Integer
 		Dim NumCategorie As Integer
@@ -1014,8 +1013,10 @@ Public Class LiveInternet
 		For NumLigne = 0 To Me.ListeImportCourseFTP.Length - 1
 			Try
 				'Décompresser le fichier
-				If Archive.Decompresser(My.Application.Info.DirectoryPath & "\LiveEnduro\" & Me.ListeImportCourseFTP(NumLigne).FichierFTP & ".tmp", My.Application.Info.DirectoryPath & "\LiveEnduro\" & Me.ListeImportCourseFTP(NumLigne).FichierFTP) Then
-					swFichierTemp = New IO.FileStream(My.Application.Info.DirectoryPath & "\LiveEnduro\" & Me.ListeImportCourseFTP(NumLigne).FichierFTP, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.ReadWrite)
+				' Le fichier d'une spéciale est la course exportée par son poste (TransfertsFTP.ExporterCourseFTP) : ses passages sont lus
+				FichierCourse = TransfertsFTP.ExtraireCourse(My.Application.Info.DirectoryPath & "\LiveEnduro\" & Me.ListeImportCourseFTP(NumLigne).FichierFTP & ".tmp", My.Application.Info.DirectoryPath & "\LiveEnduro\" & Me.ListeImportCourseFTP(NumLigne).FichierFTP)
+				If FichierCourse <> "" AndAlso IO.File.Exists(Fichiers.ObtenirFichierPassage(FichierCourse)) Then
+					swFichierTemp = New IO.FileStream(Fichiers.ObtenirFichierPassage(FichierCourse), IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.ReadWrite)
 
 					' Records are 52 bytes long and any trailing partial record is ignored.
 					' Example: 5230 bytes give 100 records.

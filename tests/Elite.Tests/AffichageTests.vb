@@ -150,5 +150,7 @@ Public Class AffichageTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Contexte.Dispose()
+        ' La fenêtre principale créée sans être ouverte est libérée pour les tests suivants
+        Global.Elite.My.MyProject.Forms.FormMain = Nothing
     End Sub
 End Class
