@@ -25,6 +25,7 @@ Public Class FormDossier
     Private rbMiles As New RadioButton
     Private WithEvents btParametresTv As New Button
     Private WithEvents btModeleImpression As New Button
+    Friend chkActiverLiveInternet As New CheckBox
     Private ErrorProviderNom As New ErrorProvider
     Private WithEvents btOK As New Button
     Private btAnnuler As New Button
@@ -99,6 +100,11 @@ Public Class FormDossier
         btModeleImpression.SetBounds(228, 244, 200, 26)
         btModeleImpression.Text = My.Resources.lang.Imprimer
 
+        ' La page internet en direct du dossier, jusqu'à la prochaine ouverture de l'épreuve
+        chkActiverLiveInternet.SetBounds(12, 296, 250, 22)
+        chkActiverLiveInternet.Text = "Live internet"
+        chkActiverLiveInternet.Checked = MonDossier.ActiverLiveInternet
+
         btOK.SetBounds(272, 295, 75, 23)
         btOK.Text = My.Resources.lang.OK
         btAnnuler.SetBounds(353, 295, 75, 23)
@@ -107,7 +113,7 @@ Public Class FormDossier
         Me.AcceptButton = btOK
         Me.CancelButton = btAnnuler
 
-        Me.Controls.AddRange(New Control() {lblNom, txtNom, lblDescription, txtDescription, gbCircuit, btParametresTv, btModeleImpression, btOK, btAnnuler})
+        Me.Controls.AddRange(New Control() {lblNom, txtNom, lblDescription, txtDescription, gbCircuit, btParametresTv, btModeleImpression, chkActiverLiveInternet, btOK, btAnnuler})
     End Sub
 
     ' Un circuit connu remplit le nom, la longueur et l'unité
@@ -144,6 +150,7 @@ Public Class FormDossier
         MonDossier.MonCircuit = New Circuit(txtNomCircuit.Text.Trim, CSng(numLongueur.Value), rbKm.Checked)
         MonDossier.MesParametresTvDossier = MesParametresTvDossier
         MonDossier.MonModeleImpression = MonModeleImpression
+        MonDossier.ActiverLiveInternet = chkActiverLiveInternet.Checked
         Me.DialogResult = DialogResult.OK
     End Sub
 End Class

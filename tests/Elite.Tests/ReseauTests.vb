@@ -268,8 +268,10 @@ Public Class ReseauTests
 
             Dim MaFenetre As FormMain = Contexte.Demarrer(MonEvenement)
             ' L'ouverture de l'épreuve coupe le live internet de ses dossiers : celui de la course le demande
-            MonDossier.ActiverLiveInternet = True
-            Dossier.EcrireParamDossier(MonDossier.PathFichier, MonDossier)
+            MaFenetre.MenuGauche_BoutonClick(Constantes.FormActive.Gestion)
+            MaFenetre.MenuGauche.tvCourse.SelectedNode = MaFenetre.MenuGauche.tvCourse.Nodes.Cast(Of TreeNode).Single(Function(n) n.Text = MonDossier.NomDossier)
+            GestionTests.RepondreAuDialogue(Of FormDossier)(Sub(f) f.chkActiverLiveInternet.Checked = True)
+            MaFenetre.tsmiGestionDossierModifier.PerformClick()
             MaFenetre.MenuGauche_BoutonClick(Constantes.FormActive.Chronometrage)
             Application.DoEvents()
             MaFenetre.MenuGauche.tvCourse.SelectedNode = MaFenetre.MenuGauche.tvCourse.Nodes.Cast(Of TreeNode).Single(Function(n) CStr(n.Tag) = CourseLive.PathFichier)
