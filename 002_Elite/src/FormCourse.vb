@@ -59,9 +59,10 @@ Partial Public Class FormCourse
         chkDepartDecale_CheckedChanged(chkDepartDecale, EventArgs.Empty)
         chkCompter1erPassage_CheckedChanged(chkCompter1erPassage, EventArgs.Empty)
         chkCalculerClassementTour_CheckedChanged(chkCalculerClassementTour, EventArgs.Empty)
-        ' Aucun éditeur des canaux de chronométrage ni du live internet enduro n'existe
+        ' Aucun éditeur des canaux de chronométrage n'existe ; le live internet enduro prend les
+        ' concurrents d'une course enregistrée
         btParametresCanauxChronometrage.Enabled = False
-        btModifierLiveInternetEnduro.Enabled = False
+        btModifierLiveInternetEnduro.Enabled = Not String.IsNullOrEmpty(MaCourse.PathFichier)
         TabCourse.SelectedTab = pageGeneral
         Me.ActiveControl = txtNomCourse
     End Sub
@@ -519,6 +520,12 @@ Partial Public Class FormCourse
         End With
 
         Me.DialogResult = DialogResult.OK
+    End Sub
+
+    Private Sub btModifierLiveInternetEnduro_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btModifierLiveInternetEnduro.Click
+        Using frm As New FormLiveInternetEnduro(FormDemarrage.MySettings, MaCourse)
+            frm.ShowDialog(Me)
+        End Using
     End Sub
 
     Private Sub txtNomCourse_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtNomCourse.TextChanged
