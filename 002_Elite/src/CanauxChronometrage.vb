@@ -48,6 +48,20 @@ Imports System.Xml.Serialization
     End Sub
 
     ''' <summary>
+    ''' Copie des canaux, des secteurs et des vitesses : modifier la copie laisse l'original tel quel.
+    ''' </summary>
+    Public Function Clone() As CanauxChronometrage
+        Dim NouveauxCanaux As New CanauxChronometrage
+        NouveauxCanaux.Type = Me.Type
+        NouveauxCanaux.MonCanalChronometrage = Array.ConvertAll(Me.MonCanalChronometrage, Function(c) c.Clone)
+        NouveauxCanaux.MesCanauxSecteur1 = Array.ConvertAll(Me.MesCanauxSecteur1, Function(s) s.Clone)
+        NouveauxCanaux.MesCanauxSecteur2 = Array.ConvertAll(Me.MesCanauxSecteur2, Function(s) s.Clone)
+        NouveauxCanaux.VitesseMinAffichee = Me.VitesseMinAffichee
+        NouveauxCanaux.VitesseMaxAffichee = Me.VitesseMaxAffichee
+        Return NouveauxCanaux
+    End Function
+
+    ''' <summary>
     ''' Vrai pour un canal qui compte les tours : la ligne d'arrivée de la piste du concurrent
     ''' (canal 2 pour la piste 2, 0 sinon), ou un canal standard marqué CompterTour.
     ''' </summary>

@@ -12,6 +12,8 @@ Partial Public Class FormCourse
     Private MaCourse As Course
     ' Décompte personnalisé en cours de modification, rendu à la course à la validation
     Private MonDecompte As DecompteCourse
+    ' Canaux propres à la course en cours de modification, rendus à la course à la validation
+    Private MesCanauxChronometrage As CanauxChronometrage
 
     ' Libellés des types d'exigence de course (Course.Exigence2)
     Private Const EXIGENCE_AUCUNE As Integer = 0
@@ -28,6 +30,8 @@ Partial Public Class FormCourse
         Me.MaCourse = MaCourse
         If MaCourse.DecompteCourse Is Nothing Then MaCourse.DecompteCourse = New DecompteCourse
         MonDecompte = MaCourse.DecompteCourse.Clone
+        If MaCourse.MesCanauxChronometrage Is Nothing Then MaCourse.MesCanauxChronometrage = New CanauxChronometrage
+        MesCanauxChronometrage = MaCourse.MesCanauxChronometrage.Clone
         ' Leaving the dialog with Cancel must not wait for a row of the points grid to be valid.
         btAnnuler.CausesValidation = False
     End Sub
@@ -59,12 +63,23 @@ Partial Public Class FormCourse
         chkDepartDecale_CheckedChanged(chkDepartDecale, EventArgs.Empty)
         chkCompter1erPassage_CheckedChanged(chkCompter1erPassage, EventArgs.Empty)
         chkCalculerClassementTour_CheckedChanged(chkCalculerClassementTour, EventArgs.Empty)
-        ' Aucun éditeur des canaux de chronométrage n'existe ; le live internet enduro prend les
-        ' concurrents d'une course enregistrée
-        btParametresCanauxChronometrage.Enabled = False
+        rbUtiliserCanauxChronometrageCourse_CheckedChanged(rbUtiliserCanauxChronometrageCourse, EventArgs.Empty)
+        ' Le live internet enduro prend les concurrents d'une course enregistrée
         btModifierLiveInternetEnduro.Enabled = Not String.IsNullOrEmpty(MaCourse.PathFichier)
         TabCourse.SelectedTab = pageGeneral
         Me.ActiveControl = txtNomCourse
+    End Sub
+
+    ' Les canaux propres à la course ne se règlent que pour une course qui les utilise
+    Private Sub rbUtiliserCanauxChronometrageCourse_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles rbUtiliserCanauxChronometrageCourse.CheckedChanged
+        btParametresCanauxChronometrage.Enabled = rbUtiliserCanauxChronometrageCourse.Checked
+    End Sub
+
+    ' Les canaux propres à la course se modifient sur une copie, que la course reprend à la validation
+    Private Sub btParametresCanauxChronometrage_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btParametresCanauxChronometrage.Click
+        Using frm As New FormCanauxChronometrage(MesCanauxChronometrage)
+            frm.ShowDialog(Me)
+        End Using
     End Sub
 
     Private Sub FormCourse_Paint(ByVal sender As Object, ByVal e As PaintEventArgs) Handles MyBase.Paint
@@ -510,6 +525,7 @@ Partial Public Class FormCourse
 
         ControlesVersCourse(MaCourse)
         MaCourse.DecompteCourse = MonDecompte
+        MaCourse.MesCanauxChronometrage = MesCanauxChronometrage
 
         ' Le live internet enduro est un réglage du programme
         With FormDemarrage.MySettings
@@ -781,7 +797,7 @@ Partial Public Class FormCourse
             ControlesVersCourse(MonModele)
             MonModele.DecompteCourse = MonDecompte.Clone
             MonModele.DecompteCourse.InitDecompteProgramme()
-            MonModele.MesCanauxChronometrage = MaCourse.MesCanauxChronometrage
+            MonModele.MesCanauxChronometrage = MesCanauxChronometrage.Clone
             Directory.CreateDirectory(Constantes.REPERTOIRE_MODELE_COURSE)
             Course.EcrireParamCourse(FichierModele(NomModele), MonModele)
             LireModele()

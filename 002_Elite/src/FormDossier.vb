@@ -9,6 +9,7 @@ Public Class FormDossier
     Private MonDossier As Dossier
     Private MesParametresTvDossier As ParametresTvDossier
     Private MonModeleImpression As ModeleImpression
+    Private MesCanauxChronometrage As CanauxChronometrage
 
     Private lblNom As New Label
     Private txtNom As New TextBox
@@ -25,6 +26,7 @@ Public Class FormDossier
     Private rbMiles As New RadioButton
     Private WithEvents btParametresTv As New Button
     Private WithEvents btModeleImpression As New Button
+    Private WithEvents btCanauxChronometrage As New Button
     Friend chkActiverLiveInternet As New CheckBox
     Private ErrorProviderNom As New ErrorProvider
     Private WithEvents btOK As New Button
@@ -41,6 +43,8 @@ Public Class FormDossier
         If MonDossier.MonCircuit Is Nothing Then MonDossier.MonCircuit = New Circuit
         MesParametresTvDossier = MonDossier.MesParametresTvDossier.Clone
         MonModeleImpression = MonDossier.MonModeleImpression.Clone
+        If MonDossier.MesCanauxChronometrage Is Nothing Then MonDossier.MesCanauxChronometrage = New CanauxChronometrage
+        MesCanauxChronometrage = MonDossier.MesCanauxChronometrage.Clone
 
         Me.Text = My.Resources.lang.NomDossier
         Me.FormBorderStyle = FormBorderStyle.FixedDialog
@@ -48,7 +52,7 @@ Public Class FormDossier
         Me.MinimizeBox = False
         Me.MaximizeBox = False
         Me.ShowInTaskbar = False
-        Me.ClientSize = New Size(440, 330)
+        Me.ClientSize = New Size(440, 360)
 
         lblNom.SetBounds(12, 15, 130, 18)
         lblNom.Text = My.Resources.lang.NomDossier & " :"
@@ -99,21 +103,23 @@ Public Class FormDossier
         btParametresTv.Text = My.Resources.lang.AffichageTV
         btModeleImpression.SetBounds(228, 244, 200, 26)
         btModeleImpression.Text = My.Resources.lang.Imprimer
+        btCanauxChronometrage.SetBounds(12, 276, 200, 26)
+        btCanauxChronometrage.Text = "Canaux de chronométrage"
 
         ' La page internet en direct du dossier, jusqu'à la prochaine ouverture de l'épreuve
-        chkActiverLiveInternet.SetBounds(12, 296, 250, 22)
+        chkActiverLiveInternet.SetBounds(12, 326, 250, 22)
         chkActiverLiveInternet.Text = "Live internet"
         chkActiverLiveInternet.Checked = MonDossier.ActiverLiveInternet
 
-        btOK.SetBounds(272, 295, 75, 23)
+        btOK.SetBounds(272, 325, 75, 23)
         btOK.Text = My.Resources.lang.OK
-        btAnnuler.SetBounds(353, 295, 75, 23)
+        btAnnuler.SetBounds(353, 325, 75, 23)
         btAnnuler.Text = My.Resources.lang.Annuler
         btAnnuler.DialogResult = DialogResult.Cancel
         Me.AcceptButton = btOK
         Me.CancelButton = btAnnuler
 
-        Me.Controls.AddRange(New Control() {lblNom, txtNom, lblDescription, txtDescription, gbCircuit, btParametresTv, btModeleImpression, chkActiverLiveInternet, btOK, btAnnuler})
+        Me.Controls.AddRange(New Control() {lblNom, txtNom, lblDescription, txtDescription, gbCircuit, btParametresTv, btModeleImpression, btCanauxChronometrage, chkActiverLiveInternet, btOK, btAnnuler})
     End Sub
 
     ' Un circuit connu remplit le nom, la longueur et l'unité
@@ -138,6 +144,13 @@ Public Class FormDossier
         End Using
     End Sub
 
+    ' Les canaux du dossier se modifient sur une copie, que le dossier reprend à la validation
+    Private Sub btCanauxChronometrage_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btCanauxChronometrage.Click
+        Using frm As New FormCanauxChronometrage(MesCanauxChronometrage)
+            frm.ShowDialog(Me)
+        End Using
+    End Sub
+
     ' Un dossier sans nom est refusé
     Private Sub btOK_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btOK.Click
         If txtNom.Text.Trim = "" Then
@@ -150,6 +163,7 @@ Public Class FormDossier
         MonDossier.MonCircuit = New Circuit(txtNomCircuit.Text.Trim, CSng(numLongueur.Value), rbKm.Checked)
         MonDossier.MesParametresTvDossier = MesParametresTvDossier
         MonDossier.MonModeleImpression = MonModeleImpression
+        MonDossier.MesCanauxChronometrage = MesCanauxChronometrage
         MonDossier.ActiverLiveInternet = chkActiverLiveInternet.Checked
         Me.DialogResult = DialogResult.OK
     End Sub
