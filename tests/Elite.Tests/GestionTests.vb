@@ -373,6 +373,34 @@ Public Class GestionTests
     End Sub
 
     <Fact>
+    Public Sub ChampionnatDeDeuxCoursesCreeParSonDialogue()
+        ' La seconde course a les mêmes concurrents (mêmes Id) que la première
+        Dim Autres As Concurrents = Nothing
+        Contexte.CreerCourse(MonEvenement, MonDossier, Constantes.TypeClassement.MT, {}, Autres)
+        Dim MesCopies As New ConcurrentsCopies
+        For Each MonConcurrent As DataSetElite.ConcurentsRow In MesConcurrents.dtConcurrents.Rows
+            MesCopies.CopierConcurrent(MonConcurrent)
+        Next
+        MesCopies.CollerConcurrent(Autres, False, True, False, False, False, True, ConcurrentsCopies.TypeDestination.Course)
+        Dim MaFenetre As FormMain = Contexte.Demarrer(MonEvenement)
+        MaFenetre.MenuGauche_BoutonClick(Constantes.FormActive.Championnat)
+
+        RepondreAuDialogue(Of FormChampionnatParametres)(Sub(f)
+                                                             PremierTexte(f).Text = "Championnat"
+                                                             For Each Noeud As TreeNode In f.tvCourses.Nodes(0).Nodes
+                                                                 f.tvCourses.SelectedNode = Noeud
+                                                                 Bouton(f, "+").PerformClick()
+                                                             Next
+                                                             f.AcceptButton = Bouton(f, Global.Elite.My.Resources.lang.OK)
+                                                         End Sub)
+        MaFenetre.tsmiChampionnatCreer.PerformClick()
+        Dim MonChampionnat As FusionChampionnat = FusionChampionnat.LireParamFusionChampionnat(MaFenetre.ChampionnatDernierNoeud)
+        Assert.Equal("Championnat", MonChampionnat.NomChampionnat)
+        Assert.Equal(2, MonChampionnat.FichiersCourses.Length)
+        Assert.Equal({"1", "2"}, MaFenetre.ConcurrentsAfficher.dtConcurrents.Select("", "Numero").Select(Function(r) CStr(r("Numero"))))
+    End Sub
+
+    <Fact>
     Public Sub MancheDuChampionnatModifieePuisReclassee()
         For Each MonConcurrent As DataSetElite.ConcurentsRow In MesConcurrents.dtConcurrents.Rows
             MonConcurrent.Points = If(MonConcurrent.Numero = "1", 20, 25)
