@@ -539,7 +539,7 @@ Partial Public Class FormCourse
     End Sub
 
     Private Sub btModifierLiveInternetEnduro_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btModifierLiveInternetEnduro.Click
-        Using frm As New FormLiveInternetEnduro(FormDemarrage.MySettings, MaCourse)
+        Using frm As New FormLiveInternetParametres(FormDemarrage.MySettings, MaCourse)
             frm.ShowDialog(Me)
         End Using
     End Sub

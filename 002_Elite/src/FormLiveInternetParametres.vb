@@ -2,21 +2,26 @@ Imports System.IO
 
 ''' <summary>
 ''' Réglages du live internet : le serveur FTP où les pages sont envoyées (Settings.ServeurFTP)
-''' et la page elle-même (Settings.ModeleLiveInternet). La validation les met dans les réglages
-''' et les enregistre.
+''' et la page elle-même (Settings.ModeleLiveInternet) ; pour une course d'enduro, ceux des pages
+''' enduro (Settings.ServeurEnduroFTP, ModeleLiveInternetEnduro) avec les fichiers des spéciales
+''' (FichierFTP, NumeroTour, NomManche) et les concurrents de la course (FichierConcurrent). La
+''' validation les met dans les réglages et les enregistre.
 ''' </summary>
 Public Class FormLiveInternetParametres
     Inherits Form
 
     Private MesSettings As Settings
+    Private ReadOnly MaCourseEnduro As Course
     Private tcPages As New TabControl
     Private tpServeur As New TabPage
     Private tpPage As New TabPage
     Private tpModeles As New TabPage
     Private tpExpert As New TabPage
+    Private tpManches As New TabPage
+    Friend dgvManches As New DataGridView
 
     'Serveur FTP
-    Private txtHote As New TextBox
+    Friend txtHote As New TextBox
     Private numPort As New NumericUpDown
     Private txtUtilisateur As New TextBox
     Private txtMotDePasse As New TextBox
@@ -53,10 +58,12 @@ Public Class FormLiveInternetParametres
     Private WithEvents btOK As New Button
     Private btAnnuler As New Button
 
-    Public Sub New(ByVal MesSettings As Settings)
+    Public Sub New(ByVal MesSettings As Settings, Optional ByVal MaCourseEnduro As Course = Nothing)
         Me.MesSettings = MesSettings
+        Me.MaCourseEnduro = MaCourseEnduro
         If MesSettings.ModeleLiveInternet Is Nothing Then MesSettings.ModeleLiveInternet = New LiveInternet
-        Me.Text = "Live internet"
+        If MesSettings.ModeleLiveInternetEnduro Is Nothing Then MesSettings.ModeleLiveInternetEnduro = New LiveInternet
+        Me.Text = If(MaCourseEnduro Is Nothing, "Live internet", "Live internet enduro")
         Me.FormBorderStyle = FormBorderStyle.FixedDialog
         Me.StartPosition = FormStartPosition.CenterParent
         Me.MinimizeBox = False
@@ -70,6 +77,20 @@ Public Class FormLiveInternetParametres
         tpModeles.Text = My.Resources.lang.Modeles
         tpExpert.Text = "Expert"
         tcPages.TabPages.AddRange(New TabPage() {tpServeur, tpPage, tpModeles, tpExpert})
+        If MaCourseEnduro IsNot Nothing Then
+            ' Les concurrents classés sont ceux de la course modifiée
+            tpManches.Text = My.Resources.lang.Manche
+            tcPages.TabPages.Insert(3, tpManches)
+            Dim lblConcurrents As New Label With {.Text = "Concurrents de la course : " & MaCourseEnduro.NomCourse}
+            lblConcurrents.SetBounds(8, 8, 430, 18)
+            dgvManches.SetBounds(8, 30, 430, 300)
+            dgvManches.RowHeadersVisible = False
+            dgvManches.Columns.Add("FichierFTP", "Fichier FTP")
+            dgvManches.Columns.Add("NumeroTour", "Tour")
+            dgvManches.Columns.Add("NomManche", My.Resources.lang.Manche)
+            dgvManches.Columns("NomManche").AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
+            tpManches.Controls.AddRange(New Control() {lblConcurrents, dgvManches})
+        End If
 
         Ligne(tpServeur, "Hôte :", txtHote, 0)
         Ligne(tpServeur, "Port :", numPort, 1)
@@ -174,8 +195,15 @@ Public Class FormLiveInternetParametres
         Return Math.Max(MonNumeric.Minimum, Math.Min(MonNumeric.Maximum, Valeur))
     End Function
 
+    ' Le serveur et le modèle de page édités : ceux des pages enduro pour une course d'enduro
+    Private ReadOnly Property MonModele As LiveInternet
+        Get
+            Return If(MaCourseEnduro Is Nothing, MesSettings.ModeleLiveInternet, MesSettings.ModeleLiveInternetEnduro)
+        End Get
+    End Property
+
     Private Sub ReglagesVersControles()
-        With MesSettings.ServeurFTP
+        With If(MaCourseEnduro Is Nothing, MesSettings.ServeurFTP, MesSettings.ServeurEnduroFTP)
             txtHote.Text = .Hote
             numPort.Value = Borner(.Port, numPort)
             txtUtilisateur.Text = .Utilisateur
@@ -184,7 +212,12 @@ Public Class FormLiveInternetParametres
             numTimeOut.Value = Borner(.TimeOut, numTimeOut)
             chkModePassif.Checked = .UtiliserModePassif
         End With
-        With MesSettings.ModeleLiveInternet
+        With MonModele
+            If MaCourseEnduro IsNot Nothing AndAlso .ListeImportCourseFTP IsNot Nothing Then
+                For Each MaManche As LiveInternet.ParamImportCourseFTP In .ListeImportCourseFTP
+                    dgvManches.Rows.Add(MaManche.FichierFTP, MaManche.NumeroTour.ToString, MaManche.NomManche)
+                Next
+            End If
             txtFichierDestination.Text = .FichierDestination
             txtTitrePage.Text = .TitrePage
             txtTitreClassement.Text = .TitreClassement
@@ -226,6 +259,26 @@ Public Class FormLiveInternetParametres
     End Sub
 
     Private Sub btOK_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btOK.Click
+        ' Une spéciale veut un fichier et un numéro de tour ; une ligne vide est ignorée
+        Dim MesManches As New List(Of LiveInternet.ParamImportCourseFTP)
+        dgvManches.EndEdit()
+        For Each MaLigne As DataGridViewRow In dgvManches.Rows
+            If MaLigne.IsNewRow Then Continue For
+            Dim Fichier As String = CStr(If(MaLigne.Cells("FichierFTP").Value, "")).Trim
+            Dim Tour As String = CStr(If(MaLigne.Cells("NumeroTour").Value, "")).Trim
+            Dim MaManche As LiveInternet.ParamImportCourseFTP
+            MaManche.NomManche = CStr(If(MaLigne.Cells("NomManche").Value, "")).Trim
+            If Fichier = "" AndAlso Tour = "" AndAlso MaManche.NomManche = "" Then Continue For
+            If Fichier = "" OrElse Not Integer.TryParse(Tour, MaManche.NumeroTour) OrElse MaManche.NumeroTour < 0 Then
+                MaLigne.ErrorText = "Donner le fichier FTP et le numéro du tour"
+                tcPages.SelectedTab = tpManches
+                Exit Sub
+            End If
+            MaLigne.ErrorText = ""
+            MaManche.FichierFTP = Fichier
+            MesManches.Add(MaManche)
+        Next
+
         Dim MonServeur As FTP.ConnexionFTP
         MonServeur.Hote = txtHote.Text.Trim
         MonServeur.Port = CInt(numPort.Value)
@@ -234,9 +287,14 @@ Public Class FormLiveInternetParametres
         MonServeur.RepertoireDestination = txtRepertoireDestination.Text
         MonServeur.TimeOut = CInt(numTimeOut.Value)
         MonServeur.UtiliserModePassif = chkModePassif.Checked
-        MesSettings.ServeurFTP = MonServeur
+        If MaCourseEnduro Is Nothing Then MesSettings.ServeurFTP = MonServeur Else MesSettings.ServeurEnduroFTP = MonServeur
 
-        With MesSettings.ModeleLiveInternet
+        With MonModele
+            If MaCourseEnduro IsNot Nothing Then
+                ' Toujours un tableau : le code enduro lit sa longueur sans le tester
+                .ListeImportCourseFTP = MesManches.ToArray
+                .FichierConcurrent = MaCourseEnduro.PathFichier
+            End If
             .FichierDestination = If(txtFichierDestination.Text.Trim = "", "live.html", txtFichierDestination.Text.Trim)
             .TitrePage = txtTitrePage.Text
             .TitreClassement = txtTitreClassement.Text

@@ -32,7 +32,7 @@ Public Class LiveInternetEnduroTests
                                                            f.TabCourse.SelectedTab = f.pageAutres
                                                            f.btModifierLiveInternetEnduro.PerformClick()
                                                        End Sub)
-        GestionTests.RepondreAuDialogue(Of FormLiveInternetEnduro)(Sub(f)
+        GestionTests.RepondreAuDialogue(Of FormLiveInternetParametres)(Sub(f)
                                                                         f.txtHote.Text = "127.0.0.1"
                                                                         f.dgvManches.Rows.Clear()
                                                                         f.dgvManches.Rows.Add("ES1.gz", "2", "Spéciale 1")
