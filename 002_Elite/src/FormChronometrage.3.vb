@@ -9,6 +9,11 @@ Partial Public Class FormChronometrage
     Friend ChronoParamDossier As Dossier
     Friend ChronoConcurrents As Concurrents
     Friend ChronoFichierPassage As String
+    ''' <summary>
+    ''' Transponder correspondence table (the one read answers the one used), read at the first
+    ''' device passage; Nothing makes the next passage read it again.
+    ''' </summary>
+    Friend MaTableTR As TableTR
 
     ''' <summary>
     ''' These fields drive the grids and every edit made from this screen.
@@ -447,6 +452,10 @@ Partial Public Class FormChronometrage
         MonPassage.Accus = MonPassageChronometre.Accus
         MonPassage.Niveau = MonPassageChronometre.Niveau
         MonPassage.TR = MonPassageChronometre.TR
+        If MonPassageChronometre.Reception <> 0 Then
+            If MaTableTR Is Nothing Then MaTableTR = TableTR.Lire()
+            If MaTableTR.TR.ContainsKey(MonPassage.TR) Then MonPassage.TR = MaTableTR.TR(MonPassage.TR)
+        End If
         MonPassage.Bruit = MonPassageChronometre.Bruit
         MonPassage.IdConcurrent = Guid.Empty
         MonPassage.Statut = 0

@@ -417,7 +417,8 @@ Partial Public Class FormOptions
 
     Private Sub btTableCorrespondanceTR_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btTableCorrespondanceTR.Click
         Using frm As New FormTableTR
-            frm.ShowDialog(Me)
+            ' Le chronométrage relit la table à son prochain passage
+            If frm.ShowDialog(Me) = DialogResult.OK Then FormChronometrage.MaTableTR = Nothing
         End Using
     End Sub
 

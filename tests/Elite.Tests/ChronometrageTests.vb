@@ -363,6 +363,27 @@ Public Class ChronometrageTests
         Assert.False(FormDemarrage.MySettings.FenetreSystemeChronometrageTaille.IsEmpty)
     End Sub
 
+    <Fact>
+    Public Sub TranspondeurLuRemplaceParLaTableDeCorrespondance()
+        Dim FichierTR As String = Path.Combine(Path.GetDirectoryName(GetType(FormMain).Assembly.Location), "SettingTR.xml")
+        Dim Sauvegarde As Byte() = If(File.Exists(FichierTR), File.ReadAllBytes(FichierTR), Nothing)
+        Try
+            Dim MaTable As New TableTR
+            MaTable.TR.Add(777, 2)
+            MaTable.Ecrire()
+            OuvrirChronometrage()
+            Chrono.MaTableTR = Nothing
+            DonnerDrapeauVert()
+
+            EnvoyerPassage(777, 60000)
+            Assert.True(Attendre(Function() Concurrent("2").TpsCumule = 60000), "le transpondeur 777 n'est pas devenu le 2")
+            Assert.Contains(LirePassagesFichier(), Function(p) p.TR = 2 AndAlso p.IdConcurrent = Concurrent("2").Id)
+        Finally
+            Chrono.MaTableTR = Nothing
+            If Sauvegarde IsNot Nothing Then File.WriteAllBytes(FichierTR, Sauvegarde) Else File.Delete(FichierTR)
+        End Try
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Contexte.Dispose()
         Decodeur.Close()
