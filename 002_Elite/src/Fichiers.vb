@@ -46,6 +46,11 @@ Namespace Global.MyFunctions
             Return Constantes.REPERTOIRE_DATA & "\" & Constantes.NOM_FICHIER_ACTIONS & IdCourse.ToString & ".txt"
         End Function
 
+        ' Historique des messages envoyés aux affichages pendant une course
+        Public Function ObtenirFichierMessages(ByVal IdCourse As Guid) As String
+            Return Constantes.REPERTOIRE_DATA & "\" & Constantes.NOM_FICHIER_MESSAGES & IdCourse.ToString & ".txt"
+        End Function
+
         ' Fichier d'aide de l'application
         Public Function ObtenirFichierAide() As String
             Return My.Application.Info.DirectoryPath & "\Elite.chm"

@@ -156,6 +156,8 @@ Partial Public Class FormChronometrage
                 ' start (HH_mm_ss.txt).
                 .FichierPassage = My.Application.Info.DirectoryPath & "\Decoder\" & Date.Now.ToString("yyyy_MM_dd") & "\" & Date.Now.ToString("HH_mm_ss") & ".txt"
             End With
+            ' Les messages envoyés aux affichages pendant la course sont son historique des messages
+            If Not FormDemarrage.MySettings.MessagesModeEsclave Then MesParametresTvServeur.FichierMessages = Fichiers.ObtenirFichierMessages(ChronoParamCourse.Id)
 
             'Démarrage du chrono pour calculer exactement le temps de course lorsque le drapeau vert est retourné
             'Ceci evite de demarrer le chrono trop tard pour ne pas fausser le suivi du temps et/ou des tours

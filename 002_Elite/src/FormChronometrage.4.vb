@@ -432,6 +432,8 @@ Partial Public Class FormChronometrage
         If AfficherParamCourse.StatutCourse <> Course.EnumStatutCourse.EnCours Then
             AfficherParamCourse.StatutCourse = Course.EnumStatutCourse.EnCours
             ChangementDrapeauGlobal = True
+            ' Le message du départ ouvre l'historique des messages de la course
+            If Not FormDemarrage.MySettings.MessagesModeEsclave Then MesParametresTvServeur.FichierMessages = Fichiers.ObtenirFichierMessages(AfficherParamCourse.Id)
         Else
             ChangementDrapeauGlobal = False
         End If
@@ -851,6 +853,7 @@ Partial Public Class FormChronometrage
         FormMain.tsbChronoCourseEnCours.Visible = False
         FormMain.tsmiChronoCourseReset.Enabled = True
 
+        MesParametresTvServeur.FichierMessages = ""
         ChronoParamCourse = Nothing
         ChronoParamDossier = Nothing
         ChronoConcurrents = Nothing

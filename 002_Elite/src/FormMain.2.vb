@@ -1247,10 +1247,9 @@ Partial Public Class FormMain
         If FormChronometrage.AfficherParamCourse Is Nothing Then Exit Sub
         If sender Is tsmiHistoriqueSurveillanceDrapeauJaune Then
             Lignes = FormChronometrage.HistoriqueDrapeauJaune
-        ElseIf sender Is tsmiHistoriqueMessages Then
-            If FormChronometrage.MesParametresTvServeur IsNot Nothing Then Lignes = FormChronometrage.MesParametresTvServeur.Messages
-        ElseIf File.Exists(Fichiers.ObtenirFichierActions(FormChronometrage.AfficherParamCourse.Id)) Then
-            Lignes = File.ReadAllLines(Fichiers.ObtenirFichierActions(FormChronometrage.AfficherParamCourse.Id), System.Text.Encoding.UTF8)
+        Else
+            Dim Fichier As String = If(sender Is tsmiHistoriqueMessages, Fichiers.ObtenirFichierMessages(FormChronometrage.AfficherParamCourse.Id), Fichiers.ObtenirFichierActions(FormChronometrage.AfficherParamCourse.Id))
+            If File.Exists(Fichier) Then Lignes = File.ReadAllLines(Fichier, System.Text.Encoding.UTF8)
         End If
         Dim frm As New FormHistorique(CType(sender, ToolStripMenuItem).Text & " - " & FormChronometrage.AfficherParamCourse.ToString, Lignes)
         frm.Show(Me)

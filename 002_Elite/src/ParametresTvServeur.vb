@@ -173,6 +173,12 @@ Public Class ParametresTvServeur
     End Property
 
     ''' <summary>
+    ''' File where each message is also written, with its time (the messages history of the timed
+    ''' race); "" for none.
+    ''' </summary>
+    Public Property FichierMessages As String = ""
+
+    ''' <summary>
     ''' Messages added since the server was created, oldest first (never Nothing).
     ''' </summary>
     Public ReadOnly Property Messages As String()
@@ -320,6 +326,13 @@ Public Class ParametresTvServeur
         Dim Trame As String = Nothing
         SyncLock _MonObjetLock
             _MesMessages.Add(Texte)
+            If FichierMessages <> "" Then
+                Try
+                    IO.File.AppendAllText(FichierMessages, Date.Now.ToString("HH:mm:ss") & vbTab & Texte & Environment.NewLine, System.Text.Encoding.UTF8)
+                Catch ex As Exception
+                    Syvivex.MyTrace.TraceApp.Ecrire(ex)
+                End Try
+            End If
             LimiterListe(_MesMessages, NOMBRE_MESSAGES_MAX)
             If _MonTypeClassement IsNot Nothing AndAlso (_MonTypeClassement.ActiverMessages OrElse ListeCanauxActifs().Exists(Function(c) c.ActiverMessagesPage)) Then
                 Trame = CreerTrame("MESSAGE", Style, _MonTypeClassement.DureeMessage, _MonTypeClassement.AlignementMessage, Texte)

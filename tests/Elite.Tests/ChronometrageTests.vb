@@ -279,9 +279,12 @@ Public Class ChronometrageTests
 
         MaFenetre.tsmiHistoriqueSurveillanceDrapeauJaune.PerformClick()
         MaFenetre.tsmiHistoriqueActions.PerformClick()
+        MaFenetre.tsmiHistoriqueMessages.PerformClick()
         Dim Historiques() As FormHistorique = Application.OpenForms.OfType(Of FormHistorique).ToArray
         Assert.Equal(2, Historiques(0).txtHistorique.Lines.Length)
         Assert.Contains(Global.Elite.My.Resources.lang.PenalitePosition, Historiques(1).txtHistorique.Text)
+        ' Les messages des drapeaux vert et jaune envoyés aux affichages
+        Assert.Equal(2, Historiques(2).txtHistorique.Lines.Length)
         For Each Historique As Form In Historiques
             Historique.Close()
         Next
