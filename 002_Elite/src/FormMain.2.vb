@@ -894,17 +894,32 @@ Partial Public Class FormMain
     ''' n'est collé quand le collage est désactivé (course réseau en cours).
     ''' </summary>
     Private Sub tsmiColler_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiColler.Click
-        If ConcurrentsAfficher Is Nothing OrElse EpreuveLectureSeule OrElse Not tsmiColler.Enabled Then Exit Sub
+        If ConcurrentsAfficher Is Nothing OrElse EpreuveLectureSeule OrElse Not tsmiColler.Enabled OrElse IndexFormActive = FormActive.Championnat Then Exit Sub
+        MesConcurrentsCopies.CollerConcurrent(ConcurrentsAfficher, False, True, False, False, False, True, DestinationConcurrents())
+        RafraichirVueConcurrents()
+    End Sub
+
+    ''' <summary>
+    ''' Destination des concurrents collés ou importés dans la liste affichée : la base de données
+    ''' (vue base de données, ou base de l'épreuve en gestion), sinon une course ou un dossier.
+    ''' </summary>
+    Private Function DestinationConcurrents() As ConcurrentsCopies.TypeDestination
+        If IndexFormActive = FormActive.BaseDonnee OrElse (IndexFormActive = FormActive.Gestion AndAlso FormGestion.Affichage = TypeNoeudGestion.Database) Then Return ConcurrentsCopies.TypeDestination.Database
+        Return ConcurrentsCopies.TypeDestination.Course
+    End Function
+
+    ''' <summary>
+    ''' La vue active remontre sa liste de concurrents, déjà enregistrée ; le chronométrage la
+    ''' reclasse à partir de ses passages.
+    ''' </summary>
+    Private Sub RafraichirVueConcurrents()
         Select Case IndexFormActive
-            Case FormActive.Gestion
-                MesConcurrentsCopies.CollerConcurrent(ConcurrentsAfficher, False, True, False, False, False, True, If(FormGestion.Affichage = TypeNoeudGestion.Database, ConcurrentsCopies.TypeDestination.Database, ConcurrentsCopies.TypeDestination.Course))
-                FormGestion.AfficherConcurrents()
             Case FormActive.Chronometrage
-                MesConcurrentsCopies.CollerConcurrent(ConcurrentsAfficher, False, True, False, False, False, True, ConcurrentsCopies.TypeDestination.Course)
                 FormChronometrage.RecalculerClassement()
             Case FormActive.BaseDonnee
-                MesConcurrentsCopies.CollerConcurrent(ConcurrentsAfficher, False, True, False, False, False, True, ConcurrentsCopies.TypeDestination.Database)
                 FormDatabase.AfficherConcurrentsDatabase()
+            Case Else
+                FormGestion.AfficherConcurrents()
         End Select
     End Sub
 
@@ -917,16 +932,9 @@ Partial Public Class FormMain
         Using frm As New FormConcurrentsGrille(Titre, ConcurrentsAfficher, TypeModele, FichierModele, Tri, ColonnesModifiables)
             If frm.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
         End Using
-        Select Case IndexFormActive
-            Case FormActive.Chronometrage
-                FormChronometrage.RecalculerClassement()
-            Case FormActive.BaseDonnee
-                ConcurrentsAfficher.Ecrire()
-                FormDatabase.AfficherConcurrentsDatabase()
-            Case Else
-                ConcurrentsAfficher.Ecrire()
-                FormGestion.AfficherConcurrents()
-        End Select
+        ' Le chronométrage enregistre sa liste en la reclassant
+        If IndexFormActive <> FormActive.Chronometrage Then ConcurrentsAfficher.Ecrire()
+        RafraichirVueConcurrents()
     End Sub
 
     Private Sub tsmiPositionDepartConcurrent_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiPositionDepartConcurrent.Click
@@ -1031,16 +1039,16 @@ Partial Public Class FormMain
     ''' Rend le nombre de lignes laissées parce qu'une de leurs valeurs ne convient pas.
     ''' </summary>
     Friend Function ImporterConcurrentsFichier(ByVal Fichier As String) As Integer
-        Dim VersBase As Boolean = IndexFormActive = FormActive.BaseDonnee OrElse (IndexFormActive = FormActive.Gestion AndAlso FormGestion.Affichage = TypeNoeudGestion.Database)
+        Dim VersBase As Boolean = DestinationConcurrents() = ConcurrentsCopies.TypeDestination.Database
         Dim Refusees As Integer
         If ConcurrentsAfficher Is Nothing OrElse EpreuveLectureSeule Then Return 0
         If Not VersBase AndAlso Not (IndexFormActive = FormActive.Gestion AndAlso (FormGestion.Affichage = TypeNoeudGestion.Dossier OrElse FormGestion.Affichage = TypeNoeudGestion.Course)) Then Return 0
 
         Using frm As New FormImportConcurrent(Fichier)
             If frm.ShowDialog(Me) <> DialogResult.OK Then Return 0
-            Refusees = FormImportConcurrent.ImporterConcurrents(ConcurrentsAfficher, Fichier, frm.Separateur, frm.Colonnes, frm.chkTitre.Checked, If(VersBase, ConcurrentsCopies.TypeDestination.Database, ConcurrentsCopies.TypeDestination.Course))
+            Refusees = FormImportConcurrent.ImporterConcurrents(ConcurrentsAfficher, Fichier, frm.Separateur, frm.Colonnes, frm.chkTitre.Checked, DestinationConcurrents())
         End Using
-        If IndexFormActive = FormActive.BaseDonnee Then FormDatabase.AfficherConcurrentsDatabase() Else FormGestion.AfficherConcurrents()
+        RafraichirVueConcurrents()
         Return Refusees
     End Function
 
