@@ -26,14 +26,6 @@ Public Class AffichageTests
         Assert.Equal({"2", "1"}, ContexteElite.Classer(MaCourse, MesConcurrents))
     End Sub
 
-    Private Shared Function PortLibre() As Integer
-        Dim MonEcoute As New TcpListener(IPAddress.Loopback, 0)
-        MonEcoute.Start()
-        Dim Port As Integer = CType(MonEcoute.LocalEndpoint, IPEndPoint).Port
-        MonEcoute.Stop()
-        Return Port
-    End Function
-
     ' Lit le flux jusqu'à ce que le texte reçu contienne Attendu (5 s au plus)
     Private Shared Function LireJusqua(ByVal MonFlux As NetworkStream, ByVal Attendu As String) As String
         Dim Recu As New StringBuilder
@@ -54,7 +46,7 @@ Public Class AffichageTests
         Global.Elite.My.MyProject.Forms.FormMain.MesIntitulesChamps = New IntituleChamps("en")
         MonDossier.MesParametresTvDossier.Initialisation()
         MonDossier.MesParametresTvDossier.MesTypesClassement(ParametresTvDossier.ObtenirIndexType(MaCourse)).ActiverMessages = True
-        FormDemarrage.MySettings.MesParametresTV.PortLocal = PortLibre()
+        FormDemarrage.MySettings.MesParametresTV.PortLocal = ContexteElite.PortLibre()
         Dim MonServeur As New ParametresTvServeur(FormDemarrage.MySettings.MesParametresTV, FormDemarrage.MySettings.BroadCast)
         Try
             Assert.True(MonServeur.OuvrirConnexion())

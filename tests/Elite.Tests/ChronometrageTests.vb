@@ -71,19 +71,10 @@ Public Class ChronometrageTests
         Contexte.Demarrer(MonEvenement)
         MaFenetre.MenuGauche_BoutonClick(Constantes.FormActive.Chronometrage)
         Application.DoEvents()
-        MaFenetre.MenuGauche.tvCourse.SelectedNode = TrouverNoeud(MaFenetre.MenuGauche.tvCourse.Nodes, MaCourse.PathFichier)
+        MaFenetre.MenuGauche.tvCourse.SelectedNode = ContexteElite.TrouverNoeud(MaFenetre.MenuGauche.tvCourse.Nodes, MaCourse.PathFichier)
         Application.DoEvents()
         Assert.Equal(MaCourse.PathFichier, Chrono.AfficherParamCourse.PathFichier)
     End Sub
-
-    Private Shared Function TrouverNoeud(ByVal Noeuds As TreeNodeCollection, ByVal Fichier As String) As TreeNode
-        For Each Noeud As TreeNode In Noeuds
-            If CStr(Noeud.Tag) = Fichier Then Return Noeud
-            Dim Trouve As TreeNode = TrouverNoeud(Noeud.Nodes, Fichier)
-            If Trouve IsNot Nothing Then Return Trouve
-        Next
-        Return Nothing
-    End Function
 
     ''' <summary>
     ''' Une touche reçue par FormMain (KeyDown, comme au clavier).
@@ -100,19 +91,6 @@ Public Class ChronometrageTests
         Dim Octets() As Byte = Encoding.ASCII.GetBytes("0;1;" & TR & ";" & Temps & ";50;100;100;10" & vbCrLf)
         Decodeur.Send(Octets, Octets.Length, New IPEndPoint(IPAddress.Loopback, FormDemarrage.MySettings.MesChronometres.MonChronometre(0).PortLocal))
     End Sub
-
-    ''' <summary>
-    ''' Fait tourner la boucle de messages (minuteries) jusqu'à la condition, 10 s au plus.
-    ''' </summary>
-    Private Shared Function Attendre(ByVal Condition As Func(Of Boolean)) As Boolean
-        Dim Limite As Date = Date.Now.AddSeconds(10)
-        Do
-            Application.DoEvents()
-            If Condition() Then Return True
-            Threading.Thread.Sleep(20)
-        Loop While Date.Now < Limite
-        Return Condition()
-    End Function
 
     Private Function LirePassagesFichier() As List(Of Passage)
         Dim MesPassages As New List(Of Passage)
@@ -145,7 +123,7 @@ Public Class ChronometrageTests
 
         Dim Id1 As Guid = Concurrent("1").Id
         Dim Id2 As Guid = Concurrent("2").Id
-        Assert.True(Attendre(Function() Concurrent("2").Position = 1 AndAlso Concurrent("1").Position = 2), "classement 2 puis 1 non obtenu")
+        Assert.True(ContexteElite.Attendre(Function() Concurrent("2").Position = 1 AndAlso Concurrent("1").Position = 2), "classement 2 puis 1 non obtenu")
         Dim MesPassages As List(Of Passage) = LirePassagesFichier()
         Assert.Contains(MesPassages, Function(p) p.IdConcurrent = Id2 AndAlso p.TR = 2 AndAlso p.TpsCumule = 60000)
         Assert.Contains(MesPassages, Function(p) p.IdConcurrent = Id1 AndAlso p.TR = 1 AndAlso p.TpsCumule = 65000)
@@ -199,7 +177,7 @@ Public Class ChronometrageTests
 
         EnvoyerPassage(999, 50000)
         Dim Inconnu As DataSetElite.ConcurentsRow = Nothing
-        Assert.True(Attendre(Function()
+        Assert.True(ContexteElite.Attendre(Function()
                                  Inconnu = MaFenetre.ConcurrentsAfficher.dtConcurrents.Cast(Of DataSetElite.ConcurentsRow).FirstOrDefault(Function(c) c.RowState <> DataRowState.Deleted AndAlso c.NonIdentifier)
                                  Return Inconnu IsNot Nothing
                              End Function), "aucun concurrent non identifié")
@@ -248,7 +226,7 @@ Public Class ChronometrageTests
         DonnerDrapeauVert()
 
         EnvoyerPassage(2, 60000)
-        Assert.True(Attendre(Function() Chrono.frmCompteur.lblCompteurPassage.Text = "1"), "passage non compté")
+        Assert.True(ContexteElite.Attendre(Function() Chrono.frmCompteur.lblCompteurPassage.Text = "1"), "passage non compté")
         Assert.Equal("2", Chrono.frmCompteur.lblNumero1.Text)
     End Sub
 
@@ -340,7 +318,7 @@ Public Class ChronometrageTests
         OuvrirChronometrage()
         DonnerDrapeauVert()
         EnvoyerPassage(1, 36000000)
-        Assert.True(Attendre(Function() Concurrent("1").TpsCumule <> Constantes.TEMPS_MAX), "passage non reçu")
+        Assert.True(ContexteElite.Attendre(Function() Concurrent("1").TpsCumule <> Constantes.TEMPS_MAX), "passage non reçu")
 
         MaFenetre.tsmiChronoIdentificationDepart.PerformClick()
         Assert.Equal(New TimeSpan(10, 0, 0), Concurrent("1").HoraireDepart.TimeOfDay)
@@ -352,7 +330,7 @@ Public Class ChronometrageTests
         OuvrirChronometrage()
         DonnerDrapeauVert()
         EnvoyerPassage(2, 60000)
-        Assert.True(Attendre(Function() Concurrent("2").TpsCumule = 60000), "passage non reçu")
+        Assert.True(ContexteElite.Attendre(Function() Concurrent("2").TpsCumule = 60000), "passage non reçu")
 
         MaFenetre.tsmiModuleFourchetteDecodeur.PerformClick()
         Dim Niveaux As FormNiveauDecodeur = Application.OpenForms.OfType(Of FormNiveauDecodeur).Single
@@ -379,7 +357,7 @@ Public Class ChronometrageTests
             DonnerDrapeauVert()
 
             EnvoyerPassage(777, 60000)
-            Assert.True(Attendre(Function() Concurrent("2").TpsCumule = 60000), "le transpondeur 777 n'est pas devenu le 2")
+            Assert.True(ContexteElite.Attendre(Function() Concurrent("2").TpsCumule = 60000), "le transpondeur 777 n'est pas devenu le 2")
             Assert.Contains(LirePassagesFichier(), Function(p) p.TR = 2 AndAlso p.IdConcurrent = Concurrent("2").Id)
         Finally
             Chrono.MaTableTR = Nothing

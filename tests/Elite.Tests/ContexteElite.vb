@@ -88,6 +88,38 @@ Public Class ContexteElite
         Return MaFenetre
     End Function
 
+    ''' <summary>
+    ''' Fait tourner la boucle de messages (minuteries, transferts) jusqu'à la condition, Secondes au plus.
+    ''' </summary>
+    Public Shared Function Attendre(ByVal Condition As Func(Of Boolean), Optional ByVal Secondes As Integer = 10) As Boolean
+        Dim Limite As Date = Date.Now.AddSeconds(Secondes)
+        Do
+            Application.DoEvents()
+            If Condition() Then Return True
+            Threading.Thread.Sleep(20)
+        Loop While Date.Now < Limite
+        Return Condition()
+    End Function
+
+    ' Le noeud de l'arbre dont le Tag est ce fichier, à toute profondeur
+    Public Shared Function TrouverNoeud(ByVal Noeuds As TreeNodeCollection, ByVal Fichier As String) As TreeNode
+        For Each Noeud As TreeNode In Noeuds
+            If CStr(Noeud.Tag) = Fichier Then Return Noeud
+            Dim Trouve As TreeNode = TrouverNoeud(Noeud.Nodes, Fichier)
+            If Trouve IsNot Nothing Then Return Trouve
+        Next
+        Return Nothing
+    End Function
+
+    ' Un port TCP libre sur 127.0.0.1
+    Public Shared Function PortLibre() As Integer
+        Dim MonEcoute As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        MonEcoute.Start()
+        Dim Port As Integer = CType(MonEcoute.LocalEndpoint, Net.IPEndPoint).Port
+        MonEcoute.Stop()
+        Return Port
+    End Function
+
     Public Sub Dispose() Implements IDisposable.Dispose
         If MaFenetre IsNot Nothing Then MaFenetre.Close()
         Try

@@ -44,21 +44,12 @@ Public Class ControleHoraireTests
     ''' </summary>
     Private Function OuvrirCH() As FormControleHoraire
         Dim MaFenetre As FormMain = Contexte.Demarrer(MonEvenement)
-        MaFenetre.MenuGauche.tvCourse.SelectedNode = TrouverNoeud(MaFenetre.MenuGauche.tvCourse.Nodes, MaCourse.PathFichier)
+        MaFenetre.MenuGauche.tvCourse.SelectedNode = ContexteElite.TrouverNoeud(MaFenetre.MenuGauche.tvCourse.Nodes, MaCourse.PathFichier)
         Application.DoEvents()
         Dim MonCH As New FormControleHoraire(True, MaFenetre.ConcurrentsAfficher, DataSetCH.Lire(Global.Elite.My.MyProject.Forms.FormGestion.MaCourse.PathFichier))
         MonCH.Show(MaFenetre)
         Application.DoEvents()
         Return MonCH
-    End Function
-
-    Private Shared Function TrouverNoeud(ByVal Noeuds As TreeNodeCollection, ByVal Fichier As String) As TreeNode
-        For Each Noeud As TreeNode In Noeuds
-            If CStr(Noeud.Tag) = Fichier Then Return Noeud
-            Dim Trouve As TreeNode = TrouverNoeud(Noeud.Nodes, Fichier)
-            If Trouve IsNot Nothing Then Return Trouve
-        Next
-        Return Nothing
     End Function
 
     Private Function Concurrent(ByVal Liste As Concurrents, ByVal Numero As String) As DataSetElite.ConcurentsRow

@@ -278,13 +278,13 @@ Public Class ReseauTests
             Application.DoEvents()
             ' F5, le drapeau vert reçu par FormMain
             GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(MaFenetre, {New KeyEventArgs(Keys.F5)})
-            Assert.True(Attendre(Function() File.Exists(Path.Combine(RepertoireFTP, "live", "live.html"))), "page d'index absente")
+            Assert.True(ContexteElite.Attendre(Function() File.Exists(Path.Combine(RepertoireFTP, "live", "live.html")), 20), "page d'index absente")
 
             Envoyer(4, 60000)
             Envoyer(3, 65000)
-            Assert.True(Attendre(Function() Ordre("Pilote 4", "Pilote 3")), "page live : 4 puis 3")
+            Assert.True(ContexteElite.Attendre(Function() Ordre("Pilote 4", "Pilote 3"), 20), "page live : 4 puis 3")
             Envoyer(3, 125000)
-            Assert.True(Attendre(Function() Ordre("Pilote 3", "Pilote 4")), "page live : 3 puis 4")
+            Assert.True(ContexteElite.Attendre(Function() Ordre("Pilote 3", "Pilote 4"), 20), "page live : 3 puis 4")
 
             ' L'enduro : la spéciale exportée par son poste est prise sur le serveur, classée, et une page par catégorie y est mise
             FormDemarrage.MySettings.ServeurEnduroFTP = ServeurDans("enduro")
@@ -300,7 +300,7 @@ Public Class ReseauTests
             Chrono.LireParametreFTPLiveInternetEnduro()
             Chrono.TimerLiveInternetEnduro.Interval = 500
             Dim PagesEnduro() As String = {"enduro.html", "p1.html", "p2.html"}.Select(Function(p) Path.Combine(RepertoireFTP, "enduro", p)).ToArray
-            Assert.True(Attendre(Function() PagesEnduro.All(Function(p) File.Exists(p))), "pages de l'enduro absentes")
+            Assert.True(ContexteElite.Attendre(Function() PagesEnduro.All(Function(p) File.Exists(p)), 20), "pages de l'enduro absentes")
             Assert.Contains("Pilote 1</", File.ReadAllText(PagesEnduro(1)))
             Assert.Contains("1:05.000 (1)", File.ReadAllText(PagesEnduro(1)))
             Assert.Contains("1:00.000 (1)", File.ReadAllText(PagesEnduro(2)))
@@ -316,19 +316,6 @@ Public Class ReseauTests
             If Directory.Exists(Path.Combine(Path.GetDirectoryName(FichierSettings), "LiveEnduro")) Then Directory.Delete(Path.Combine(Path.GetDirectoryName(FichierSettings), "LiveEnduro"), True)
         End Try
     End Sub
-
-    ''' <summary>
-    ''' Fait tourner la boucle de messages (minuteries et transferts) jusqu'à la condition, 20 s au plus.
-    ''' </summary>
-    Private Shared Function Attendre(ByVal Condition As Func(Of Boolean)) As Boolean
-        Dim Limite As Date = Date.Now.AddSeconds(20)
-        Do
-            Application.DoEvents()
-            If Condition() Then Return True
-            Threading.Thread.Sleep(20)
-        Loop While Date.Now < Limite
-        Return Condition()
-    End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
         If Not ProcessFTP.HasExited Then ProcessFTP.Kill()

@@ -61,14 +61,6 @@ Public Class TvParametresTests
         Assert.False(MesParametres.MesTypesClassement(ParametresTvDossier.EnumTypeClassement.NT).ActiverMessages)
     End Sub
 
-    Private Shared Function PortLibre() As Integer
-        Dim MonEcoute As New TcpListener(IPAddress.Loopback, 0)
-        MonEcoute.Start()
-        Dim Port As Integer = CType(MonEcoute.LocalEndpoint, IPEndPoint).Port
-        MonEcoute.Stop()
-        Return Port
-    End Function
-
     ' Lit le flux (en faisant tourner la boucle de messages) jusqu'au texte attendu, 10 s au plus
     Private Shared Function LireJusqua(ByVal MonFlux As NetworkStream, ByVal Attendu As String) As String
         Dim Recu As New StringBuilder
@@ -91,7 +83,7 @@ Public Class TvParametresTests
         MonDossier.MesParametresTvDossier.Initialisation()
         MonDossier.MesParametresTvDossier.MesTypesClassement(ParametresTvDossier.EnumTypeClassement.NT).ActiverMessages = True
         Dossier.EcrireParamDossier(MonDossier.PathFichier, MonDossier)
-        FormDemarrage.MySettings.MesParametresTV.PortLocal = PortLibre()
+        FormDemarrage.MySettings.MesParametresTV.PortLocal = ContexteElite.PortLibre()
 
         ' Le chronométrage ouvre le serveur TV ; la course choisie y est affichée
         Contexte.Demarrer(MonEvenement)
@@ -101,7 +93,7 @@ Public Class TvParametresTests
         Application.DoEvents()
 
         ' Paramètres › TV : le serveur passe sur un autre port
-        Dim NouveauPort As Integer = PortLibre()
+        Dim NouveauPort As Integer = ContexteElite.PortLibre()
         GestionTests.RepondreAuDialogue(Of FormParametresTv)(Sub(f) f.numPortLocal.Value = NouveauPort)
         Assert.True(FormParametresTv.Modifier(MaFenetre))
         Assert.Equal(NouveauPort, FormDemarrage.MySettings.MesParametresTV.PortLocal)
