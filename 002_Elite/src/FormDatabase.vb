@@ -53,4 +53,18 @@ Public Class FormDatabase
         MaBase.Ecrire()
         AfficherConcurrentsDatabase()
     End Sub
+
+    ''' <summary>
+    ''' Un double-clic sur un dossier y colle les concurrents de la base choisis dans la grille,
+    ''' comme copier puis coller.
+    ''' </summary>
+    Private Sub lbDossiers_DoubleClick(ByVal sender As Object, ByVal e As EventArgs) Handles lbDossiers.DoubleClick
+        Dim MonDossier As Dossier = TryCast(lbDossiers.SelectedItem, Dossier)
+        If MonDossier Is Nothing OrElse MaBase Is Nothing OrElse FormMain.EpreuveLectureSeule Then Exit Sub
+        Dim MesCopies As New ConcurrentsCopies
+        For Each MonConcurrent As DataSetElite.ConcurentsRow In MaBase.ObtenirConcurrentParId(dgvDatabase.GetIdConcurrentsSelected)
+            If MonConcurrent IsNot Nothing Then MesCopies.CopierConcurrent(MonConcurrent)
+        Next
+        MesCopies.CollerConcurrent(New Concurrents(Fichiers.ObtenirFichierConcurrent(MonDossier.PathFichier)), False, True, False, False, False, True, ConcurrentsCopies.TypeDestination.Dossier)
+    End Sub
 End Class

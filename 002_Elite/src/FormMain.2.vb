@@ -798,6 +798,8 @@ Partial Public Class FormMain
         For Each Item As ToolStripMenuItem In New ToolStripMenuItem() {tsmiGestionCourseModifier, tsmiGestionCourseSupprimer, tsmiGestionCourseCopier, tsmiGestionCoursePassageCopier}
             Item.Enabled = Noeud AndAlso FormGestion.Affichage = TypeNoeudGestion.Course
         Next
+        ' La course chronométrée sur ce poste ne se supprime pas (règle de NodeSelect).
+        If REPERTOIRE_DATA & "\" & FormDemarrage.MySettings.CourseEnCours = GestionDernierNoeud Then tsmiGestionCourseSupprimer.Enabled = False
         For Each Item As ToolStripMenuItem In New ToolStripMenuItem() {tsmiGestionFusionModifier, tsmiGestionFusionSupprimer, tsmiGestionFusionRecalculer, tsmiGestionFusionAttribuerPoints}
             Item.Enabled = Noeud AndAlso FormGestion.Affichage = TypeNoeudGestion.Fusion
         Next
@@ -1377,7 +1379,7 @@ Partial Public Class FormMain
     ''' </summary>
     Friend Sub DemarrerMiseAJour()
         Try
-            Process.Start(My.Application.Info.DirectoryPath & "\" & Constantes.PROGRAMME_UPDATE, FormDemarrage.MySettings.Langue)
+            Process.Start(IO.Path.Combine(My.Application.Info.DirectoryPath, Constantes.PROGRAMME_UPDATE), FormDemarrage.MySettings.Langue)
         Catch ex As Exception
             Syvivex.MyTrace.TraceApp.Ecrire(ex)
             MessageBox.Show(ex.Message, My.Resources.lang.MsgErreur, MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -1463,7 +1465,7 @@ Partial Public Class FormMain
             ElseIf Champ = "DistanceParcourue" Then
                 Resultat = (Valeur - Reference).ToString("0.0")
             Else
-                Resultat = "+" & ConversionHeure.FromMillseconde(CInt(Valeur - Reference), ConversionHeure.AfficherFormat.SansLesZeros, CType(MaCourse.PrecisionTemps, ConversionHeure.PrecisionTemps))
+                Resultat = If(Valeur = Reference, "", "+") & ConversionHeure.FromMillseconde(CInt(Valeur - Reference), ConversionHeure.AfficherFormat.SansLesZeros, CType(MaCourse.PrecisionTemps, ConversionHeure.PrecisionTemps))
             End If
             MesLignes.Add(String.Join(vbTab, MonConcurrent.Position.ToString, MonConcurrent.Numero, MonConcurrent.Nom, Concurrents.GetChampsConcurrents(FormMain.MesIntitulesChamps, MonConcurrent, Champ, MaCourse.PrecisionTemps, False, False, True).ToString, Resultat))
         Next

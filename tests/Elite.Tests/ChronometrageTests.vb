@@ -365,6 +365,20 @@ Public Class ChronometrageTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub CourseChronometreeSansSuppressionDansLeMenuDeGestion()
+        OuvrirChronometrage()
+        MaFenetre.tsbChronoDrapeauVert.PerformClick()
+        MaFenetre.MenuGauche_BoutonClick(Constantes.FormActive.Gestion)
+        MaFenetre.MenuGauche.tvCourse.SelectedNode = ContexteElite.TrouverNoeud(MaFenetre.MenuGauche.tvCourse.Nodes, MaCourse.PathFichier)
+        Application.DoEvents()
+        MaFenetre.cmsGestion.Show(MaFenetre, Drawing.Point.Empty)
+        Assert.False(MaFenetre.tsmiGestionCourseSupprimer.Enabled)
+        Assert.True(MaFenetre.tsmiGestionCourseModifier.Enabled)
+        MaFenetre.cmsGestion.Close()
+        MaFenetre.tsbChronoStop.PerformClick()
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Contexte.Dispose()
         Decodeur.Close()

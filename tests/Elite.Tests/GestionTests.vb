@@ -216,18 +216,17 @@ Public Class GestionTests
 
     <Fact>
     Public Sub CourseSansNomRefusee()
-        Dim MaCourseEditee As New Course
-        Using frm As New FormCourse(MaCourseEditee)
-            frm.Show()
-            frm.txtNomCourse.Text = " "
-            frm.btOK.PerformClick()
-            Assert.NotEqual(DialogResult.OK, frm.DialogResult)
-
-            frm.txtNomCourse.Text = "Finale"
-            frm.btOK.PerformClick()
-            Assert.Equal(DialogResult.OK, frm.DialogResult)
-            Assert.Equal("Finale", MaCourseEditee.NomCourse)
-        End Using
+        Dim MaFenetre As FormMain = Ouvrir("Dossier")
+        Dim Refusee As Boolean
+        RepondreAuDialogue(Of FormCourse)(Sub(f)
+                                              f.txtNomCourse.Text = " "
+                                              f.btOK.PerformClick()
+                                              Refusee = f.Visible AndAlso f.DialogResult <> DialogResult.OK
+                                              f.txtNomCourse.Text = "Finale"
+                                          End Sub)
+        MaFenetre.tsmiGestionCourseCreer.PerformClick()
+        Assert.True(Refusee)
+        Assert.Contains("Finale", Course.ObtenirToutesCourses(MonEvenement.Path, NumeroDossier).Select(Function(c) c.NomCourse))
     End Sub
 
     ' Le bouton de ce texte, dans le dialogue ou ses panneaux
@@ -327,6 +326,13 @@ Public Class GestionTests
         RepondreAuDialogue(Of FormFiltreConcurrent)(Sub(f) f.Controls.OfType(Of ListBox).Single.SelectedItem = "Categorie A")
         MaFenetre.tsbDatabaseFiltre.PerformClick()
         Assert.Equal("Pilote 1", Base.Rows.Cast(Of DataGridViewRow).Single.Cells("Nom").Value)
+
+        ' Un double-clic sur un dossier de la liste y met les concurrents choisis
+        Base.SelectAll()
+        Dim ListeDossiers As ListBox = Global.Elite.My.MyProject.Forms.FormDatabase.lbDossiers
+        ListeDossiers.SelectedIndex = 0
+        GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(ListeDossiers, {EventArgs.Empty})
+        Assert.Equal("1", New Concurrents(Fichiers.ObtenirFichierConcurrent(MonDossier.PathFichier)).dtConcurrents.Cast(Of DataSetElite.ConcurentsRow).Single.Numero)
 
         RepondreAuDialogue(Of FormConcurrentsGrille)(Sub(f) f.dgvConcurrents.Rows(0).Cells("TR1").Value = "555")
         MaFenetre.tsmiAttributionTRConcurrent.PerformClick()

@@ -48,6 +48,7 @@ Public Class ModulesTests
         Dim Pourcentages As List(Of String) = FormMain.CalculerResultatsModule(MaCourse, MesConcurrents, True)
 
         Assert.Equal({"1", "2", "3"}, Ecarts.Select(Function(l) l.Split(CChar(vbTab))(1)))
+        Assert.Equal("-", Ecarts(0).Split(CChar(vbTab))(4))
         Assert.Equal("+" & ConversionHeure.FromMillseconde(5000, ConversionHeure.AfficherFormat.SansLesZeros, CType(MaCourse.PrecisionTemps, ConversionHeure.PrecisionTemps)), Ecarts(1).Split(CChar(vbTab))(4))
         Assert.Equal((125000 * 100 / 120000).ToString("0.00") & " %", Pourcentages(1).Split(CChar(vbTab))(4))
         Assert.StartsWith("-1 ", Ecarts(2).Split(CChar(vbTab))(4))
