@@ -360,7 +360,8 @@ Imports System.Xml.Serialization
 
     ''' <summary>
     ''' Ecart au premier et au précédent des concurrents donnés dans l'ordre du classement :
-    ''' l'écart en temps, ou en tours quand ils n'ont pas fait le même nombre de tours. Champs
+    ''' l'écart en temps, ou en tours (en distance au classement à la distance) quand ils
+    ''' diffèrent ; "-" quand celui de derrière en a fait plus. Champs
     ''' choisit les colonnes (""  pour le général, "Categorie" pour la catégorie).
     ''' </summary>
     Private Sub CalculerEcarts(ByVal Classement() As DataSetElite.ConcurentsRow, ByVal Champs As String)
@@ -380,8 +381,9 @@ Imports System.Xml.Serialization
         Dim TempsDevant, TempsDerriere As Integer
         Select Case TypeClassement
             Case Constantes.TypeClassement.NT, Constantes.TypeClassement.Distance
-                Dim Tours As Single = Devant.TotalNbTour - Derriere.TotalNbTour
-                If Tours <> 0 Then Return "+" & Tours.ToString("0.##") & " " & My.Resources.lang.ResourceManager.GetString("AbreviationTour", My.Resources.lang.Culture)
+                Dim Tours As Single = If(TypeClassement = Constantes.TypeClassement.Distance, Devant.DistanceParcourue - Derriere.DistanceParcourue, Devant.TotalNbTour - Derriere.TotalNbTour)
+                If Tours < 0 Then Return Constantes.VALEUR_NULL
+                If Tours <> 0 Then Return "+" & Tours.ToString("0.##") & If(TypeClassement = Constantes.TypeClassement.Distance, "", " " & My.Resources.lang.ResourceManager.GetString("AbreviationTour", My.Resources.lang.Culture))
                 TempsDevant = Devant.TotalTpsCumule
                 TempsDerriere = Derriere.TotalTpsCumule
             Case Constantes.TypeClassement.Moyenne3MT

@@ -138,6 +138,7 @@ Public Class FormTablePoints
             MaTable = New TablePoints
             MaTable.Type = TablePoints.TypePoints.Descendant
             MaTable.Points = New Single() {}
+            MaTable.Statut = Enumerable.Repeat(TablePoints.POINTS_NORMAUX, MaTable.Statut.Length).ToArray
             AfficherTable(MaTable, "")
         Else
             cbTables.SelectedItem = Me.NomTable

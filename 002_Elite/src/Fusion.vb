@@ -193,7 +193,7 @@ Imports System.Xml.Serialization
             Dim Liste As List(Of Double) = Valeurs.Select(Function(v) v(k)).ToList
             Select Case MethodeCalcul
                 Case Constantes.TypeCalcul.MeilleurResultat
-                    Total(k) = If(PlusGrandMeilleur() AndAlso k = 0, Liste.Max, Liste.Min)
+                    Total(k) = Valeurs.OrderBy(Function(v) If(PlusGrandMeilleur(), -v(0), v(0))).ThenBy(Function(v) v(v.Length - 1)).First()(k)
                 Case Constantes.TypeCalcul.Regularite, Constantes.TypeCalcul.RegulariteXMeilleurTours
                     Total(k) = Liste.Max - Liste.Min
                 Case Constantes.TypeCalcul.Moyenne, Constantes.TypeCalcul.MoyenneParPilote

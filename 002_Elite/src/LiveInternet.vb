@@ -1045,6 +1045,9 @@ Public Class LiveInternet
 								End If
 
 								UnConcurrent.NbTour += 1
+								' The ranking below reads the totals
+								UnConcurrent.TotalNbTour = UnConcurrent.NbTour
+								UnConcurrent.TotalMeilleurTour = UnConcurrent.MeilleurTour
 								' TpsTour holds this stage's time only until the per-category
 								' ranking below.
 								UnConcurrent.TpsTour = UnPassage.TpsTour

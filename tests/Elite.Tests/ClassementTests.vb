@@ -59,6 +59,23 @@ Public Class ClassementTests
         ' Une pénalité de position place le concurrent à cette position
         MesConcurrents.dtConcurrents.FindById(MesConcurrents.RechercheIdConcurrentParTR(3)).PenalitePosition = 1
         Assert.Equal({"3", "1", "2"}, ContexteElite.Classer(MaCourse, MesConcurrents))
+        ' Derrière un concurrent qui a moins de tours, l'écart n'est pas un nombre de tours négatif
+        Assert.Equal(Constantes.VALEUR_NULL, MesConcurrents.dtConcurrents.FindById(MesConcurrents.RechercheIdConcurrentParTR(1)).Ecart1er)
+    End Sub
+
+    <Fact>
+    Public Sub EcartsALaDistancePuisAuTemps()
+        Dim MesConcurrents As Concurrents = Nothing
+        Dim MaCourse As Course = CourseAvecTours(Constantes.TypeClassement.Distance, New Dictionary(Of String, Integer()) From {
+            {"42", {70000, 70000}}, {"43", {60000, 60000, 60000}}, {"44", {55000, 55000, 55000}}, {"46", {60000, 60000, 60000}}}, MesConcurrents)
+        For Each MonConcurrent As DataSetElite.ConcurentsRow In MesConcurrents.dtConcurrents.Rows
+            MonConcurrent.DistanceTour = If(MonConcurrent.Numero = "42", 1500, If(MonConcurrent.Numero = "43", 1000, 900))
+            MonConcurrent.DistanceDepart = If(MonConcurrent.Numero = "43", 500, 0)
+        Next
+
+        Assert.Equal({"43", "42", "44", "46"}, ContexteElite.Classer(MaCourse, MesConcurrents))
+        Dim Ecarts = MesConcurrents.dtConcurrents.Select("", "Position").Select(Function(r) CStr(r("Ecart1er")) & " " & CStr(r("EcartPrec"))).ToArray
+        Assert.Equal({"- -", "+500 +500", "+800 +300", "+800 +15.000"}, Ecarts)
     End Sub
 
     <Fact>
@@ -156,6 +173,89 @@ Public Class ClassementTests
         Dim Classement() As DataRow = Resultat.dtConcurrents.Select("", "Position")
         Assert.Equal({"1", "2"}, Classement.Select(Function(r) CStr(r("Numero"))).ToArray)
         Assert.Equal(45.0F, CSng(Classement(0)("TotalPoints")))
+    End Sub
+
+    <Fact>
+    Public Sub FusionAuMeilleurResultatPrendUneCourseEntiere()
+        Dim Course1 As Concurrents = Nothing, Course2 As Concurrents = Nothing
+        Dim Manche1 As Course = CourseAvecTours(Constantes.TypeClassement.NT, New Dictionary(Of String, Integer()) From {
+            {"1", {121000}}, {"2", {89000, 89000}}, {"3", {90000, 90000}}}, Course1)
+        ContexteElite.Classer(Manche1, Course1)
+        ' Le 1 de la deuxième course est celui de la première (même Id)
+        Dim Manche2 As Course = Contexte.CreerCourse(MonEvenement, MonDossier, Constantes.TypeClassement.NT, {"1"}, Course2)
+        Course2.dtConcurrents(0).Id = Course1.RechercheIdConcurrentParTR(1)
+        Manche2.Compter1erTourComplet = True
+        ContexteElite.AjouterPassage(Manche2, Course2, "1", 88000)
+        ContexteElite.AjouterPassage(Manche2, Course2, "1", 176000)
+        ContexteElite.Classer(Manche2, Course2)
+
+        Dim MaFusion As New Fusion With {.NomFusion = "Meilleur", .TypeFusion = Fusion.TypeFusions.NT, .MethodeCalcul = Constantes.TypeCalcul.MeilleurResultat, .NumeroDossier = Fichiers.ObtenirNumeroDossier(MonDossier.PathFichier),
+            .FichiersCourses = {Fichiers.ObtenirRepertoireSousChaine(Manche1.PathFichier, "Data"), Fichiers.ObtenirRepertoireSousChaine(Manche2.PathFichier, "Data")}, .NomsCourses = {"M1", "M2"}}
+        Fusion.CreerFusion(MonEvenement.Path, MaFusion)
+        MaFusion.CalculClassement()
+
+        ' 2 tours en 2:56.000 (deuxième course), pas 2 tours en 2:01.000
+        Dim Classement() As DataRow = New Concurrents(Fichiers.ObtenirFichierConcurrent(MaFusion.PathFichier)).dtConcurrents.Select("", "Position")
+        Assert.Equal({"1", "2", "3"}, Classement.Select(Function(r) CStr(r("Numero"))).ToArray)
+        Assert.Equal(176000, CInt(Classement(0)("TpsCumule")))
+        Assert.Equal("+2.000", Classement(1)("Ecart1er"))
+    End Sub
+
+    <Fact>
+    Public Sub NouvelleTableDePointsDonneLaPlaceAuStatut()
+        Dim MesConcurrents As Concurrents = Nothing
+        Dim MaCourse As Course = CourseAvecTours(Constantes.TypeClassement.NT, New Dictionary(Of String, Integer()) From {
+            {"1", {50000}}, {"2", {55000}}, {"3", {60000}}, {"4", {65000}}}, MesConcurrents)
+        ' La table 25/20/15/10/5 créée depuis le dialogue de la course devient celle de la course
+        Dim MaFenetre As FormMain = Contexte.Demarrer(MonEvenement)
+        MaFenetre.MenuGauche.tvCourse.SelectedNode = ContexteElite.TrouverNoeud(MaFenetre.MenuGauche.tvCourse.Nodes, MaCourse.PathFichier)
+        Application.DoEvents()
+        GestionTests.RepondreAuDialogue(Of FormCourse)(Sub(f)
+                                                           f.TabCourse.SelectedTab = f.pagePoints
+                                                           f.btModifierPoints.PerformClick()
+                                                       End Sub)
+        GestionTests.RepondreAuDialogue(Of FormTablePoints)(Sub(f)
+                                                                Dim Nombres() As NumericUpDown = f.Controls.OfType(Of NumericUpDown).ToArray
+                                                                Nombres(0).Value = 5
+                                                                Nombres(2).Value = 5
+                                                                f.Controls.OfType(Of TextBox).Single.Text = "Table"
+                                                                f.Controls.OfType(Of Button).Single(Function(b) b.Text = Global.Elite.My.Resources.lang.Generer).PerformClick()
+                                                            End Sub)
+        MaFenetre.tsmiGestionCourseModifier.PerformClick()
+
+        ' Le 4e, avec le statut 1 que la table laisse vide, a les points de sa place
+        MaCourse = Course.LireParamCourse(MaCourse.PathFichier)
+        Assert.Equal("Table", MaCourse.NomTablePoints)
+        MesConcurrents.dtConcurrents.FindById(MesConcurrents.RechercheIdConcurrentParTR(4)).Statut = 1
+        ContexteElite.Classer(MaCourse, MesConcurrents)
+        Assert.Equal(10.0F, MesConcurrents.dtConcurrents.FindById(MesConcurrents.RechercheIdConcurrentParTR(4)).Points)
+    End Sub
+
+    <Fact>
+    Public Sub EnduroClasseSurLeTotalDesSpeciales()
+        ' Les spéciales 1 et 2 sont les tours 1 et 2 d'une course exportée par son poste
+        Dim Speciales As Concurrents = Nothing, Inscrits As Concurrents = Nothing
+        Dim CourseSpeciales As Course = CourseAvecTours(Constantes.TypeClassement.NT, New Dictionary(Of String, Integer()) From {
+            {"11", {30000, 27000}}, {"33", {25000, 30000}}}, Speciales)
+        ContexteElite.Classer(CourseSpeciales, Speciales)
+        Dim RepertoireEnduro As String = Path.Combine(Path.GetDirectoryName(GetType(FormMain).Assembly.Location), "LiveEnduro")
+        Directory.CreateDirectory(RepertoireEnduro)
+        Assert.True(TransfertsFTP.ExporterCourseFichier(CourseSpeciales, Path.Combine(RepertoireEnduro, "ES.gz.tmp")))
+        ' Les inscrits du live (catégorie A) sont ces concurrents, sans résultat
+        Dim CourseInscrits As Course = Contexte.CreerCourse(MonEvenement, MonDossier, Constantes.TypeClassement.NT, {"11", "33"}, Inscrits)
+        For Each Inscrit As DataSetElite.ConcurentsRow In Inscrits.dtConcurrents.Rows
+            Inscrit.Id = Speciales.RechercheIdConcurrentParTR(Inscrit.TR1)
+        Next
+        Inscrits.Ecrire()
+
+        Dim MonLive As New LiveInternet With {.FichierConcurrent = CourseInscrits.PathFichier, .ListeImportCourseFTP = {
+            New LiveInternet.ParamImportCourseFTP With {.FichierFTP = "ES.gz", .NumeroTour = 1, .NomManche = "ES1"},
+            New LiveInternet.ParamImportCourseFTP With {.FichierFTP = "ES.gz", .NumeroTour = 2, .NomManche = "ES2"}}}
+        Dim Classement() As DataSetElite.ConcurentsRow = MonLive.CalculerClassementEnduro()
+        Directory.Delete(RepertoireEnduro, True)
+        ' 33 en 55.000, 11 en 57.000
+        Assert.Equal({"33", "11"}, Classement.Select(Function(c) c.Numero).ToArray)
+        Assert.Equal("2.000", Classement(1).Ecart1er)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
