@@ -915,13 +915,17 @@ Partial Public Class FormApercuImpression
     End Sub
 
     Private Sub ImprimerDocument()
+        Dim MonPrintController As Printing.PrintController = PrintDocument.PrintController
         ImpressionVersImprimante = True
         Try
+            ' Under Mono the preview control leaves its preview controller on the document.
+            PrintDocument.PrintController = New Printing.StandardPrintController
             PrintDocument.Print()
         Catch ex As Exception
             Syvivex.MyTrace.TraceApp.Ecrire(ex)
             MessageBox.Show(ex.Message, My.Resources.lang.MsgErreur, MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
+            PrintDocument.PrintController = MonPrintController
             ImpressionVersImprimante = False
             DebutNumeroPage = 1
             FinImpressionPage = Integer.MaxValue

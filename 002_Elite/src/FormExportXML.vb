@@ -961,7 +961,7 @@ Public Class FormExportXML
                         LectureFichier = New FileStream(Fichier, FileMode.Create, FileAccess.Write, FileShare.Read)
                     Else
                         'Création d'autres fichiers supplémentaires
-                        LectureFichier = New FileStream(IO.Path.GetFileNameWithoutExtension(Fichier) & "[_leg" & (IndexFichier + 1).ToString & "].xml", FileMode.Create, FileAccess.Write, FileShare.Read)
+                        LectureFichier = New FileStream(IO.Path.Combine(IO.Path.GetDirectoryName(Fichier), IO.Path.GetFileNameWithoutExtension(Fichier) & "[_leg" & (IndexFichier + 1).ToString & "].xml"), FileMode.Create, FileAccess.Write, FileShare.Read)
                     End If
                     ' With several ticked entries, the file name gets "[_legN]" added, where N is
                     ' the position of the path in the ticked list plus one. Paths that produce no

@@ -23,7 +23,7 @@ Public Class FormNiveauDecodeur
             .RowHeadersVisible = False
             .AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.Fill
             For Each NomChamp As String In New String() {"TR1", "Numero", "Nom", "NbPassages", "Niveau", "Reception", "Accus", "Bruit"}
-                .Columns.Add(NomChamp, FormMain.MesIntitulesChamps(NomChamp))
+                .Columns.Add(NomChamp, If(NomChamp = "NbPassages", My.Resources.lang.NbPassages, FormMain.MesIntitulesChamps(NomChamp)))
             Next
         End With
 

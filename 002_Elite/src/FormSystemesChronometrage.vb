@@ -33,7 +33,7 @@ Public Class FormSystemesChronometrage
             .Columns.Add("Decodeur", My.Resources.lang.Decodeur)
             .Columns.Add("Erreur", My.Resources.lang.MsgErreur)
             .Columns.Add("Bruit", FormMain.MesIntitulesChamps("Bruit"))
-            .Columns.Add("NbPassages", FormMain.MesIntitulesChamps("NbPassages"))
+            .Columns.Add("NbPassages", My.Resources.lang.NbPassages)
             .Columns.Add("Temps", FormMain.MesIntitulesChamps("TpsCumule"))
             .Columns.Add("HeurePC", FormMain.MesIntitulesChamps("Heure"))
         End With

@@ -9,9 +9,9 @@ Imports Syvivex.MyTrace
 ''' modules réseau auxquels Elite se connecte en client TCP : le module image
 ''' (LynxAdresseModuleImage:LynxPortModuleImage) envoie l'image de chaque arrivée, enregistrée
 ''' dans LynxRepertoireImage sous le nom NOM_IMAGE_LYNX à la largeur LynxLargeurImage ; le module
-''' tableau (LynxAdresseModuleTableau:LynxPortModuleTableau) envoie les temps des arrivées. Les deux
-''' sont remis à l'application par les évènements ImageRecue et TempsRecu. Une connexion perdue
-''' est reprise toutes les 5 secondes jusqu'à FermerConnexion.
+''' tableau (LynxAdresseModuleTableau:LynxPortModuleTableau) envoie les temps des arrivées. L'état
+''' des connexions est remis par l'évènement ChangementConnexion. Une connexion perdue est reprise
+''' toutes les 5 secondes jusqu'à FermerConnexion.
 ''' </summary>
 ''' <remarks>
 ''' Trames reçues (format propre à Elite ; une caméra réelle doit passer par un module qui le
@@ -20,7 +20,7 @@ Imports Syvivex.MyTrace
 '''                                                          (JPEG, PNG ou BMP)
 '''   STX "TEMPS" TAB numéro TAB temps (ms) ETX
 ''' Le temps est celui que donne la caméra (heure du jour ou temps de course, en millisecondes).
-''' Tout octet hors d'une trame est ignoré ; un temps illisible vaut -1.
+''' Seule l'image est gardée ; tout octet hors d'une trame et toute autre trame sont ignorés.
 ''' </remarks>
 Public Class LynxCamera
 
@@ -52,17 +52,6 @@ Public Class LynxCamera
 #End Region
 
 #Region "Evènements"
-
-    ''' <summary>
-    ''' An image was received and written to Fichier (the image folder and NOM_IMAGE_LYNX), for the
-    ''' competitor Numero crossing at Temps (ms).
-    ''' </summary>
-    Public Event ImageRecue(ByVal Fichier As String, ByVal Numero As String, ByVal Temps As Integer)
-
-    ''' <summary>
-    ''' The results board module gave the time Temps (ms) of the competitor Numero.
-    ''' </summary>
-    Public Event TempsRecu(ByVal Numero As String, ByVal Temps As Integer)
 
     ''' <summary>
     ''' Raised when the link changes: Connecte is True while every module in use is connected (for
@@ -198,15 +187,7 @@ Public Class LynxCamera
                     If Champs.Length < 4 OrElse Not Integer.TryParse(Champs(3), Taille) OrElse Taille < 0 OrElse Taille > TAILLE_IMAGE_MAX Then Continue Do
                     Dim Donnees As Byte() = LireOctets(MonFlux, Taille)
                     If Donnees Is Nothing Then Exit Do
-                    Dim Fichier As String = EnregistrerImage(Donnees)
-                    If Fichier IsNot Nothing Then
-                        Dim Numero As String = Champs(1), Temps As Integer = LireTemps(Champs(2))
-                        Signaler(Sub() RaiseEvent ImageRecue(Fichier, Numero, Temps))
-                    End If
-                Case "TEMPS"
-                    If Champs.Length < 3 Then Continue Do
-                    Dim Numero As String = Champs(1), Temps As Integer = LireTemps(Champs(2))
-                    Signaler(Sub() RaiseEvent TempsRecu(Numero, Temps))
+                    EnregistrerImage(Donnees)
             End Select
         Loop
     End Sub
@@ -243,14 +224,8 @@ Public Class LynxCamera
         Return Donnees
     End Function
 
-    Private Shared Function LireTemps(ByVal Texte As String) As Integer
-        Dim Temps As Integer
-        If Integer.TryParse(Texte, Temps) Then Return Temps
-        Return -1
-    End Function
-
-    ' Enregistre l'image à la largeur voulue ; Nothing si ce n'est pas une image lisible
-    Private Function EnregistrerImage(ByVal Donnees As Byte()) As String
+    ' Enregistre l'image à la largeur voulue ; une image illisible est tracée
+    Private Sub EnregistrerImage(ByVal Donnees As Byte())
         Try
             Directory.CreateDirectory(_RepertoireImage)
             Dim Fichier As String = Path.Combine(_RepertoireImage, Constantes.NOM_IMAGE_LYNX)
@@ -266,12 +241,10 @@ Public Class LynxCamera
                     MonBitmap.Save(Fichier, System.Drawing.Imaging.ImageFormat.Jpeg)
                 End Using
             End Using
-            Return Fichier
         Catch ex As Exception
             TraceApp.Ecrire(ex)
-            Return Nothing
         End Try
-    End Function
+    End Sub
 
     Private Sub ChangerEtat(ByVal ModuleImage As Boolean, ByVal EtatConnecte As Boolean)
         Dim Avant, Apres As Boolean

@@ -121,15 +121,10 @@ Public Class ImpressionTests
         Assert.Equal("Pied du championnat", MonModele.TexteLibre1)
     End Sub
 
-    ' L'imprimante PDF par défaut (cups-pdf) écrit dans ~/PDF
-    <Fact>
-    Public Sub ClassementRapideImprimeEnPdf()
+    ' Le texte du PDF écrit depuis Debut par l'imprimante PDF par défaut (cups-pdf, dans ~/PDF)
+    Private Shared Function TextePdf(ByVal Debut As Date) As String
         Dim Repertoire As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
-        Dim Debut As Date = Date.Now.AddSeconds(-1)
         Dim Fichier As String = Nothing
-        Ouvrir()
-        ImpressionsFormMain.AfficherApercu(ImpressionsFormMain.ApercuClassement(True))
-
         For Attente As Integer = 1 To 60
             If Directory.Exists(Repertoire) Then Fichier = Directory.GetFiles(Repertoire, "*.pdf").FirstOrDefault(Function(f) File.GetLastWriteTime(f) >= Debut)
             If Fichier IsNot Nothing Then Exit For
@@ -138,8 +133,38 @@ Public Class ImpressionTests
         Assert.NotNull(Fichier)
         Threading.Thread.Sleep(500)
         Dim Texte As Process = Process.Start(New ProcessStartInfo("pdftotext", "-layout """ & Fichier & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
-        Assert.Equal({"Pilote 2", "Pilote 3", "Pilote 1", "Pilote 2"}, Pilotes(Texte.StandardOutput.ReadToEnd))
+        TextePdf = Texte.StandardOutput.ReadToEnd
         File.Delete(Fichier)
+    End Function
+
+    <Fact>
+    Public Sub ClassementRapideImprimeEnPdf()
+        Dim Debut As Date = Date.Now.AddSeconds(-1)
+        Ouvrir()
+        ImpressionsFormMain.AfficherApercu(ImpressionsFormMain.ApercuClassement(True))
+        Assert.Equal({"Pilote 2", "Pilote 3", "Pilote 1", "Pilote 2"}, Pilotes(TextePdf(Debut)))
+    End Sub
+
+    ' L'aperçu affiché (son contrôle a dessiné les pages), puis son bouton imprimer et OK dans la fenêtre d'impression
+    <Fact>
+    Public Sub ClassementImprimeDepuisLApercuEnPdf()
+        Dim Debut As Date = Date.Now.AddSeconds(-1)
+        Ouvrir()
+        Using frmApercu As FormApercuImpression = ImpressionsFormMain.ApercuClassement()
+            frmApercu.Show()
+            Application.DoEvents()
+            frmApercu.Refresh()
+            Dim Minuterie As New System.Windows.Forms.Timer With {.Interval = 100}
+            AddHandler Minuterie.Tick, Sub()
+                                           Dim Dialogue As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Visible AndAlso f.Modal)
+                                           If Dialogue Is Nothing Then Exit Sub
+                                           Minuterie.Stop()
+                                           CType(Dialogue.AcceptButton, Button).PerformClick()
+                                       End Sub
+            Minuterie.Start()
+            frmApercu.tsbImprimer.PerformClick()
+        End Using
+        Assert.Equal({"Pilote 2", "Pilote 3", "Pilote 1", "Pilote 2"}, Pilotes(TextePdf(Debut)))
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
