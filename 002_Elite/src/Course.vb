@@ -299,6 +299,13 @@ Imports System.Xml.Serialization
         End If
 
         Dim Classement() As DataSetElite.ConcurentsRow = CType(MesConcurrents.dtConcurrents.Select("", "Position"), DataSetElite.ConcurentsRow())
+        ' Cyclisme : au plus EcartMaxPeloton (s) derrière le précédent au même tour, le concurrent prend son temps
+        Dim TempsPrecedent As Integer = If(Classement.Length > 0, Classement(0).TotalTpsCumule, 0)
+        For i As Integer = 1 To Classement.Length - 1
+            Dim Temps As Integer = Classement(i).TotalTpsCumule
+            If EcartMaxPeloton > 0 AndAlso TypeClassement = Constantes.TypeClassement.NT AndAlso Temps <> Constantes.TEMPS_MAX AndAlso Classement(i).TotalNbTour = Classement(i - 1).TotalNbTour AndAlso Temps - TempsPrecedent <= EcartMaxPeloton * 1000 Then Classement(i).TotalTpsCumule = Classement(i - 1).TotalTpsCumule
+            TempsPrecedent = Temps
+        Next
         CalculerEcarts(Classement, "")
         For Each Categorie As String In MesConcurrents.GetChampsDistinct("Categorie", "")
             Dim ClassementCategorie() As DataSetElite.ConcurentsRow = CType(MesConcurrents.dtConcurrents.Select("Categorie='" & Categorie.Replace("'", "''") & "'", "Position"), DataSetElite.ConcurentsRow())
@@ -437,13 +444,18 @@ Imports System.Xml.Serialization
     End Function
 
     ''' <summary>
-    ''' Points de la table NomTablePoints, selon la position des concurrents classés, ou selon leur
+    ''' Points de la table NomTablePoints, ou de celle de la première ligne de TablePointsChamps dont
+    ''' le champ a la valeur du concurrent, selon la position des concurrents classés, ou selon leur
     ''' statut quand la table donne des points à ce statut ; PointsBonus au meilleur tour de la
     ''' course avec AjouterPointsPourMT. Sans table, les points ne changent pas.
     ''' </summary>
     Private Sub AttribuerPoints(ByVal Classement() As DataSetElite.ConcurentsRow)
-        Dim MaTable As TablePoints = Nothing
-        If NomTablePoints <> "" Then MaTable = TablePoints.LireTablePoints(Constantes.REPERTOIRE_POINTS & "\" & NomTablePoints & ".xml")
+        Dim TableCourse As TablePoints = Nothing
+        If NomTablePoints <> "" Then TableCourse = TablePoints.LireTablePoints(Constantes.REPERTOIRE_POINTS & "\" & NomTablePoints & ".xml")
+        Dim TablesChamps As New Dictionary(Of String, TablePoints)
+        For Each Nom As String In TablePointsNoms.Distinct
+            TablesChamps(Nom) = TablePoints.LireTablePoints(Constantes.REPERTOIRE_POINTS & "\" & Nom & ".xml")
+        Next
         Dim MeilleurTourCourse As Integer = Constantes.TEMPS_MAX
         For Each MonConcurrent As DataSetElite.ConcurentsRow In Classement
             If Not MonConcurrent.StatutMasquer AndAlso MonConcurrent.MeilleurTour < MeilleurTourCourse Then MeilleurTourCourse = MonConcurrent.MeilleurTour
@@ -451,6 +463,13 @@ Imports System.Xml.Serialization
 
         Dim Rang As Integer = 0
         For Each MonConcurrent As DataSetElite.ConcurentsRow In Classement
+            Dim MaTable As TablePoints = TableCourse
+            For i As Integer = 0 To TablePointsChamps.Length - 1
+                If MonConcurrent(TablePointsChamps(i)).ToString = TablePointsValeurs(i) Then
+                    MaTable = TablesChamps(TablePointsNoms(i))
+                    Exit For
+                End If
+            Next
             If MaTable IsNot Nothing AndAlso Not MonConcurrent.StatutMasquer Then
                 If MonConcurrent.Statut = Constantes.StatutConcurrent.Normal Then
                     MonConcurrent.Points = MaTable.ObtenirPoints(Rang)

@@ -1407,6 +1407,9 @@ Partial Public Class FormChronometrage
 
             ' Après le drapeau à damier, le passage sur la ligne termine la course du concurrent
             If MaCourse.DrapeauCourse = Constantes.Drapeaux.Damier AndAlso Not MaCourse.DepartDecale Then MonConcurrent.DrapeauDamier = True
+        ElseIf MonPassage.Statut = Passages.Statut.AuxStands AndAlso MaCourse.AutoriserDamierSiBOX Then
+            ' ... ou l'entrée aux stands quand la course l'autorise
+            If MaCourse.DrapeauCourse = Constantes.Drapeaux.Damier AndAlso Not MaCourse.DepartDecale Then MonConcurrent.DrapeauDamier = True
         End If
 
         If LectureFichier Then Exit Sub

@@ -966,7 +966,8 @@ Partial Public Class FormChronometrage
 
     ''' <summary>
     ''' Donne à chaque concurrent de la course affichée l'horaire de départ de son premier
-    ''' passage (temps du chronomètre à l'heure du jour), puis refait le classement.
+    ''' passage (temps du chronomètre à l'heure du jour, ramené à sa minute pleine avec
+    ''' DepartMinutePleine), puis refait le classement.
     ''' </summary>
     Friend Sub IdentifierHorairesDepart()
         Dim Identifies As New HashSet(Of Guid)
@@ -975,7 +976,7 @@ Partial Public Class FormChronometrage
         For Each MonPassage As Passage In ListePassages.Where(Function(p) p.IdConcurrent <> Guid.Empty).OrderBy(Function(p) p.TpsCumule)
             Dim MonConcurrent As DataSetElite.ConcurentsRow = FormMain.ConcurrentsAfficher.dtConcurrents.FindById(MonPassage.IdConcurrent)
             If MonConcurrent Is Nothing OrElse Not Identifies.Add(MonPassage.IdConcurrent) Then Continue For
-            MonConcurrent.HoraireDepart = AfficherParamCourse.DateHeure.Date.AddMilliseconds(MonPassage.TpsCumule)
+            MonConcurrent.HoraireDepart = AfficherParamCourse.DateHeure.Date.AddMilliseconds(If(AfficherParamCourse.DepartMinutePleine, MonPassage.TpsCumule - MonPassage.TpsCumule Mod 60000, MonPassage.TpsCumule))
         Next
         RecalculerClassement()
     End Sub

@@ -321,7 +321,7 @@ Public Class Passages
     ''' Remet à zéro les résultats des concurrents donnés, puis rejoue les passages IndexDebut à
     ''' IndexFin du fichier qui sont à eux ; le numéro de tour et le temps au tour calculés sont
     ''' réécrits dans chaque passage. Un drapeau à damier marque l'arrivée des concurrents qui
-    ''' passent la ligne après lui.
+    ''' passent la ligne après lui (ou entrent aux stands, avec AutoriserDamierSiBOX).
     ''' </summary>
     Public Shared Sub RemplirTousLesPassages(ByVal Fichier As String, ByVal MesConcurrents As Concurrents, ByVal IdsConcurrents() As Guid, ByVal MaCourse As Course, ByVal MonDossier As Dossier, ByVal IndexDebut As Integer, ByVal IndexFin As Integer)
         Dim MesCanaux As CanauxChronometrage = ObtenirCanaux(MaCourse, MonDossier)
@@ -358,7 +358,7 @@ Public Class Passages
                 Dim NbTour As Integer = MonPassage.NbTour
                 Dim TpsTour As Integer = MonPassage.TpsTour
                 RemplirPassage(MonPassage, MonConcurrent, MaCourse, MonDossier, MesCanaux)
-                If MonPassage.TpsCumule >= TempsDamier AndAlso MonPassage.EstCanalStandard Then MonConcurrent.DrapeauDamier = True
+                If MonPassage.TpsCumule >= TempsDamier AndAlso (MonPassage.EstCanalStandard OrElse (MaCourse.AutoriserDamierSiBOX AndAlso MonPassage.Statut = Statut.AuxStands)) Then MonConcurrent.DrapeauDamier = True
                 If MonPassage.NbTour <> NbTour OrElse MonPassage.TpsTour <> TpsTour Then EcrirePassage(MonFichier, Index, MonPassage)
             Next
         End Using
@@ -367,10 +367,11 @@ Public Class Passages
     ''' <summary>
     ''' Applique un passage à son concurrent. Sur la ligne d'arrivée de sa piste : un tour de plus
     ''' (le premier passage ne compte pour un tour qu'avec Compter1erTourComplet), le temps cumulé
-    ''' et au tour, les trois meilleurs tours (pas pour un passage ValiderSansMT) et la moyenne des
-    ''' meilleurs tours ; sur la fin d'un secteur : le temps intermédiaire et son meilleur ; sur
-    ''' l'entrée et la sortie des stands : les passages aux stands. Un passage supprimé ou non
-    ''' attribué est ignoré.
+    ''' et au tour, les trois meilleurs tours (pas pour un passage ValiderSansMT, ni pour un tour
+    ''' passé par les stands sans AutoriserMTSiBOX) et la moyenne des meilleurs tours ; sur la fin
+    ''' d'un secteur : le temps intermédiaire et son meilleur ; sur l'entrée et la sortie des
+    ''' stands : les passages aux stands. Un tour passé par les stands ne compte pas avec
+    ''' NePasComptabiliserTourPassageStand. Un passage supprimé ou non attribué est ignoré.
     ''' </summary>
     Public Shared Sub RemplirPassage(ByVal MonPassage As Passage, ByVal MonConcurrent As DataSetElite.ConcurentsRow, ByVal MaCourse As Course, ByVal MonDossier As Dossier, ByVal MesCanaux As CanauxChronometrage)
         If MonPassage.Statut = Statut.Supprimer OrElse MonPassage.Statut = 0 Then Exit Sub
@@ -396,14 +397,18 @@ Public Class Passages
         If NumInfo > 0 Then MonConcurrent("Info" & NumInfo) = TpsCumule.ToString
 
         If MonPassage.EstCanalStandard OrElse (MaCourse.CompterInterCommeTour AndAlso NumSecteur <> -1) Then
+            ' Un passage moins de TempsMinTour après le précédent sur la ligne ne fait pas un tour
+            If MonConcurrent.TpsCumule <> Constantes.TEMPS_MAX AndAlso TpsCumule - MonConcurrent.TpsCumule < MaCourse.TempsMinTour Then Exit Sub
             MonConcurrent.FlagDivers = MonConcurrent.FlagDivers Or Constantes.FlagDivers.PassagePiste
+            ' Tour passé par les stands : une entrée des stands depuis le dernier passage sur la ligne
+            Dim TourStand As Boolean = MonConcurrent.NbStand > 0 AndAlso MonConcurrent.TourDepuisStand = 0
             Dim TpsTour As Integer
             If MonConcurrent.TpsCumule = Constantes.TEMPS_MAX Then
                 TpsTour = TpsCumule
                 MonConcurrent.NbTour = If(MaCourse.Compter1erTourComplet, 1, 0)
             Else
                 TpsTour = TpsCumule - MonConcurrent.TpsCumule
-                MonConcurrent.NbTour += 1
+                If Not (TourStand AndAlso MaCourse.NePasComptabiliserTourPassageStand) Then MonConcurrent.NbTour += 1
             End If
             MonConcurrent.TpsCumule = TpsCumule
             MonConcurrent.TpsCumuleReel = TpsCumule
@@ -417,7 +422,7 @@ Public Class Passages
                     MonConcurrent("TpsTour" & i) = MonConcurrent("TpsTour" & (i - 1))
                 Next
                 MonConcurrent.TpsTour1 = TpsTour
-                If MonPassage.Statut <> Statut.ValiderSansMT Then EnregistrerMeilleurTour(MonConcurrent, MaCourse, TpsTour, TpsCumule)
+                If MonPassage.Statut <> Statut.ValiderSansMT AndAlso (MaCourse.AutoriserMTSiBOX OrElse Not TourStand) Then EnregistrerMeilleurTour(MonConcurrent, MaCourse, TpsTour, TpsCumule)
                 Dim Longueur As Single = If(MonDossier Is Nothing, 0, MonDossier.MonCircuit.LongueurCircuit)
                 If Longueur > 0 AndAlso TpsTour > 0 Then
                     MonPassage.Vitesse = Longueur * 3600000 / TpsTour
@@ -460,10 +465,12 @@ Public Class Passages
     End Sub
 
     ' Classe un temps au tour parmi les trois meilleurs tours du concurrent, et le meilleur tour de
-    ' la course ; la moyenne porte sur les meilleurs tours connus (trois au plus).
+    ' la course ; la moyenne porte sur les meilleurs tours connus (trois au plus). Le premier passage
+    ' compté comme un tour (Compter1erTourComplet) n'est un meilleur tour qu'avec AutoriserMT1erTour.
     Private Shared Sub EnregistrerMeilleurTour(ByVal MonConcurrent As DataSetElite.ConcurentsRow, ByVal MaCourse As Course, ByVal TpsTour As Integer, ByVal TpsCumule As Integer)
         If TpsTour <= 0 Then Exit Sub
         Dim Tour As Integer = CInt(MonConcurrent.NbTour)
+        If Tour = 1 AndAlso MaCourse.Compter1erTourComplet AndAlso Not MaCourse.AutoriserMT1erTour Then Exit Sub
         With MonConcurrent
             If TpsTour < .MeilleurTour Then
                 .MeilleurTour3e = .MeilleurTour2e : .AuTour3e = .AuTour2e : .HeureMeilleurTour3e = .HeureMeilleurTour2e

@@ -19,6 +19,7 @@ Public Class ClassementTests
     Private Function CourseAvecTours(ByVal TypeClassement As Integer, ByVal Tours As Dictionary(Of String, Integer()), ByRef MesConcurrents As Concurrents) As Course
         Dim MaCourse As Course = Contexte.CreerCourse(MonEvenement, MonDossier, TypeClassement, Tours.Keys.ToArray, MesConcurrents)
         MaCourse.Compter1erTourComplet = True
+        MaCourse.AutoriserMT1erTour = True
         For Each Pilote As KeyValuePair(Of String, Integer()) In Tours
             Dim Temps As Integer = 0
             For Each TpsTour As Integer In Pilote.Value
@@ -256,6 +257,130 @@ Public Class ClassementTests
         ' 33 en 55.000, 11 en 57.000
         Assert.Equal({"33", "11"}, Classement.Select(Function(c) c.Numero).ToArray)
         Assert.Equal("2.000", Classement(1).Ecart1er)
+    End Sub
+
+    ' Le 1 entre aux stands (chronomètre 0, canal 2) pendant son deuxième tour, son plus rapide
+    Private Function CourseAvecStand(ByVal TypeClassement As Integer, ByRef MesConcurrents As Concurrents) As Course
+        Dim MaCourse As Course = CourseAvecTours(TypeClassement, New Dictionary(Of String, Integer()) From {
+            {"1", {60000, 50000, 58000}}, {"2", {57000, 57000, 57000}}}, MesConcurrents)
+        MaCourse.UtiliserCanauxChronometrageDossier = False
+        MaCourse.MesCanauxChronometrage.MonCanalChronometrage(2) = New CanalChronometrage(0, 2, False)
+        ContexteElite.AjouterPassage(MaCourse, MesConcurrents, "1", 100000, 2)
+        Return MaCourse
+    End Function
+
+    <Fact>
+    Public Sub TourPasseParLesStandsMeilleurTourSeulementSiAutorise()
+        Dim MesConcurrents As Concurrents = Nothing
+        Dim MaCourse As Course = CourseAvecStand(Constantes.TypeClassement.MT, MesConcurrents)
+        Assert.Equal({"2", "1"}, ContexteElite.Classer(MaCourse, MesConcurrents))
+        Assert.Equal(58000, MesConcurrents.dtConcurrents.FindById(MesConcurrents.RechercheIdConcurrentParTR(1)).MeilleurTour)
+
+        Assert.Equal({"1", "2"}, Ordre(ReglerEtRecalculer(MaCourse, Sub(f) f.chkAutoriserMTboucleBox.Checked = True)))
+    End Sub
+
+    <Fact>
+    Public Sub TourPasseParLesStandsNonCompteSiDemande()
+        Dim MesConcurrents As Concurrents = Nothing
+        Dim MaCourse As Course = CourseAvecStand(Constantes.TypeClassement.NT, MesConcurrents)
+        Assert.Equal({"1", "2"}, ContexteElite.Classer(MaCourse, MesConcurrents))
+
+        Dim Resultat As Concurrents = ReglerEtRecalculer(MaCourse, Sub(f) f.chkNePasComptabiliserTourPassageStand.Checked = True)
+        Assert.Equal({"2", "1"}, Ordre(Resultat))
+        Assert.Equal(2.0F, CSng(Resultat.dtConcurrents.Select("Numero='1'")(0)("NbTour")))
+    End Sub
+
+    <Fact>
+    Public Sub EntreeAuxStandsApresLeDamierTermineLaCourseSiAutorise()
+        Dim MesConcurrents As Concurrents = Nothing
+        Dim MaCourse As Course = CourseAvecStand(Constantes.TypeClassement.NT, MesConcurrents)
+        ' Damier à 150 s : le 1 (dernier passage sur la ligne à 168 s) entre aux stands à 160 s
+        Dim Damier As New Passage With {.IdConcurrent = Guid.Empty, .Drapeau = Constantes.Drapeaux.Damier, .TR = -1, .TpsCumule = 150000, .Statut = Passages.Statut.Normal, .HeurePassage = Date.Now}
+        Passages.EcrirePassageAjouter(Fichiers.ObtenirFichierPassage(MaCourse.PathFichier), Damier, False, MaCourse, MaCourse.MesCanauxChronometrage)
+        ContexteElite.AjouterPassage(MaCourse, MesConcurrents, "1", 160000, 2)
+        ContexteElite.Classer(MaCourse, MesConcurrents)
+        Assert.Equal(3.0F, MesConcurrents.dtConcurrents.FindById(MesConcurrents.RechercheIdConcurrentParTR(1)).NbTour)
+
+        Dim Resultat As Concurrents = ReglerEtRecalculer(MaCourse, Sub(f) f.chkAutoriserDamierboucleBox.Checked = True)
+        Assert.Equal(2.0F, CSng(Resultat.dtConcurrents.Select("Numero='1'")(0)("NbTour")))
+    End Sub
+
+    <Fact>
+    Public Sub HoraireDeDepartIdentifieALaMinutePleine()
+        Dim MesConcurrents As Concurrents = Nothing
+        Dim MaCourse As Course = Contexte.CreerCourse(MonEvenement, MonDossier, Constantes.TypeClassement.NT, {"1"}, MesConcurrents)
+        ContexteElite.AjouterPassage(MaCourse, MesConcurrents, "1", 36123456)
+        ReglerEtRecalculer(MaCourse, Sub(f) f.chkDepartMinutePleine.Checked = True)
+        Dim MaFenetre As FormMain = Global.Elite.My.MyProject.Forms.FormMain
+        MaFenetre.tsmiChronoIdentificationDepart.PerformClick()
+        Assert.Equal(New TimeSpan(10, 2, 0), CType(MaFenetre.ConcurrentsAfficher.dtConcurrents.Rows(0), DataSetElite.ConcurentsRow).HoraireDepart.TimeOfDay)
+    End Sub
+
+    ' La course enregistrée est réglée dans son dialogue (Course > Modifier de la vue chronométrage),
+    ' puis Course > Recalculer ; rend les concurrents affichés.
+    Private Function ReglerEtRecalculer(ByVal MaCourse As Course, ByVal Regler As Action(Of FormCourse)) As Concurrents
+        Course.EcrireParamCourse(MaCourse.PathFichier, MaCourse)
+        Dim MaFenetre As FormMain = Contexte.Demarrer(MonEvenement)
+        MaFenetre.MenuGauche_BoutonClick(Constantes.FormActive.Chronometrage)
+        MaFenetre.MenuGauche.tvCourse.SelectedNode = ContexteElite.TrouverNoeud(MaFenetre.MenuGauche.tvCourse.Nodes, MaCourse.PathFichier)
+        Application.DoEvents()
+        GestionTests.RepondreAuDialogue(Of FormCourse)(Regler)
+        MaFenetre.tsmiChronoCourseModifier.PerformClick()
+        MaFenetre.tsmiChronoCourseRecalculerClassement.PerformClick()
+        Return MaFenetre.ConcurrentsAfficher
+    End Function
+
+    Private Shared Function Ordre(ByVal MesConcurrents As Concurrents) As String()
+        Return MesConcurrents.dtConcurrents.Select("", "Position").Select(Function(r) CStr(r("Numero"))).ToArray
+    End Function
+
+    <Fact>
+    Public Sub PremierTourPartielSansMeilleurTourSaufAutorise()
+        Dim MesConcurrents As Concurrents = Nothing
+        Dim MaCourse As Course = CourseAvecTours(Constantes.TypeClassement.MT, New Dictionary(Of String, Integer()) From {
+            {"1", {10000, 62000}}, {"2", {12000, 61000}}, {"3", {15000, 60000}}}, MesConcurrents)
+        Assert.Equal({"1", "2", "3"}, ContexteElite.Classer(MaCourse, MesConcurrents))
+
+        Dim Resultat As Concurrents = ReglerEtRecalculer(MaCourse, Sub(f) f.chkAutoriserMT1erTour.Checked = False)
+        Assert.Equal({"3", "2", "1"}, Ordre(Resultat))
+        Assert.Equal(62000, Resultat.dtConcurrents.Select("Numero='1'")(0)("MeilleurTour"))
+    End Sub
+
+    <Fact>
+    Public Sub TableDePointsSelonLaCategorie()
+        TablePoints.EcrireTablePoints(Constantes.REPERTOIRE_POINTS & "\Course.xml", New TablePoints With {.Points = {25, 20, 15, 10}})
+        TablePoints.EcrireTablePoints(Constantes.REPERTOIRE_POINTS & "\TableB.xml", New TablePoints With {.Points = {12, 9, 7, 5}})
+        Dim MesConcurrents As Concurrents = Nothing
+        Dim MaCourse As Course = CourseAvecTours(Constantes.TypeClassement.NT, New Dictionary(Of String, Integer()) From {
+            {"1", {50000}}, {"2", {51000}}, {"3", {52000}}, {"4", {53000}}}, MesConcurrents)
+        MaCourse.NomTablePoints = "Course"
+
+        ' Les pairs sont de la catégorie B
+        Dim Resultat As Concurrents = ReglerEtRecalculer(MaCourse, Sub(f) f.dgvTablePointsChamps.Rows.Add("Categorie", "B", "TableB"))
+        Assert.Equal({25.0F, 9.0F, 15.0F, 5.0F}, Resultat.dtConcurrents.Select("", "Position").Select(Function(r) CSng(r("Points"))).ToArray)
+    End Sub
+
+    <Fact>
+    Public Sub PassageSousLeTempsMinimumDUnTourIgnore()
+        Dim MesConcurrents As Concurrents = Nothing
+        Dim MaCourse As Course = CourseAvecTours(Constantes.TypeClassement.NT, New Dictionary(Of String, Integer()) From {
+            {"1", {60000, 2000, 58000}}, {"2", {59000, 59000}}}, MesConcurrents)
+        Assert.Equal({"1", "2"}, ContexteElite.Classer(MaCourse, MesConcurrents))
+
+        Dim Resultat As Concurrents = ReglerEtRecalculer(MaCourse, Sub(f) f.mhTempsMin.Valeur = 30000)
+        Assert.Equal({"2", "1"}, Ordre(Resultat))
+        Assert.Equal(2.0F, CSng(Resultat.dtConcurrents.Select("Numero='1'")(0)("NbTour")))
+    End Sub
+
+    <Fact>
+    Public Sub PelotonAuTempsDuPrecedentSousLEcartMax()
+        Dim MesConcurrents As Concurrents = Nothing
+        Dim MaCourse As Course = CourseAvecTours(Constantes.TypeClassement.NT, New Dictionary(Of String, Integer()) From {
+            {"1", {100000}}, {"2", {100500}}, {"3", {101200}}, {"4", {105000}}}, MesConcurrents)
+
+        Dim Resultat As Concurrents = ReglerEtRecalculer(MaCourse, Sub(f) f.numEcartMaxPeloton.Value = 1)
+        Assert.Equal({100000, 100000, 100000, 105000}, Resultat.dtConcurrents.Select("", "Position").Select(Function(r) CInt(r("TotalTpsCumule"))).ToArray)
+        Assert.Equal("+0", Resultat.dtConcurrents.Select("Numero='3'")(0)("Ecart1er"))
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
