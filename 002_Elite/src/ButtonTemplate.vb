@@ -41,16 +41,16 @@ Public Class ButtonTemplate
         btModele = New System.Windows.Forms.Button
         btModele.Name = "btModele"
         btModele.Dock = DockStyle.Fill
-        btModele.Text = "Modèles"
+        btModele.Text = My.Resources.lang.Modeles
         btModele.TextImageRelation = TextImageRelation.TextBeforeImage
         btModele.ImageAlign = ContentAlignment.MiddleRight
         btModele.UseVisualStyleBackColor = True
 
-        tsmiCharger = New System.Windows.Forms.ToolStripMenuItem("Charger")
+        tsmiCharger = New System.Windows.Forms.ToolStripMenuItem(My.Resources.lang.Charger)
         tsmiCharger.Name = "tsmiCharger"
-        tsmiSauvegarder = New System.Windows.Forms.ToolStripMenuItem("Sauvegarder")
+        tsmiSauvegarder = New System.Windows.Forms.ToolStripMenuItem(My.Resources.lang.Sauvegarder)
         tsmiSauvegarder.Name = "tsmiSauvegarder"
-        tsmiSupprimer = New System.Windows.Forms.ToolStripMenuItem("Supprimer")
+        tsmiSupprimer = New System.Windows.Forms.ToolStripMenuItem(My.Resources.lang.Supprimer)
         tsmiSupprimer.Name = "tsmiSupprimer"
 
         cmsModele = New System.Windows.Forms.ContextMenuStrip

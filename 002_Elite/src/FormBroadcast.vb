@@ -46,7 +46,7 @@ Public Class FormBroadcast
         Dim MesStyles As New List(Of ComboItemIntString)
 
         Me.MonBroadcast = MonBroadcast
-        Me.Text = "Broadcast"
+        Me.Text = My.Resources.lang.Broadcast
         Me.StartPosition = FormStartPosition.CenterParent
         Me.FormBorderStyle = FormBorderStyle.SizableToolWindow
         Me.ShowInTaskbar = False

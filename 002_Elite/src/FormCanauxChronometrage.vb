@@ -29,7 +29,7 @@ Public Class FormCanauxChronometrage
     Private ReadOnly btAnnuler As New Button
 
     ' Noms des types (l'index est la valeur de CanauxChronometrage.Type)
-    Private Shared ReadOnly NomsTypes() As String = {"Standard", "Karts", "CHRONO1", "CHRONO4", "1 canal, 2 boucles", "1 canal, 3 boucles", "2 canaux, 3 boucles"}
+    Private ReadOnly NomsTypes() As String = {"Standard", "Karts", "CHRONO1", "CHRONO4", My.Resources.lang.Canal1Boucles2, My.Resources.lang.Canal1Boucles3, My.Resources.lang.Canaux2Boucles3}
 
     ''' <summary>
     ''' Un canal : son chronomètre (Aucun en tête de liste) et l'un des canaux de ce chronomètre
@@ -135,7 +135,7 @@ Public Class FormCanauxChronometrage
     Public Sub New(ByVal MesCanaux As CanauxChronometrage)
         Me.MesCanaux = MesCanaux
 
-        Me.Text = "Canaux de chronométrage"
+        Me.Text = My.Resources.lang.CanauxChronometrage
         Me.FormBorderStyle = FormBorderStyle.FixedDialog
         Me.StartPosition = FormStartPosition.CenterParent
         Me.MinimizeBox = False
@@ -156,13 +156,13 @@ Public Class FormCanauxChronometrage
         cbType.DropDownStyle = ComboBoxStyle.DropDownList
         cbType.Items.AddRange(NomsTypes)
         cbType.SelectedIndex = If(MesCanaux.Type >= 0 AndAlso MesCanaux.Type < NomsTypes.Length, MesCanaux.Type, 0)
-        Dim lblCompterTour As New Label With {.Text = "Compte un tour", .AutoSize = True}
+        Dim lblCompterTour As New Label With {.Text = My.Resources.lang.CompteTour, .AutoSize = True}
         lblCompterTour.Location = New Point(440, 46)
         pageCanaux.Controls.AddRange(New Control() {lblType, cbType, lblCompterTour})
 
-        Dim Intitules() As String = {My.Resources.lang.BoucleArrivee, "Seconde ligne",
+        Dim Intitules() As String = {My.Resources.lang.BoucleArrivee, My.Resources.lang.SecondeLigne,
             My.Resources.lang.EntreeStand & " / " & My.Resources.lang.BoucleArrivee & " " & My.Resources.lang.Piste & " 2",
-            My.Resources.lang.SortieStand, "Second tour complet"}
+            My.Resources.lang.SortieStand, My.Resources.lang.SecondTourComplet}
         Dim NbCanaux As Integer = MesCanaux.MonCanalChronometrage.Length
         ReDim ChoixStandards(NbCanaux - 1)
         ReDim chkCompterTour(NbCanaux - 1)
@@ -178,10 +178,10 @@ Public Class FormCanauxChronometrage
 
         ' Vitesses affichées (km/h)
         Dim YVitesse As Integer = 76 + NbCanaux * 28
-        Dim lblVitesseMin As New Label With {.Text = "Vitesse minimum affichée (km/h) :"}
+        Dim lblVitesseMin As New Label With {.Text = My.Resources.lang.VitesseMinAffichee & " :"}
         lblVitesseMin.SetBounds(8, YVitesse + 3, 250, 18)
         numVitesseMin.SetBounds(262, YVitesse, 80, 20)
-        Dim lblVitesseMax As New Label With {.Text = "Vitesse maximum affichée (km/h) :"}
+        Dim lblVitesseMax As New Label With {.Text = My.Resources.lang.VitesseMaxAffichee & " :"}
         lblVitesseMax.SetBounds(8, YVitesse + 31, 250, 18)
         numVitesseMax.SetBounds(262, YVitesse + 28, 80, 20)
         For Each MonNum As NumericUpDown In {numVitesseMin, numVitesseMax}
@@ -214,7 +214,7 @@ Public Class FormCanauxChronometrage
 
     ' Une page de secteurs : ses entêtes de colonnes, puis une ligne par secteur (Inter 1, Inter 2...)
     Private Shared Function CreerLignesSecteur(ByVal MaPage As TabPage, ByVal MesSecteurs() As CanalSecteur) As LigneSecteur()
-        Dim Entetes() As Label = {New Label With {.Text = "Canal de début", .Location = New Point(80, 10)}, New Label With {.Text = "Canal de fin", .Location = New Point(256, 10)},
+        Dim Entetes() As Label = {New Label With {.Text = My.Resources.lang.CanalDebut, .Location = New Point(80, 10)}, New Label With {.Text = My.Resources.lang.CanalFin, .Location = New Point(256, 10)},
             New Label With {.Text = My.Resources.lang.Distance & " (m)", .Location = New Point(432, 10)}, New Label With {.Text = ObtenirTexte("TempsIdeal"), .Location = New Point(510, 10)},
             New Label With {.Text = ObtenirTexte("OLED"), .Location = New Point(580, 10)}}
         For Each MonEntete As Label In Entetes
@@ -248,7 +248,7 @@ Public Class FormCanauxChronometrage
             Next
         Next
         If numVitesseMin.Value > numVitesseMax.Value Then
-            Dim Erreur As String = "Vitesse minimum affichée > vitesse maximum affichée"
+            Dim Erreur As String = My.Resources.lang.VitesseMinAffichee & " > " & My.Resources.lang.VitesseMaxAffichee
             ErrorProviderCanaux.SetError(numVitesseMax, Erreur)
             TabCanaux.SelectedTab = pageCanaux
             Return Erreur

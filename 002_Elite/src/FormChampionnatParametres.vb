@@ -89,12 +89,12 @@ Public Class FormChampionnatParametres
         Placer(lblTypeFusion, My.Resources.lang.TypeClassement & " :", Y)
         cbTypeFusion.SetBounds(170, Y - 3, 210, 21)
         cbTypeFusion.DropDownStyle = ComboBoxStyle.DropDownList
-        cbTypeFusion.Items.Add(New ComboItemIntString(2, "Le plus de points d'abord"))
-        cbTypeFusion.Items.Add(New ComboItemIntString(3, "Le moins de points (temps) d'abord"))
+        cbTypeFusion.Items.Add(New ComboItemIntString(2, My.Resources.lang.TypeClassementPtsMax))
+        cbTypeFusion.Items.Add(New ComboItemIntString(3, My.Resources.lang.TypeClassementPtsMin))
         cbTypeFusion.SelectedIndex = If(MonChampionnat.TypeFusion = 3, 1, 0)
 
         Y += 30
-        Placer(lblMethodeCalcul, "Méthode de calcul :", Y)
+        Placer(lblMethodeCalcul, My.Resources.lang.MethodeCalcul & " :", Y)
         cbMethodeCalcul.SetBounds(170, Y - 3, 210, 21)
         cbMethodeCalcul.DropDownStyle = ComboBoxStyle.DropDownList
         ' Le championnat ne calcule que les cinq premières méthodes de Constantes.TypeCalcul
@@ -116,11 +116,11 @@ Public Class FormChampionnatParametres
 
         Y += 28
         chkAnnulerPointsNegatif.SetBounds(12, Y, 368, 20)
-        chkAnnulerPointsNegatif.Text = "Annuler les points négatifs"
+        chkAnnulerPointsNegatif.Text = My.Resources.lang.AnnulerPointsNegatifs
         chkAnnulerPointsNegatif.Checked = MonChampionnat.AnnulerPointsNegatif
 
         Y += 32
-        Placer(lblRegrouperChamps, "Regrouper par :", Y)
+        Placer(lblRegrouperChamps, My.Resources.lang.RegrouperPar & " :", Y)
         cbRegrouperChamps.SetBounds(170, Y - 3, 210, 21)
         cbRegrouperChamps.DropDownStyle = ComboBoxStyle.DropDownList
         For Each Champs As String In New String() {"Id", "Numero", "Nom", "Licence"}
@@ -134,7 +134,7 @@ Public Class FormChampionnatParametres
 
         Y += 28
         chkRegrouperTousConcurrents.SetBounds(12, Y, 250, 20)
-        chkRegrouperTousConcurrents.Text = "Compter tous les concurrents du groupe"
+        chkRegrouperTousConcurrents.Text = My.Resources.lang.CompterTousConcurrentsGroupe
         chkRegrouperTousConcurrents.Checked = MonChampionnat.RegrouperTousConcurrents
         lblXmeilleurs.SetBounds(270, Y + 2, 40, 18)
         lblXmeilleurs.Text = "X :"
@@ -145,22 +145,22 @@ Public Class FormChampionnatParametres
 
         Y += 28
         chkClassementEquipage.SetBounds(12, Y, 368, 20)
-        chkClassementEquipage.Text = "Classement de chaque membre de l'équipage"
+        chkClassementEquipage.Text = My.Resources.lang.ClassementEquipage
         chkClassementEquipage.Checked = MonChampionnat.ClassementEquipage
 
         Y += 32
-        Placer(lblTypeDepartage, "Départage :", Y)
+        Placer(lblTypeDepartage, My.Resources.lang.Departage & " :", Y)
         cbTypeDepartage.SetBounds(170, Y - 3, 210, 21)
         cbTypeDepartage.DropDownStyle = ComboBoxStyle.DropDownList
         cbTypeDepartage.DropDownWidth = 320
         ' Index = FusionChampionnat.TypeDepartage
-        cbTypeDepartage.Items.AddRange(New Object() {"Place dans la dernière manche", "Place dans la première manche", "Place dans la course de départage",
-                                                     "Meilleurs résultats, puis dernière manche", "Meilleurs résultats, puis première manche", "Meilleurs résultats",
-                                                     "Meilleurs résultats positifs, puis dernière manche", "Meilleurs résultats positifs, puis première manche", "Meilleurs résultats positifs"})
+        cbTypeDepartage.Items.AddRange(New Object() {My.Resources.lang.DepartageDerniereManche, My.Resources.lang.DepartagePremiereManche, My.Resources.lang.DepartageCourse,
+                                                     My.Resources.lang.DepartageMeilleursDerniere, My.Resources.lang.DepartageMeilleursPremiere, My.Resources.lang.DepartageMeilleurs,
+                                                     My.Resources.lang.DepartagePositifsDerniere, My.Resources.lang.DepartagePositifsPremiere, My.Resources.lang.DepartagePositifs})
         cbTypeDepartage.SelectedIndex = Math.Max(0, Math.Min(8, MonChampionnat.TypeDepartage))
 
         Y += 30
-        Placer(lblCourseDepartage, "Course de départage :", Y)
+        Placer(lblCourseDepartage, My.Resources.lang.CourseDepartage & " :", Y)
         txtCourseDepartage.SetBounds(170, Y - 3, 150, 20)
         txtCourseDepartage.ReadOnly = True
         txtCourseDepartage.Text = FichierDepartage
@@ -170,7 +170,7 @@ Public Class FormChampionnatParametres
         btSupprimerDepartage.Text = "X"
 
         Y += 30
-        Placer(lblTitreDepartage, "Titre du départage :", Y)
+        Placer(lblTitreDepartage, My.Resources.lang.TitreDepartage & " :", Y)
         txtTitreDepartage.SetBounds(170, Y - 3, 210, 20)
         txtTitreDepartage.Text = MonChampionnat.TitreDepartage
 

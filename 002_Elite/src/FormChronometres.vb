@@ -31,7 +31,7 @@ Public Class FormChronometres
             .AllowUserToResizeRows = False
             .AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.Fill
             .Columns.Add(New DataGridViewCheckBoxColumn With {.Name = "Actif", .HeaderText = My.Resources.lang.Decodeur})
-            .Columns.Add(New DataGridViewCheckBoxColumn With {.Name = "UtiliserPortCom", .HeaderText = My.Resources.lang.PortCom})
+            .Columns.Add(New DataGridViewCheckBoxColumn With {.Name = "UtiliserPortCom", .HeaderText = My.Resources.lang.UtiliserPortCom})
             .Columns.Add(New DataGridViewTextBoxColumn With {.Name = "PortCom", .HeaderText = My.Resources.lang.PortCom})
             .Columns.Add(New DataGridViewTextBoxColumn With {.Name = "AdresseIp", .HeaderText = My.Resources.lang.AdresseIP})
             .Columns.Add(New DataGridViewTextBoxColumn With {.Name = "PortLocal", .HeaderText = My.Resources.lang.PortLocal})

@@ -51,7 +51,7 @@ Partial Class FormControleHoraire
 
         ' The caption must be set before AfficheTexteCulture, which copies it into the title label.
         Dim MaCourse As Course = Course.LireParamCourse(Fichiers.ObtenirFichierParametre(MesConcurrents.Fichier))
-        Me.Text = My.Resources.lang.CH & " " & If(ModeEnduro, "Enduro", "Rallye")
+        Me.Text = My.Resources.lang.CH & " " & If(ModeEnduro, "Enduro", My.Resources.lang.Rallye)
         If MaCourse IsNot Nothing Then Me.Text &= " - " & MaCourse.NomCourse
 
         AfficheTexteCulture()

@@ -83,12 +83,12 @@ Public Class FormCopieConcurrent
         Next
 
         gbSources.SetBounds(12, 134, 244, 250)
-        gbSources.Text = "Courses sources"
+        gbSources.Text = My.Resources.lang.CoursesSources
         clbSources.SetBounds(10, 20, 224, 220)
         clbSources.CheckOnClick = True
         gbSources.Controls.Add(clbSources)
         gbDestinations.SetBounds(264, 134, 244, 250)
-        gbDestinations.Text = "Courses destinations"
+        gbDestinations.Text = My.Resources.lang.CoursesDestinations
         clbDestinations.SetBounds(10, 20, 224, 220)
         clbDestinations.CheckOnClick = True
         gbDestinations.Controls.Add(clbDestinations)

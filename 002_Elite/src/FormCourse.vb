@@ -96,94 +96,94 @@ Partial Public Class FormCourse
     Private Sub AfficheTexteCulture()
         Me.Text = My.Resources.lang.NomCourse
         lblTitre.Text = My.Resources.lang.NomCourse
-        lblInfo.Text = "Les exigences et les points sont calculés lorsque la course est terminée"
+        lblInfo.Text = My.Resources.lang.InfoExigencesPoints
 
         tslListeModele.Text = My.Resources.lang.ListeModele & " :"
         tsbEnregistrerModele.Text = My.Resources.lang.EnregistrerModele
         tsbSupprimerModele.Text = My.Resources.lang.SupprimerModele
 
         'Général
-        pageGeneral.Text = "Général"
-        gbInfoCourse.Text = "Information générale"
+        pageGeneral.Text = My.Resources.lang.General
+        gbInfoCourse.Text = My.Resources.lang.InformationGenerale
         lblNomCourse.Text = My.Resources.lang.NomCourse & " :"
         lblDateCourse.Text = My.Resources.lang.DateCourse & " :"
-        lblHeureGrille.Text = "Heure de la grille :"
-        lblMeteo.Text = "Météo :"
+        lblHeureGrille.Text = My.Resources.lang.HeureGrille & " :"
+        lblMeteo.Text = My.Resources.lang.Meteo & " :"
         gbClassement.Text = My.Resources.lang.Classement
         lblTypeClassement.Text = My.Resources.lang.TypeClassement & " :"
-        lblDepartageClassement.Text = "Départage :"
-        lblTypeResultat.Text = "Type de course :"
-        gbCanauxChronometrage.Text = "Canaux de chronométrage"
-        rbUtiliserCanauxChronometrageDossier.Text = "Canaux du dossier"
-        rbUtiliserCanauxChronometrageCourse.Text = "Canaux propres à la course"
+        lblDepartageClassement.Text = My.Resources.lang.Departage & " :"
+        lblTypeResultat.Text = My.Resources.lang.TypeCourse & " :"
+        gbCanauxChronometrage.Text = My.Resources.lang.CanauxChronometrage
+        rbUtiliserCanauxChronometrageDossier.Text = My.Resources.lang.CanauxDossier
+        rbUtiliserCanauxChronometrageCourse.Text = My.Resources.lang.CanauxCourse
         btParametresCanauxChronometrage.Text = My.Resources.lang.Parametres
 
         'Options
         pageOption.Text = My.Resources.lang.Options
-        gbChronometrage.Text = "Chronométrage"
-        lblTpsMin.Text = "Temps minimum d'un tour :"
-        lblTpsMax.Text = "Temps maximum du suivi :"
-        lblTempsMaximumTracking.Text = "Au-delà, le concurrent n'est plus suivi (tracking)"
-        chkEnregistrerTpsMin.Text = "Enregistrer les passages sous le temps minimum"
-        lblTempsStand.Text = "Temps minimum au stand :"
-        gbArriveeAuto.Text = "Arrivée automatique"
-        lblArriveeAuto.Text = "Arrivée :"
+        gbChronometrage.Text = My.Resources.lang.Chronometrage
+        lblTpsMin.Text = My.Resources.lang.TpsMinTour & " :"
+        lblTpsMax.Text = My.Resources.lang.TpsMaxSuivi & " :"
+        lblTempsMaximumTracking.Text = My.Resources.lang.InfoTpsMaxSuivi
+        chkEnregistrerTpsMin.Text = My.Resources.lang.EnregistrerTpsMin
+        lblTempsStand.Text = My.Resources.lang.TpsMinStand & " :"
+        gbArriveeAuto.Text = My.Resources.lang.ArriveeAuto
+        lblArriveeAuto.Text = My.Resources.lang.Arrivee & " :"
         gbOptions.Text = My.Resources.lang.Options
-        chkDepartDecale.Text = "Départ décalé (temps depuis le départ de chaque concurrent)"
-        chkCompter1erPassage.Text = "Compter le premier passage comme un tour complet"
-        chkAutoriserMT1erTour.Text = "Autoriser le meilleur tour au premier tour"
-        chkAutoriserMTboucleBox.Text = "Autoriser le meilleur tour avec un passage au stand"
-        chkAutoriserDamierboucleBox.Text = "Autoriser le drapeau à damier au passage au stand"
-        chkArreterTempsCourseDrapeauRouge.Text = "Arrêter le temps de course sous drapeau rouge"
-        chkNePasComptabiliserTourPassageStand.Text = "Ne pas compter le tour d'un passage au stand"
+        chkDepartDecale.Text = My.Resources.lang.DepartDecale
+        chkCompter1erPassage.Text = My.Resources.lang.Compter1erPassage
+        chkAutoriserMT1erTour.Text = My.Resources.lang.AutoriserMT1erTour
+        chkAutoriserMTboucleBox.Text = My.Resources.lang.AutoriserMTStand
+        chkAutoriserDamierboucleBox.Text = My.Resources.lang.AutoriserDamierStand
+        chkArreterTempsCourseDrapeauRouge.Text = My.Resources.lang.ArreterTempsDrapeauRouge
+        chkNePasComptabiliserTourPassageStand.Text = My.Resources.lang.NePasCompterTourStand
 
         'Exigences
         pageExigence.Text = My.Resources.lang.Exigences
         gbExigence1.Text = My.Resources.lang.DrapeauDamier
-        chkExigence1.Text = "Obligation de franchir la ligne d'arrivée"
-        lblStatutExigence1.Text = "Appliquer le statut :"
-        gbExigence2.Text = "Exigence de course"
-        lblExigence2.Text = "Exigence sur la course :"
-        lblStatutExigence2.Text = "Appliquer le statut :"
-        chkResultatEgalExigence.Text = "Refuser un résultat égal à la limite"
-        chkArrondirNombreSup.Text = "Arrondir au nombre de tours supérieur"
-        chkCalculerExigence1erCategorie.Text = "Par rapport au premier de la catégorie"
+        chkExigence1.Text = My.Resources.lang.ObligationFranchirLigne
+        lblStatutExigence1.Text = My.Resources.lang.AppliquerStatut & " :"
+        gbExigence2.Text = My.Resources.lang.ExigenceCourse
+        lblExigence2.Text = My.Resources.lang.ExigenceSurCourse & " :"
+        lblStatutExigence2.Text = My.Resources.lang.AppliquerStatut & " :"
+        chkResultatEgalExigence.Text = My.Resources.lang.RefuserResultatEgal
+        chkArrondirNombreSup.Text = My.Resources.lang.ArrondirNombreSup
+        chkCalculerExigence1erCategorie.Text = My.Resources.lang.PremierCategorie
 
         'Points
         pagePoints.Text = TitreChamps("Points")
-        gbTablePointsGeneral.Text = "Table de points de la course"
-        lblNomTablePoint.Text = "Table de points :"
-        lblModifierTablesPoints.Text = "Créer ou modifier les tables de points"
-        btModifierPoints.Text = "Modifier"
-        gbTablePointsChamps.Text = "Table de points selon la valeur d'un champ"
+        gbTablePointsGeneral.Text = My.Resources.lang.TablePointsCourse
+        lblNomTablePoint.Text = My.Resources.lang.TablePoints & " :"
+        lblModifierTablesPoints.Text = My.Resources.lang.ModifierTablesPoints
+        btModifierPoints.Text = My.Resources.lang.Modifier
+        gbTablePointsChamps.Text = My.Resources.lang.TablePointsChamp
         ColChamps.HeaderText = My.Resources.lang.Champ
-        ColChampsValeur.HeaderText = "Valeur"
+        ColChampsValeur.HeaderText = My.Resources.lang.Valeur
         ColNomTablePoints.HeaderText = TitreChamps("Points")
-        chkAjouterPointsPourMT.Text = "Points de bonus au meilleur tour de la course"
+        chkAjouterPointsPourMT.Text = My.Resources.lang.PointsBonusMT
 
         'Autres
         pageAutres.Text = My.Resources.lang.Autres
-        gbEnduroRallye.Text = "Enduro / Rallye"
-        chkCalculerClassementTour.Text = "Calculer le classement à chaque tour"
+        gbEnduroRallye.Text = "Enduro / " & My.Resources.lang.Rallye
+        chkCalculerClassementTour.Text = My.Resources.lang.CalculerClassementTour
         chkActiverLiveInternetEnduro.Text = "Live internet enduro"
         btModifierLiveInternetEnduro.Text = My.Resources.lang.Parametres
-        chkSpecialeCircuit.Text = "Spéciale sur circuit"
-        chkDepartMinutePleine.Text = "Départ à la minute pleine"
-        chkResetTempsCourseStop.Text = "Les chronomètres donnent l'heure du jour"
-        chkNePasArreterDecodeur.Text = "Ne pas arrêter les décodeurs à la fin de la course"
-        gbCyclisme.Text = "Cyclisme"
+        chkSpecialeCircuit.Text = My.Resources.lang.SpecialeCircuit
+        chkDepartMinutePleine.Text = My.Resources.lang.DepartMinutePleine
+        chkResetTempsCourseStop.Text = My.Resources.lang.ChronometresHeureJour
+        chkNePasArreterDecodeur.Text = My.Resources.lang.NePasArreterDecodeur
+        gbCyclisme.Text = My.Resources.lang.Cyclisme
         lblPrecisionTemps.Text = My.Resources.lang.PrecisionTempsAffichage & " :"
-        lblEcartMaxPeloton.Text = "Ecart max. (en s) avec le concurrent précédent pour donner le même temps"
-        chkEnvoiHeurePC.Text = "Envoyer l'heure du PC aux décodeurs"
-        chkOffsetHeurePC.Text = "Décaler les temps sur l'heure du PC"
+        lblEcartMaxPeloton.Text = My.Resources.lang.EcartMaxPeloton
+        chkEnvoiHeurePC.Text = My.Resources.lang.EnvoiHeurePC
+        chkOffsetHeurePC.Text = My.Resources.lang.OffsetHeurePC
         gbTriathlon.Text = "Triathlon"
-        chkCompterInterCommeTour.Text = "Compter un intermédiaire comme un tour"
+        chkCompterInterCommeTour.Text = My.Resources.lang.CompterInterCommeTour
         gbDecomptePerso.Text = "WTCC"
-        lblDecomptePerso.Text = "Décompte personnalisé de l'ouverture des stands"
+        lblDecomptePerso.Text = My.Resources.lang.DecomptePersoStands
         btDecomptePerso.Text = My.Resources.lang.Parametres
         chkMac3.Text = "MAC3"
-        chkUnSeulTourChronometre.Text = "Un seul tour chronométré"
-        chkBoucleJokerAnnuleTour.Text = "Un passage par la boucle joker annule le tour"
+        chkUnSeulTourChronometre.Text = My.Resources.lang.UnSeulTourChronometre
+        chkBoucleJokerAnnuleTour.Text = My.Resources.lang.BoucleJokerAnnuleTour
 
         btOK.Text = My.Resources.lang.OK
         btAnnuler.Text = My.Resources.lang.Annuler
@@ -195,9 +195,9 @@ Partial Public Class FormCourse
     Private Sub RemplirListes()
         With cbMeteo.Items
             .Clear()
-            .Add(New ComboItemIntString(0, "Excellente"))
-            .Add(New ComboItemIntString(1, "Sèche"))
-            .Add(New ComboItemIntString(2, "Humide"))
+            .Add(New ComboItemIntString(0, My.Resources.lang.MeteoExcellente))
+            .Add(New ComboItemIntString(1, My.Resources.lang.MeteoSeche))
+            .Add(New ComboItemIntString(2, My.Resources.lang.MeteoHumide))
         End With
 
         With cbTypeClassement.Items
@@ -211,7 +211,7 @@ Partial Public Class FormCourse
         With cbTypeResultat.Items
             .Clear()
             .Add(New ComboItemIntString(Constantes.TypeCourse.Normal, My.Resources.lang.Normal))
-            .Add(New ComboItemIntString(Course.ModeCourse.Parcours, "Parcours"))
+            .Add(New ComboItemIntString(Course.ModeCourse.Parcours, My.Resources.lang.Parcours))
             .Add(New ComboItemIntString(Course.ModeCourse.Manche, My.Resources.lang.Manche))
             .Add(New ComboItemIntString(Constantes.TypeCourse.ModuleEnduro, "Endurance"))
             .Add(New ComboItemIntString(Constantes.TypeCourse.ModuleTriathlon, "Triathlon"))
@@ -220,15 +220,15 @@ Partial Public Class FormCourse
         With cbDepartageClassement.Items
             .Clear()
             .Add(New ComboItemIntString(Constantes.DepartageClassement.MeilleurTour2MeilleurTour3, TitreChamps("MeilleurTour2e") & ", " & TitreChamps("MeilleurTour3e")))
-            .Add(New ComboItemIntString(Constantes.DepartageClassement.HeureMeilleurTour, "Heure du meilleur tour"))
+            .Add(New ComboItemIntString(Constantes.DepartageClassement.HeureMeilleurTour, My.Resources.lang.HeureMeilleurTour))
         End With
 
         With cbArriveeAuto.Items
             .Clear()
-            .Add(New ComboItemIntString(Constantes.ArriveeAuto.Manuel, "Manuelle"))
-            .Add(New ComboItemIntString(Constantes.ArriveeAuto.NbTour, "Nombre de tours"))
-            .Add(New ComboItemIntString(Constantes.ArriveeAuto.Temps, "Temps de course"))
-            .Add(New ComboItemIntString(Constantes.ArriveeAuto.TempsEtTours, "Temps de course, puis un tour"))
+            .Add(New ComboItemIntString(Constantes.ArriveeAuto.Manuel, My.Resources.lang.Manuelle))
+            .Add(New ComboItemIntString(Constantes.ArriveeAuto.NbTour, My.Resources.lang.NombreTours))
+            .Add(New ComboItemIntString(Constantes.ArriveeAuto.Temps, My.Resources.lang.TempsCourse))
+            .Add(New ComboItemIntString(Constantes.ArriveeAuto.TempsEtTours, My.Resources.lang.TempsCoursePuisTour))
         End With
 
         ' La précision est l'index dans la liste (ConversionHeure.PrecisionTemps)
@@ -245,9 +245,9 @@ Partial Public Class FormCourse
         With cbExigence2.Items
             .Clear()
             .Add(New ComboItemIntString(EXIGENCE_AUCUNE, My.Resources.lang.Aucun))
-            .Add(New ComboItemIntString(EXIGENCE_NB_TOUR, TitreChamps("NbTour") & " >= % du premier"))
-            .Add(New ComboItemIntString(EXIGENCE_POURCENTAGE_MT, TitreChamps("MeilleurTour") & " <= premier + %"))
-            .Add(New ComboItemIntString(EXIGENCE_TEMPS_MT, TitreChamps("MeilleurTour") & " <= temps"))
+            .Add(New ComboItemIntString(EXIGENCE_NB_TOUR, TitreChamps("NbTour") & " >= " & My.Resources.lang.PourcentPremier))
+            .Add(New ComboItemIntString(EXIGENCE_POURCENTAGE_MT, TitreChamps("MeilleurTour") & " <= " & My.Resources.lang.PremierPlusPourcent))
+            .Add(New ComboItemIntString(EXIGENCE_TEMPS_MT, TitreChamps("MeilleurTour") & " <= " & My.Resources.lang.Temps))
         End With
 
         ' Champs qui choisissent une table de points
@@ -574,9 +574,9 @@ Partial Public Class FormCourse
         numParam2.Visible = False
         Select Case Exigence
             Case EXIGENCE_NB_TOUR
-                lblPremier.Text = "% du premier"
+                lblPremier.Text = My.Resources.lang.PourcentPremier
             Case EXIGENCE_POURCENTAGE_MT
-                lblPremier.Text = "% de plus que le premier"
+                lblPremier.Text = My.Resources.lang.PourcentPlusPremier
             Case Else
                 lblPremier.Text = ""
         End Select
@@ -697,7 +697,7 @@ Partial Public Class FormCourse
 
         Public Sub New(ByVal MonDecompte As DecompteCourse)
             Me.MonDecompte = MonDecompte
-            Me.Text = "Décompte personnalisé"
+            Me.Text = My.Resources.lang.DecomptePerso
             Me.FormBorderStyle = FormBorderStyle.FixedDialog
             Me.StartPosition = FormStartPosition.CenterParent
             Me.MinimizeBox = False
@@ -706,14 +706,14 @@ Partial Public Class FormCourse
             Me.ClientSize = New Size(400, 170)
 
             chkActiver.SetBounds(12, 12, 376, 20)
-            chkActiver.Text = "Activer le décompte personnalisé"
+            chkActiver.Text = My.Resources.lang.ActiverDecomptePerso
             chkActiver.Checked = MonDecompte.ActiverDecomptePerso
             Me.Controls.Add(chkActiver)
             Dim Ligne As Integer = 0
             For Each Paire As KeyValuePair(Of String, MasqueHeure) In New KeyValuePair(Of String, MasqueHeure)() {
-                    New KeyValuePair(Of String, MasqueHeure)("Sortie des stands ouverte pendant (mm : ss) :", mhSortieStand),
-                    New KeyValuePair(Of String, MasqueHeure)("Sans passage en sortie des stands (mm : ss) :", mhSansSortieStand),
-                    New KeyValuePair(Of String, MasqueHeure)("Sortie des stands ouverte dans (mm : ss) :", mhPiste)}
+                    New KeyValuePair(Of String, MasqueHeure)(My.Resources.lang.SortieStandOuvertePendant & " :", mhSortieStand),
+                    New KeyValuePair(Of String, MasqueHeure)(My.Resources.lang.SansPassageSortieStand & " :", mhSansSortieStand),
+                    New KeyValuePair(Of String, MasqueHeure)(My.Resources.lang.SortieStandOuverteDans & " :", mhPiste)}
                 Dim MonLabel As New Label With {.Text = Paire.Key}
                 MonLabel.SetBounds(12, 44 + Ligne * 28, 290, 20)
                 Paire.Value.Masque = MasqueHeure.FormatMasque.MinuteSansMillieme

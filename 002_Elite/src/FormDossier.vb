@@ -79,7 +79,7 @@ Public Class FormDossier
         txtNomCircuit.SetBounds(136, 51, 270, 20)
         txtNomCircuit.Text = MonDossier.MonCircuit.NomCircuit
         lblLongueur.SetBounds(10, 84, 124, 18)
-        lblLongueur.Text = "Longueur :"
+        lblLongueur.Text = My.Resources.lang.Longueur & " :"
         numLongueur.SetBounds(136, 81, 90, 20)
         numLongueur.DecimalPlaces = 3
         numLongueur.Maximum = 99999
@@ -104,7 +104,7 @@ Public Class FormDossier
         btModeleImpression.SetBounds(228, 244, 200, 26)
         btModeleImpression.Text = My.Resources.lang.Imprimer
         btCanauxChronometrage.SetBounds(12, 276, 200, 26)
-        btCanauxChronometrage.Text = "Canaux de chronométrage"
+        btCanauxChronometrage.Text = My.Resources.lang.CanauxChronometrage
 
         ' La page internet en direct du dossier, jusqu'à la prochaine ouverture de l'épreuve
         chkActiverLiveInternet.SetBounds(12, 326, 250, 22)

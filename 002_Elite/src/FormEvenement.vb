@@ -54,9 +54,9 @@ Public Class FormEvenement
         Me.ShowInTaskbar = False
 
         If ModeOuverture Then
-            Me.Text = "Ouvrir évènement"
+            Me.Text = My.Resources.lang.OuvrirEvenement
             lblEvenements.SetBounds(12, 12, 416, 18)
-            lblEvenements.Text = "Epreuves :"
+            lblEvenements.Text = My.Resources.lang.Epreuves & " :"
             tvEvenements.SetBounds(12, 32, 416, 200)
             tvEvenements.HideSelection = False
             tvEvenements.ShowLines = False
@@ -67,7 +67,7 @@ Public Class FormEvenement
                 If MesNoeuds IsNot Nothing Then tvEvenements.Nodes.AddRange(MesNoeuds)
             End If
             btOuvrir.SetBounds(328, 238, 100, 23)
-            btOuvrir.Text = "Ouvrir"
+            btOuvrir.Text = My.Resources.lang.Ouvrir
             btOuvrir.Enabled = False
             Me.Controls.AddRange(New Control() {lblEvenements, tvEvenements, btOuvrir})
             Haut = 272
@@ -76,21 +76,21 @@ Public Class FormEvenement
         End If
 
         gbEvenement.SetBounds(12, Haut, 416, 136)
-        gbEvenement.Text = If(ModeOuverture, "Nouvel évènement", My.Resources.lang.Parametres)
+        gbEvenement.Text = If(ModeOuverture, My.Resources.lang.NouvelEvenement, My.Resources.lang.Parametres)
         lblNom.SetBounds(10, 24, 130, 18)
         lblNom.Text = My.Resources.lang.NomEvenement & " :"
         txtNom.SetBounds(146, 21, 258, 20)
         txtNom.MaxLength = 150
         lblDateDebut.SetBounds(10, 52, 130, 18)
-        lblDateDebut.Text = "Date de début :"
+        lblDateDebut.Text = My.Resources.lang.DateDebut & " :"
         dtpDateDebut.SetBounds(146, 49, 160, 20)
         dtpDateDebut.Format = DateTimePickerFormat.Short
         lblDateFin.SetBounds(10, 80, 130, 18)
-        lblDateFin.Text = "Date de fin :"
+        lblDateFin.Text = My.Resources.lang.DateFin & " :"
         dtpDateFin.SetBounds(146, 77, 160, 20)
         dtpDateFin.Format = DateTimePickerFormat.Short
         lblDiscipline.SetBounds(10, 108, 130, 18)
-        lblDiscipline.Text = "Discipline :"
+        lblDiscipline.Text = My.Resources.lang.Discipline & " :"
         cbDiscipline.SetBounds(146, 105, 258, 21)
         cbDiscipline.DropDownStyle = ComboBoxStyle.DropDownList
         ' -1 : modèles standard, sinon Constantes.ModelesDiscipline (ChangementModeleEvenement)
@@ -192,7 +192,7 @@ Public Class FormEvenement
             Exit Sub
         End If
         If dtpDateFin.Value.Date < dtpDateDebut.Value.Date Then
-            ErrorProviderNom.SetError(dtpDateFin, "La date de fin précède la date de début")
+            ErrorProviderNom.SetError(dtpDateFin, My.Resources.lang.MsgDateFinAvantDebut)
             dtpDateFin.Focus()
             Exit Sub
         End If

@@ -54,13 +54,13 @@ Public Class FormFusion
         cbTypeFusion.DropDownStyle = ComboBoxStyle.DropDownList
         ' Index = Fusion.TypeFusions
         cbTypeFusion.Items.AddRange(New Object() {My.Resources.lang.FusionMeilTour, My.Resources.lang.FusionTourTemps,
-                                                  "Fusion par points (le plus de points d'abord)", "Fusion par points (le moins de points d'abord)",
+                                                  My.Resources.lang.FusionPointsMax, My.Resources.lang.FusionPointsMin,
                                                   My.Resources.lang.FusionMeilTour3, My.Resources.lang.FusionDistance,
-                                                  "Fusion par le 2e meilleur tour", "Fusion par le 3e meilleur tour"})
+                                                  My.Resources.lang.Fusion2eMeilTour, My.Resources.lang.Fusion3eMeilTour})
         cbTypeFusion.SelectedIndex = Math.Max(0, Math.Min(cbTypeFusion.Items.Count - 1, MaFusion.TypeFusion))
 
         lblMethodeCalcul.SetBounds(12, 71, 170, 18)
-        lblMethodeCalcul.Text = "Méthode de calcul :"
+        lblMethodeCalcul.Text = My.Resources.lang.MethodeCalcul & " :"
         cbMethodeCalcul.SetBounds(188, 68, 280, 21)
         cbMethodeCalcul.DropDownStyle = ComboBoxStyle.DropDownList
         cbMethodeCalcul.Items.AddRange(LibellesMethodeCalcul())
@@ -82,7 +82,7 @@ Public Class FormFusion
         cbPrecision.SelectedIndex = Math.Max(0, Math.Min(cbPrecision.Items.Count - 1, CInt(MaFusion.PrecisionTemps)))
 
         gbCourses.SetBounds(12, 156, 456, 270)
-        gbCourses.Text = "Courses fusionnées"
+        gbCourses.Text = My.Resources.lang.CoursesFusionnees
         dgvCourses.SetBounds(10, 20, 400, 240)
         dgvCourses.AllowUserToAddRows = False
         dgvCourses.AllowUserToDeleteRows = False
@@ -121,8 +121,8 @@ Public Class FormFusion
     ''' Libellés des méthodes de calcul, dans l'ordre de Constantes.TypeCalcul.
     ''' </summary>
     Friend Shared Function LibellesMethodeCalcul() As Object()
-        Return New Object() {"Somme des résultats", "Meilleur résultat", "Somme des X meilleurs résultats", "Régularité",
-                             "Moyenne", "Régularité des X meilleurs résultats", "Résultat de la dernière manche", "Moyenne par pilote"}
+        Return New Object() {My.Resources.lang.SommeResultats, My.Resources.lang.MeilleurResultat, My.Resources.lang.SommeXMeilleursResultats, My.Resources.lang.Regularite,
+                             My.Resources.lang.Moyenne, My.Resources.lang.RegulariteXMeilleursResultats, My.Resources.lang.ResultatDerniereManche, My.Resources.lang.MoyenneParPilote}
     End Function
 
     ''' <summary>

@@ -66,19 +66,19 @@ Public Class FormGrilleDepart
         pnlVertical.Controls.AddRange(New Control() {rbPoleHaut, rbPoleBas})
         gbPolePosition.Controls.AddRange(New Control() {pnlHorizontal, pnlVertical})
 
-        Placer(lblLigneImpaire, My.Resources.lang.LigneImpaire & " (concurrents) :", 12, 155)
+        Placer(lblLigneImpaire, My.Resources.lang.LigneImpaire & " (" & My.Resources.lang.Concurrents & ") :", 12, 155)
         numLigneImpaire.SetBounds(200, 152, 60, 20)
-        Placer(lblLignePaire, My.Resources.lang.LignePaire & " (concurrents) :", 12, 182)
+        Placer(lblLignePaire, My.Resources.lang.LignePaire & " (" & My.Resources.lang.Concurrents & ") :", 12, 182)
         numLignePaire.SetBounds(200, 179, 60, 20)
         For Each MonNumeric As NumericUpDown In New NumericUpDown() {numLigneImpaire, numLignePaire}
             MonNumeric.Minimum = 1
             MonNumeric.Maximum = 10
         Next
         chkGrilleDecalee.SetBounds(12, 206, 376, 20)
-        chkGrilleDecalee.Text = "Grille décalée"
+        chkGrilleDecalee.Text = My.Resources.lang.GrilleDecalee
         chkInterligne.SetBounds(12, 230, 376, 20)
-        chkInterligne.Text = "Ajouter un interligne entre les concurrents"
-        Placer(lblEspacement, "Espacement vertical :", 12, 261)
+        chkInterligne.Text = My.Resources.lang.Interligne
+        Placer(lblEspacement, My.Resources.lang.EspacementVertical & " :", 12, 261)
         numEspacement.SetBounds(200, 258, 60, 20)
         numEspacement.Maximum = 500
 

@@ -25,7 +25,7 @@ Public Class FormIntituleChamps
     ''' </summary>
     Public Sub New(ByVal Langue As String)
         MesIntitules = New IntituleChamps(Langue)
-        Me.Text = "Intitulés des champs (" & Langue & ")"
+        Me.Text = My.Resources.lang.IntitulesChamps & " (" & Langue & ")"
         Me.FormBorderStyle = FormBorderStyle.FixedDialog
         Me.StartPosition = FormStartPosition.CenterParent
         Me.MinimizeBox = False
@@ -41,7 +41,7 @@ Public Class FormIntituleChamps
         dgvChamps.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.Fill
         ColChamps.HeaderText = My.Resources.lang.Champ
         ColChamps.ReadOnly = True
-        ColIntitule.HeaderText = "Intitulé"
+        ColIntitule.HeaderText = My.Resources.lang.Intitule
         ColAlignement.HeaderText = My.Resources.lang.Alignement
         ' L'index dans la liste est la valeur de StringAlignment (Near, Center, Far)
         ColAlignement.Items.AddRange(My.Resources.lang.Gauche, My.Resources.lang.Centre, My.Resources.lang.Droite)

@@ -72,7 +72,7 @@ Public Class FormLiveInternetParametres
         Me.ClientSize = New Size(480, 420)
 
         tcPages.SetBounds(12, 12, 456, 366)
-        tpServeur.Text = "Serveur FTP"
+        tpServeur.Text = My.Resources.lang.ServeurFTP
         tpPage.Text = My.Resources.lang.Page
         tpModeles.Text = My.Resources.lang.Modeles
         tpExpert.Text = "Expert"
@@ -81,34 +81,34 @@ Public Class FormLiveInternetParametres
             ' Les concurrents classés sont ceux de la course modifiée
             tpManches.Text = My.Resources.lang.Manche
             tcPages.TabPages.Insert(3, tpManches)
-            Dim lblConcurrents As New Label With {.Text = "Concurrents de la course : " & MaCourseEnduro.NomCourse}
+            Dim lblConcurrents As New Label With {.Text = My.Resources.lang.ConcurrentsCourse & " : " & MaCourseEnduro.NomCourse}
             lblConcurrents.SetBounds(8, 8, 430, 18)
             dgvManches.SetBounds(8, 30, 430, 300)
             dgvManches.RowHeadersVisible = False
-            dgvManches.Columns.Add("FichierFTP", "Fichier FTP")
-            dgvManches.Columns.Add("NumeroTour", "Tour")
+            dgvManches.Columns.Add("FichierFTP", My.Resources.lang.FichierFTP)
+            dgvManches.Columns.Add("NumeroTour", My.Resources.lang.Tour)
             dgvManches.Columns.Add("NomManche", My.Resources.lang.Manche)
             dgvManches.Columns("NomManche").AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
             tpManches.Controls.AddRange(New Control() {lblConcurrents, dgvManches})
         End If
 
-        Ligne(tpServeur, "Hôte :", txtHote, 0)
+        Ligne(tpServeur, My.Resources.lang.Hote & " :", txtHote, 0)
         Ligne(tpServeur, "Port :", numPort, 1)
         numPort.Minimum = 1
         numPort.Maximum = 65535
-        Ligne(tpServeur, "Utilisateur :", txtUtilisateur, 2)
-        Ligne(tpServeur, "Mot de passe :", txtMotDePasse, 3)
+        Ligne(tpServeur, My.Resources.lang.Utilisateur & " :", txtUtilisateur, 2)
+        Ligne(tpServeur, My.Resources.lang.MotDePasse & " :", txtMotDePasse, 3)
         txtMotDePasse.UseSystemPasswordChar = True
-        Ligne(tpServeur, "Répertoire destination :", txtRepertoireDestination, 4)
-        Ligne(tpServeur, "Temps d'attente max. (s) :", numTimeOut, 5)
+        Ligne(tpServeur, My.Resources.lang.RepertoireDistant & " :", txtRepertoireDestination, 4)
+        Ligne(tpServeur, My.Resources.lang.TempsAttenteMax & " :", numTimeOut, 5)
         numTimeOut.Minimum = 1
         numTimeOut.Maximum = 65536
         Ligne(tpServeur, "", chkModePassif, 6)
-        chkModePassif.Text = "Utiliser le mode passif"
+        chkModePassif.Text = My.Resources.lang.ModePassif
 
-        Ligne(tpPage, "Fichier de la page :", txtFichierDestination, 0)
-        Ligne(tpPage, "Titre de la page :", txtTitrePage, 1)
-        Ligne(tpPage, "Titre du classement :", txtTitreClassement, 2)
+        Ligne(tpPage, My.Resources.lang.FichierPage & " :", txtFichierDestination, 0)
+        Ligne(tpPage, My.Resources.lang.TitrePage & " :", txtTitrePage, 1)
+        Ligne(tpPage, My.Resources.lang.TitreClassement & " :", txtTitreClassement, 2)
         Ligne(tpPage, My.Resources.lang.Langue & " :", cbLangue, 3)
         cbLangue.DropDownStyle = ComboBoxStyle.DropDownList
         Dim Langues() As String = Settings.ObtenirLangues()
@@ -116,22 +116,22 @@ Public Class FormLiveInternetParametres
         For i As Integer = 0 To Langues.Length - 1
             cbLangue.Items.Add(New ComboItemStringString(Langues(i), NomsLangues(i)))
         Next
-        Ligne(tpPage, "Envoi du classement toutes les (s) :", numFrequenceEnvoi, 4)
+        Ligne(tpPage, My.Resources.lang.FrequenceEnvoi & " :", numFrequenceEnvoi, 4)
         numFrequenceEnvoi.Minimum = 1
         numFrequenceEnvoi.Maximum = 3600
         Ligne(tpPage, "", chkFrequenceActualisation, 5)
-        chkFrequenceActualisation.Text = "Actualiser la page dans le navigateur"
-        Ligne(tpPage, "Actualisation toutes les (s) :", numFrequenceActualisation, 6)
+        chkFrequenceActualisation.Text = My.Resources.lang.ActualiserPage
+        Ligne(tpPage, My.Resources.lang.FrequenceActualisation & " :", numFrequenceActualisation, 6)
         numFrequenceActualisation.Minimum = 1
         numFrequenceActualisation.Maximum = 3600
         Ligne(tpPage, My.Resources.lang.NombreMessages & " :", numNombreMessages, 7)
         numNombreMessages.Maximum = 99
         Ligne(tpPage, "", chkCouleursCategorie, 8)
         chkCouleursCategorie.Text = My.Resources.lang.AfficherCouleursCategorie
-        Ligne(tpPage, "Image d'entête (adresse) :", txtImageEntete, 9)
-        Ligne(tpPage, "Lien de l'image d'entête :", txtLienImageEntete, 10)
-        Ligne(tpPage, "Image de pied de page :", txtImagePiedPage, 11)
-        Ligne(tpPage, "Lien de l'image de pied :", txtLienImagePiedPage, 12)
+        Ligne(tpPage, My.Resources.lang.ImageEntete & " :", txtImageEntete, 9)
+        Ligne(tpPage, My.Resources.lang.LienImageEntete & " :", txtLienImageEntete, 10)
+        Ligne(tpPage, My.Resources.lang.ImagePiedPage & " :", txtImagePiedPage, 11)
+        Ligne(tpPage, My.Resources.lang.LienImagePiedPage & " :", txtLienImagePiedPage, 12)
 
         ' Modèles de colonnes des répertoires du live internet (nom du fichier sans .xml)
         Ligne(tpModeles, My.Resources.lang.TypeClassementMT & " :", cbModeleMT, 0)
@@ -144,11 +144,11 @@ Public Class FormLiveInternetParametres
         RemplirModeles(cbModeleDistance, Constantes.REPERTOIRE_MODELE_INTERNET_DISTANCE)
 
         chkModeExpert.SetBounds(8, 8, 430, 20)
-        chkModeExpert.Text = "Mode expert : le code donné remplace l'entête de la page"
-        Dim lblCodeAvant As New Label With {.Text = "Code avant le classement :"}
+        chkModeExpert.Text = My.Resources.lang.ModeExpert
+        Dim lblCodeAvant As New Label With {.Text = My.Resources.lang.CodeAvant & " :"}
         lblCodeAvant.SetBounds(8, 34, 430, 18)
         txtCodeAvant.SetBounds(8, 54, 430, 124)
-        Dim lblCodeApres As New Label With {.Text = "Code après le classement :"}
+        Dim lblCodeApres As New Label With {.Text = My.Resources.lang.CodeApres & " :"}
         lblCodeApres.SetBounds(8, 184, 430, 18)
         txtCodeApres.SetBounds(8, 204, 430, 124)
         For Each MonTexte As TextBox In New TextBox() {txtCodeAvant, txtCodeApres}
@@ -270,7 +270,7 @@ Public Class FormLiveInternetParametres
             MaManche.NomManche = CStr(If(MaLigne.Cells("NomManche").Value, "")).Trim
             If Fichier = "" AndAlso Tour = "" AndAlso MaManche.NomManche = "" Then Continue For
             If Fichier = "" OrElse Not Integer.TryParse(Tour, MaManche.NumeroTour) OrElse MaManche.NumeroTour < 0 Then
-                MaLigne.ErrorText = "Donner le fichier FTP et le numéro du tour"
+                MaLigne.ErrorText = My.Resources.lang.MsgFichierFTPTour
                 tcPages.SelectedTab = tpManches
                 Exit Sub
             End If

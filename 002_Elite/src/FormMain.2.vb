@@ -1351,6 +1351,8 @@ Partial Public Class FormMain
         FormDemarrage.MySettings.EcrireConfig()
         FormDemarrage.AppliquerLangue()
         RechargeIntituleChamps()
+        AfficheTexteCulture()
+        MenuGauche.AfficheTexteCulture()
         FormChronometrage.AfficheTexteCulture()
     End Sub
 

@@ -210,6 +210,7 @@ Partial Public Class FormMain
     ''' </summary>
     Private Sub FormMain_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         MesIntitulesChamps = New IntituleChamps(FormDemarrage.MySettings.Langue)
+        AfficheTexteCulture()
         tsmiMiseAJourAutomatique.Checked = FormDemarrage.MySettings.VerifierMAJ
         ' Impression, import et export servent dans toutes les vues
         For Each Item As ToolStripItem In New ToolStripItem() {tsbSeparateur4, tsbImprimer, tsbImprimerClassementRapide, tsbSeparateur5, tsbImporter, tsbExporter}
@@ -238,6 +239,147 @@ Partial Public Class FormMain
             OuvrirEvenement("")
         End If
         ChargementOK = True
+    End Sub
+
+    ''' <summary>
+    ''' Textes des menus, des boutons (leur info-bulle) et de la barre d'état dans la langue de
+    ''' l'interface ; les noms de produits (TV, FFM, OLED Messenger, Lynx Camera...) restent ceux du modèle.
+    ''' </summary>
+    Friend Sub AfficheTexteCulture()
+        'Menus
+        tsmiEvenement.Text = My.Resources.lang.Fichier
+        tsmiOuvrirEvenement.Text = My.Resources.lang.OuvrirEvenement
+        tsmiEvenementRecent.Text = My.Resources.lang.EvenementRecent
+        tsmiEvenementParametre.Text = My.Resources.lang.ParametresEvenement
+        tsmiImporterEvenementCourse.Text = My.Resources.lang.ImporterEvenement
+        tsmiExporterEvenementCourse.Text = My.Resources.lang.ExporterEvenement
+        tsmiQuitter.Text = My.Resources.lang.Quitter
+        tsmiConcurrent.Text = My.Resources.lang.Concurrent
+        tsmiCopier.Text = My.Resources.lang.Copier
+        tsmiColler.Text = My.Resources.lang.Coller
+        tsmiSelectAll.Text = My.Resources.lang.SelectionnerTout
+        tsmiPositionDepartConcurrent.Text = My.Resources.lang.OrdreDepart
+        tsmiHoraireDepartConcurrent.Text = My.Resources.lang.HoraireDepart
+        tsmiDistanceConcurrents.Text = My.Resources.lang.Distance
+        tsmiAttributionTRConcurrent.Text = My.Resources.lang.AttribuerTR
+        tsmiRechercherConcurrent.Text = My.Resources.lang.Rechercher
+        tsmiChronoCourse.Text = My.Resources.lang.Course
+        tsmiChronoCourseModifier.Text = My.Resources.lang.ModifierCourse
+        tsmiChronoDossierModifier.Text = My.Resources.lang.ModifierDossier
+        tsmiChronoIdentificationDepart.Text = My.Resources.lang.IdentifierHorairesDepart
+        tsmiChronoCourseProchaine.Text = My.Resources.lang.CourseSuivante
+        tsmiChronoCompteur.Text = My.Resources.lang.CompteurPassage
+        tsmiInformationDrapeauJaune.Text = My.Resources.lang.SurveillanceDrapeauJaune
+        tsmiHistoriqueSurveillanceDrapeauJaune.Text = My.Resources.lang.HistoriqueSurveillanceDrapeauJaune
+        tsmiHistoriqueMessages.Text = My.Resources.lang.HistoriqueMessagesTV
+        tsmiHistoriqueActions.Text = My.Resources.lang.HistoriqueActions
+        tsmiChronoCourseRecalculerClassement.Text = My.Resources.lang.CalculerClassement
+        tsmiChronoTrierPassage.Text = My.Resources.lang.TrierPassages
+        tsmiChronoCourseReset.Text = My.Resources.lang.RemiseAZero
+        tsmiActiverEtatChronometres.Text = My.Resources.lang.AfficherEtatDecodeurs
+        tsmiParametres.Text = My.Resources.lang.Parametres
+        tsmiChronometres.Text = My.Resources.lang.Decodeur
+        tsmiPanneau.Text = My.Resources.lang.Panneau
+        tsmiBroadcasting.Text = My.Resources.lang.Broadcast
+        tsmiLangue.Text = My.Resources.lang.Langue
+        tsmiLangueAnglais.Text = My.Resources.lang.Anglais
+        tsmiLangueFrancais.Text = My.Resources.lang.Francais
+        tsmiLangueEspagnol.Text = My.Resources.lang.Espagnol
+        tsmiLangueAllemand.Text = My.Resources.lang.Allemand
+        tsmiLangueRusse.Text = My.Resources.lang.Russe
+        tsmiLanguePortugais.Text = My.Resources.lang.Portugais
+        tsmiLanguePaysBas.Text = My.Resources.lang.Neerlandais
+        tsmiLangueChine.Text = My.Resources.lang.Chinois
+        tsmiLangueJaponais.Text = My.Resources.lang.Japonais
+        tsmiOptions.Text = My.Resources.lang.Options
+        tsmiImporterDatabaseFFM.Text = My.Resources.lang.ImporterBaseFFM
+        tsmiImporterConcurrentFFM.Text = My.Resources.lang.ImporterEngagesFFM
+        tsmiExporterConcurrentFFM.Text = My.Resources.lang.ExporterResultatsFFM
+        tsmiCodeCategorieFFM.Text = My.Resources.lang.CodesCategoriesFFM
+        tsmiCHEnduro.Text = My.Resources.lang.CH & " Enduro"
+        tsmiCHRallye.Text = My.Resources.lang.CH & " " & My.Resources.lang.Rallye
+        tsmiModuleTriathlon.Text = My.Resources.lang.Triathlon
+        tsmiModuleCalculEcartResultat.Text = My.Resources.lang.EcartsPremier
+        tsmiModuleCalculPourcentageResultat.Text = My.Resources.lang.PourcentagesPremier
+        tsmiModuleNiveauDecodeur.Text = My.Resources.lang.NiveauxTranspondeurs
+        tsmiModuleFourchetteDecodeur.Text = My.Resources.lang.FourchettesNiveaux
+        tsmiSynchronisationHorloge.Text = My.Resources.lang.SynchroniserHorloge
+        tsmiFenetreSystemesChronometrage.Text = My.Resources.lang.InfoDecodeur
+        tsmiExportXML.Text = My.Resources.lang.ExportXML
+        tsmiAide.Text = My.Resources.lang.AideElite
+        tsmiMiseAJourAutomatique.Text = My.Resources.lang.MiseAJourAutomatique
+        tsmiMiseAJour.Text = My.Resources.lang.RechercherMiseAJour
+        tsmiReparerElite.Text = My.Resources.lang.ReparerEvenement
+        tsmiInformationElite.Text = My.Resources.lang.AProposElite
+
+        'Barre d'outils (le texte sert d'info-bulle)
+        tsbDatabaseFiltre.Text = My.Resources.lang.FiltreConcurrent
+        tsbConcurrentMasquer.Text = My.Resources.lang.MasquerConcurrentsMasques
+        tsbChronoCourseEnCours.Text = My.Resources.lang.CourseEnCours
+        tsbChronoDrapeauVert.Text = My.Resources.lang.DrapeauVert
+        tsbChronoDrapeauJaune.Text = My.Resources.lang.DrapeauJaune
+        tsbChronoDrapeauRouge.Text = My.Resources.lang.DrapeauRouge
+        tsbChronoDrapeauDamier.Text = My.Resources.lang.DrapeauDamier
+        tsbChronoStop.Text = My.Resources.lang.Arreter
+        tsbChronoDefilementPassage.Text = My.Resources.lang.SuivreDernierPassage
+        tsbChronoAfficherIntermediaire.Text = My.Resources.lang.AfficherPassagesIntermediaires
+        tsbImprimer.Text = My.Resources.lang.Imprimer
+        tsbImprimerClassementRapide.Text = My.Resources.lang.ImprimerClassementRapide
+        tsbTVAfficherResultat.Text = My.Resources.lang.AfficherResultatTV
+        tsbTVBloquerAffichage.Text = My.Resources.lang.BloquerAffichageTV
+        tsbTVAfficherMessage.Text = My.Resources.lang.MessageTV
+        tsbImporter.Text = My.Resources.lang.Importer
+        tsbExporter.Text = My.Resources.lang.Exporter
+        tsbBroadcast.Text = My.Resources.lang.BroadcastClassement
+        tsbBroadcastPassage.Text = My.Resources.lang.BroadcastPassages
+
+        'Menus des boutons d'impression, d'import et d'export
+        tsmiImprimerClassement.Text = My.Resources.lang.Classement
+        tsmiImprimerGrilleDepart.Text = My.Resources.lang.GrilleDepart
+        tsmiImprimerPassageConcurrent.Text = My.Resources.lang.Passages
+        tsmiImprimerLapChart.Text = My.Resources.lang.LapChart
+        tsmiImprimerHistorique.Text = My.Resources.lang.HistoriquePassages
+        tsmiImprimerTeteCourse.Text = My.Resources.lang.TeteCourseTours
+        tsmiImporterConcurrentFichier.Text = My.Resources.lang.ImporterConcurrents
+        tsmiImporterCourseReseau.Text = My.Resources.lang.ImporterCourse
+        tsmiImporterPassageCarteSD.Text = My.Resources.lang.PassagesCarteSD
+        tsmiExporterConcurrentFichier.Text = My.Resources.lang.ExporterConcurrents
+        tsmiExporterCourseFichier.Text = My.Resources.lang.ExporterCourse
+        tsmiExporterCourseFichierFTP.Text = My.Resources.lang.ExporterCourseFTP
+        tsmiExporterPassageFichier.Text = My.Resources.lang.ExporterPassages
+
+        'Menus contextuels de la gestion et du championnat
+        tsmiGestionDossier.Text = My.Resources.lang.Groupe
+        tsmiGestionDossierCreer.Text = My.Resources.lang.Creer
+        tsmiGestionDossierModifier.Text = My.Resources.lang.Modifier
+        tsmiGestionDossierSupprimer.Text = My.Resources.lang.Supprimer
+        tsmiGestionDossierCopierConcurrents.Text = My.Resources.lang.CopierConcurrents
+        tsmiGestionCourse.Text = My.Resources.lang.Course
+        tsmiGestionCourseCreer.Text = My.Resources.lang.Creer
+        tsmiGestionCourseModifier.Text = My.Resources.lang.Modifier
+        tsmiGestionCourseSupprimer.Text = My.Resources.lang.Supprimer
+        tsmiGestionCourseCopier.Text = My.Resources.lang.Copier
+        tsmiGestionCoursePassageCopier.Text = My.Resources.lang.CopierAvecPassages
+        tsmiGestionFusion.Text = My.Resources.lang.Fusion
+        tsmiGestionFusionCreer.Text = My.Resources.lang.Creer
+        tsmiGestionFusionRecalculer.Text = My.Resources.lang.Recalculer
+        tsmiGestionFusionModifier.Text = My.Resources.lang.Modifier
+        tsmiGestionFusionSupprimer.Text = My.Resources.lang.Supprimer
+        tsmiGestionFusionAttribuerPoints.Text = My.Resources.lang.AttribuerTablePoints
+        tsmiGestionCopieConcurrent.Text = My.Resources.lang.CopieAutomatique
+        tsmiGestionCopieConcurrentCreer.Text = My.Resources.lang.Creer
+        tsmiGestionCopieConcurrentExecuter.Text = My.Resources.lang.Executer
+        tsmiGestionCopieConcurrentModifier.Text = My.Resources.lang.Modifier
+        tsmiGestionCopieConcurrentSupprimer.Text = My.Resources.lang.Supprimer
+        tsmiChampionnatCreer.Text = My.Resources.lang.Creer
+        tsmiChampionnatRecalculer.Text = My.Resources.lang.Recalculer
+        tsmiChampionnatModifier.Text = My.Resources.lang.Modifier
+        tsmiChampionnatModifierManche.Text = My.Resources.lang.ModifierManche
+        tsmiChampionnatSupprimer.Text = My.Resources.lang.Supprimer
+        tsmiChampionnatParametreImpression.Text = My.Resources.lang.ParametresImpression
+
+        'Barre d'état
+        tsslClientsConnectes.Text = My.Resources.lang.ClientsConnectes & " :"
     End Sub
 
     ''' <summary>

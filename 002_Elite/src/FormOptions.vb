@@ -48,59 +48,59 @@ Partial Public Class FormOptions
         lblTitre.Text = My.Resources.lang.Options
 
         'Général
-        gbRepertoireConfig.Text = "Répertoires"
+        gbRepertoireConfig.Text = My.Resources.lang.Repertoires
         lblRepertoireConfig.Text = My.Resources.lang.Modeles & " :"
         btParcouriConfig.Text = "..."
-        lblRepertoireMessages.Text = "Messages :"
+        lblRepertoireMessages.Text = My.Resources.lang.Messages & " :"
         btRepertoireMessages.Text = "..."
-        chkMessagesModeEsclave.Text = "Messages en mode esclave"
-        gbIntituleChamps.Text = "Intitulés des champs"
+        chkMessagesModeEsclave.Text = My.Resources.lang.MessagesModeEsclave
+        gbIntituleChamps.Text = My.Resources.lang.IntitulesChamps
         lblLangue.Text = My.Resources.lang.Langue & " :"
-        lblModifierIntituleChamps.Text = "Modifier les intitulés des champs de la langue"
-        btModifierChamps.Text = "Modifier"
+        lblModifierIntituleChamps.Text = My.Resources.lang.ModifierIntitulesChamps
+        btModifierChamps.Text = My.Resources.lang.Modifier
 
         'Affichage
         gbModifierConcurrent.Text = My.Resources.lang.ModifierConcurrent
         chkEnregistrerChangementDossier.Text = My.Resources.lang.EnregistrerChangementDossier
         chkEnregistrerChangementDatabase.Text = My.Resources.lang.EnregistrerChangementDatabase
         gbImpressionAffichageTV.Text = My.Resources.lang.Imprimer & " / " & My.Resources.lang.AffichageTV
-        chkAfficherPenaliteBonus.Text = "Afficher les pénalités et bonus"
-        chkNePasAfficherTranspondeur0.Text = "Ne pas afficher le transpondeur 0"
-        chkAfficherPenaliteTpsCumuleSeconde.Text = "Pénalités de temps cumulé en secondes (CH)"
-        chkAfficherPenalitePenaliteMeilleurTourSeconde.Text = "Pénalités de meilleur tour en secondes (CH)"
-        chkAfficherPointsPenaliteDansManche.Text = "Afficher les points de pénalité dans les manches"
+        chkAfficherPenaliteBonus.Text = My.Resources.lang.AfficherPenaliteBonus
+        chkNePasAfficherTranspondeur0.Text = My.Resources.lang.NePasAfficherTranspondeur0
+        chkAfficherPenaliteTpsCumuleSeconde.Text = My.Resources.lang.PenaliteTpsCumuleSeconde
+        chkAfficherPenalitePenaliteMeilleurTourSeconde.Text = My.Resources.lang.PenaliteMeilleurTourSeconde
+        chkAfficherPointsPenaliteDansManche.Text = My.Resources.lang.AfficherPointsPenaliteManche
         gbTempoTempsTournant.Text = ObtenirTexte("TempsTournant")
-        lblTempoTempsTournant.Text = "Durée d'affichage du temps tournant :"
+        lblTempoTempsTournant.Text = My.Resources.lang.DureeAffichageTempsTournant & " :"
 
         'Tables
-        gbTablePoints.Text = "Tables de points"
-        lblModifierTablesPoints.Text = "Créer ou modifier les tables de points"
-        btModifierPoints.Text = "Modifier"
-        gbTableCorrespondanceTR.Text = "Table de correspondance des transpondeurs"
-        lblTableCorrespondanceTR.Text = "Transpondeur lu et transpondeur à utiliser"
-        btTableCorrespondanceTR.Text = "Modifier"
+        gbTablePoints.Text = My.Resources.lang.TablesPoints
+        lblModifierTablesPoints.Text = My.Resources.lang.ModifierTablesPoints
+        btModifierPoints.Text = My.Resources.lang.Modifier
+        gbTableCorrespondanceTR.Text = My.Resources.lang.TableCorrespondanceTR
+        lblTableCorrespondanceTR.Text = My.Resources.lang.InfoTableCorrespondanceTR
+        btTableCorrespondanceTR.Text = My.Resources.lang.Modifier
 
         'Chronométrage
-        chkDemarrerCourseReceptionCanal.Text = "Démarrer la course à la réception du canal :"
-        chkMasquerTempsConcurrentStatut.Text = "Masquer le temps des concurrents qui ont un statut"
-        chkMasquerConcurrentNonIdentifie.Text = "Masquer automatiquement les concurrents non identifiés"
-        chkActiverSaisieSemiAutomatique.Text = "Saisie semi-automatique"
-        chkAutoriserTrackingDrapeauVert.Text = "Autoriser le suivi (tracking) sous drapeau vert"
-        chkAutoriserArriveeAutomatiqueTranspondeurInconnu.Text = "Arrivée automatique des transpondeurs inconnus"
-        chkAfficherFenetrePassageNonIdentifier.Text = "Afficher la fenêtre concurrent pour un passage non identifié"
-        chkPourcentageMeilleurTempsDrapeauJaune.Text = "Sous drapeau jaune, tour plus lent que le meilleur de :"
+        chkDemarrerCourseReceptionCanal.Text = My.Resources.lang.DemarrerCourseReceptionCanal & " :"
+        chkMasquerTempsConcurrentStatut.Text = My.Resources.lang.MasquerTempsConcurrentStatut
+        chkMasquerConcurrentNonIdentifie.Text = My.Resources.lang.MasquerConcurrentNonIdentifie
+        chkActiverSaisieSemiAutomatique.Text = My.Resources.lang.SaisieSemiAutomatique
+        chkAutoriserTrackingDrapeauVert.Text = My.Resources.lang.AutoriserTrackingDrapeauVert
+        chkAutoriserArriveeAutomatiqueTranspondeurInconnu.Text = My.Resources.lang.ArriveeAutomatiqueTranspondeurInconnu
+        chkAfficherFenetrePassageNonIdentifier.Text = My.Resources.lang.AfficherFenetrePassageNonIdentifie
+        chkPourcentageMeilleurTempsDrapeauJaune.Text = My.Resources.lang.PourcentageMeilleurTempsDrapeauJaune & " :"
         gbCellule.Text = ObtenirTexte("TpsCellule")
-        chkAfficherFenetrePassageManuel.Text = "Afficher la fenêtre passage manuel à un passage cellule"
-        chkDeltaPassageCellule.Text = "Ecart minimum entre deux passages cellule :"
-        chkUtiliserTempsCelluleTousLesCanaux.Text = "Utiliser le temps cellule sur tous les canaux"
-        chkUtiliserTempsCelluleCanauxVitesse.Text = "Utiliser le temps cellule sur les canaux de vitesse"
+        chkAfficherFenetrePassageManuel.Text = My.Resources.lang.AfficherFenetrePassageManuel
+        chkDeltaPassageCellule.Text = My.Resources.lang.DeltaPassageCellule & " :"
+        chkUtiliserTempsCelluleTousLesCanaux.Text = My.Resources.lang.TempsCelluleTousLesCanaux
+        chkUtiliserTempsCelluleCanauxVitesse.Text = My.Resources.lang.TempsCelluleCanauxVitesse
 
         'Signatures
         gbSignatures.Text = "Signatures"
 
         'Modèles
         gbLiveInternet.Text = "Live internet"
-        lblLiveInternet.Text = "Serveur FTP et page du live internet"
+        lblLiveInternet.Text = My.Resources.lang.ParametresLiveInternet
         btModifierLiveInternet.Text = My.Resources.lang.Parametres
         gbParametreImpression.Text = My.Resources.lang.Imprimer
         lblParametreImpression.Text = My.Resources.lang.ModeleParDefaut
@@ -110,24 +110,24 @@ Partial Public Class FormOptions
         btModifierGrilleDepart.Text = My.Resources.lang.Parametres
 
         'FFM
-        gbConfigurationFFM.Text = "Serveurs FTP FFM"
+        gbConfigurationFFM.Text = My.Resources.lang.ServeursFTPFFM
         btTesterFtpFFM.Text = My.Resources.lang.Tester
-        gbBaseFFM.Text = "Base des licenciés FFM"
+        gbBaseFFM.Text = My.Resources.lang.BaseLicenciesFFM
 
         'Export XML
         gbCheminExportXML.Text = My.Resources.lang.ExportXML
-        lblCheminExportXML.Text = "Répertoire :"
+        lblCheminExportXML.Text = My.Resources.lang.Repertoire & " :"
         btCheminExportXML.Text = "..."
 
         'Décodeurs
         gbBruit.Text = My.Resources.lang.Decodeur
-        lblNiveauBas.Text = "Niveau bas :"
-        lblReceptionBas.Text = "Réception basse :"
-        lblAccusBas.Text = "Accus bas :"
-        lblBruitHaut.Text = "Bruit haut :"
-        lblBruitTresHaut.Text = "Bruit très haut :"
+        lblNiveauBas.Text = My.Resources.lang.NiveauBas & " :"
+        lblReceptionBas.Text = My.Resources.lang.ReceptionBasse & " :"
+        lblAccusBas.Text = My.Resources.lang.AccusBas & " :"
+        lblBruitHaut.Text = My.Resources.lang.BruitHaut & " :"
+        lblBruitTresHaut.Text = My.Resources.lang.BruitTresHaut & " :"
         gbFichiersTexte.Text = My.Resources.lang.FichierTexte
-        chkActiverFichierTexte.Text = "Ecrire le classement dans un fichier texte"
+        chkActiverFichierTexte.Text = My.Resources.lang.EcrireClassementFichierTexte
         btParcourir.Text = "..."
 
         btOK.Text = My.Resources.lang.OK
@@ -148,10 +148,10 @@ Partial Public Class FormOptions
     ''' </summary>
     Private Sub RemplirArbre()
         tvOptions.Nodes.Clear()
-        tvOptions.Nodes.Add("Général").Tag = TabPage1
-        tvOptions.Nodes.Add("Affichage").Tag = TabPage2
+        tvOptions.Nodes.Add(My.Resources.lang.General).Tag = TabPage1
+        tvOptions.Nodes.Add(My.Resources.lang.Affichage).Tag = TabPage2
         tvOptions.Nodes.Add("Tables").Tag = TabPage3
-        tvOptions.Nodes.Add("Chronométrage").Tag = TabPage5
+        tvOptions.Nodes.Add(My.Resources.lang.Chronometrage).Tag = TabPage5
         tvOptions.Nodes.Add("Signatures").Tag = TabPage6
         tvOptions.Nodes.Add(My.Resources.lang.Modeles).Tag = TabPage4
         tvOptions.Nodes.Add("FFM").Tag = TabPage7
@@ -183,10 +183,10 @@ Partial Public Class FormOptions
 
         With cbChoixFtpFFM.Items
             .Clear()
-            .Add(New ComboItemIntString(Constantes.TypeServerFTP.ImportDataBase, "Import de la base des licenciés"))
-            .Add(New ComboItemIntString(Constantes.TypeServerFTP.ImportListeEngage, "Import de la liste des engagés"))
-            .Add(New ComboItemIntString(Constantes.TypeServerFTP.ExportResultat, "Export des résultats"))
-            .Add(New ComboItemIntString(Constantes.TypeServerFTP.ExportLettreSport, "Export de la lettre sport"))
+            .Add(New ComboItemIntString(Constantes.TypeServerFTP.ImportDataBase, My.Resources.lang.ImportBaseLicencies))
+            .Add(New ComboItemIntString(Constantes.TypeServerFTP.ImportListeEngage, My.Resources.lang.ImportListeEngages))
+            .Add(New ComboItemIntString(Constantes.TypeServerFTP.ExportResultat, My.Resources.lang.ExportResultats))
+            .Add(New ComboItemIntString(Constantes.TypeServerFTP.ExportLettreSport, My.Resources.lang.ExportLettreSport))
         End With
     End Sub
 
@@ -527,9 +527,9 @@ Partial Public Class FormOptions
         btTesterFtpFFM.Enabled = True
         Me.Cursor = Cursors.Default
         If ConnexionReussi Then
-            MessageBox.Show("Connexion au serveur FTP réussie.", My.Resources.lang.MsgInformation, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            MessageBox.Show(My.Resources.lang.MsgConnexionFTPReussie, My.Resources.lang.MsgInformation, MessageBoxButtons.OK, MessageBoxIcon.Information)
         Else
-            MessageBox.Show("Connexion au serveur FTP impossible :" & vbCrLf & Message, My.Resources.lang.MsgErreur, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(My.Resources.lang.MsgConnexionFTPImpossible & " :" & vbCrLf & Message, My.Resources.lang.MsgErreur, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End If
     End Sub
 

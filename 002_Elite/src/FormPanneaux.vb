@@ -96,14 +96,14 @@ Public Class FormPanneaux
             .Anchor = AnchorStyles.Top Or AnchorStyles.Bottom Or AnchorStyles.Left Or AnchorStyles.Right
             .AllowUserToResizeRows = False
             .AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.Fill
-            .Columns.Add(New DataGridViewTextBoxColumn With {.Name = "NumeroLigne", .HeaderText = "NumeroLigne"})
-            .Columns.Add(New DataGridViewTextBoxColumn With {.Name = "CaractereDebut", .HeaderText = "CaractereDebut"})
-            .Columns.Add(New DataGridViewTextBoxColumn With {.Name = "CaractereFin", .HeaderText = "CaractereFin"})
+            .Columns.Add(New DataGridViewTextBoxColumn With {.Name = "NumeroLigne", .HeaderText = My.Resources.lang.Ligne})
+            .Columns.Add(New DataGridViewTextBoxColumn With {.Name = "CaractereDebut", .HeaderText = My.Resources.lang.PremierCaractere})
+            .Columns.Add(New DataGridViewTextBoxColumn With {.Name = "CaractereFin", .HeaderText = My.Resources.lang.DernierCaractere})
             .Columns.Add(ColonneListe("Champs", My.Resources.lang.Champ, GetType(PanneauConfigurationLigne.TypeChampsPanneau)))
             .Columns.Add(ColonneListe("Alignement", My.Resources.lang.Alignement, GetType(PanneauConfigurationLigne.AlignementLigne)))
             .Columns.Add(ColonneListe("Couleur", My.Resources.lang.Couleurs, GetType(PanneauConfigurationLigne.CouleurLigne)))
-            .Columns.Add(New DataGridViewTextBoxColumn With {.Name = "Valeur", .HeaderText = "Valeur"})
-            .Columns.Add(New DataGridViewTextBoxColumn With {.Name = "CaractereDebutTexte", .HeaderText = "CaractereDebutTexte"})
+            .Columns.Add(New DataGridViewTextBoxColumn With {.Name = "Valeur", .HeaderText = My.Resources.lang.Valeur})
+            .Columns.Add(New DataGridViewTextBoxColumn With {.Name = "CaractereDebutTexte", .HeaderText = My.Resources.lang.PremierCaractereTexte})
             .Columns.Add(New DataGridViewTextBoxColumn With {.Name = "Index", .HeaderText = FormMain.MesIntitulesChamps("Position")})
         End With
 

@@ -44,7 +44,7 @@ Public Class FormTablePoints
     ''' </summary>
     Public Sub New(ByVal NomTable As String)
         Me.NomTable = If(NomTable, "")
-        Me.Text = "Tables de points"
+        Me.Text = My.Resources.lang.TablesPoints
         Me.FormBorderStyle = FormBorderStyle.FixedDialog
         Me.StartPosition = FormStartPosition.CenterParent
         Me.MinimizeBox = False
@@ -58,25 +58,25 @@ Public Class FormTablePoints
         btSupprimerTable.SetBounds(414, 11, 134, 23)
         btSupprimerTable.Text = My.Resources.lang.Supprimer
 
-        Placer(lblNom, "Nom :", 12, 47, 90)
+        Placer(lblNom, My.Resources.lang.Nom & " :", 12, 47, 90)
         txtNom.SetBounds(108, 44, 300, 20)
         ErrorProviderNom.ContainerControl = Me
 
-        Placer(lblType, "Type :", 12, 79, 90)
+        Placer(lblType, My.Resources.lang.Type & " :", 12, 79, 90)
         cbType.SetBounds(108, 76, 150, 21)
         cbType.DropDownStyle = ComboBoxStyle.DropDownList
-        cbType.Items.AddRange(New Object() {"Croissant", "Décroissant", "Manuel"})
-        Placer(lblNombre, "Places :", 270, 79, 60)
+        cbType.Items.AddRange(New Object() {My.Resources.lang.Croissant, My.Resources.lang.Decroissant, My.Resources.lang.Manuel})
+        Placer(lblNombre, My.Resources.lang.Places & " :", 270, 79, 60)
         numNombre.SetBounds(330, 76, 60, 20)
         numNombre.Minimum = 1
         numNombre.Maximum = 999
         numNombre.Value = 20
-        Placer(lblPremier, "1er :", 12, 108, 90)
+        Placer(lblPremier, My.Resources.lang.Premier & " :", 12, 108, 90)
         numPremier.SetBounds(108, 105, 80, 20)
         numPremier.DecimalPlaces = 1
         numPremier.Maximum = 99999
         numPremier.Value = 25
-        Placer(lblPas, "Ecart :", 200, 108, 60)
+        Placer(lblPas, My.Resources.lang.Ecart & " :", 200, 108, 60)
         numPas.SetBounds(260, 105, 70, 20)
         numPas.DecimalPlaces = 1
         numPas.Maximum = 9999
@@ -114,7 +114,7 @@ Public Class FormTablePoints
             dgvStatuts.Rows.Add(TitreChamps(Constantes.CHAMPS_STATUTS(i)), "")
         Next
         lblStatuts.SetBounds(8, 246, 292, 34)
-        lblStatuts.Text = "Vide : le concurrent prend les points de sa place."
+        lblStatuts.Text = My.Resources.lang.InfoPointsStatut
         gbStatuts.Controls.Add(dgvStatuts)
         gbStatuts.Controls.Add(lblStatuts)
 

@@ -11,7 +11,7 @@ Public Class FormTableTR
     Private btAnnuler As New Button
 
     Public Sub New()
-        Me.Text = "Table de correspondance des transpondeurs"
+        Me.Text = My.Resources.lang.TableCorrespondanceTR
         Me.FormBorderStyle = FormBorderStyle.FixedDialog
         Me.StartPosition = FormStartPosition.CenterParent
         Me.MinimizeBox = False
@@ -20,13 +20,13 @@ Public Class FormTableTR
         Me.ClientSize = New Size(360, 400)
 
         lblInfo.SetBounds(12, 9, 336, 30)
-        lblInfo.Text = "Chaque transpondeur lu est remplacé par le transpondeur de la seconde colonne."
+        lblInfo.Text = My.Resources.lang.InfoTableTR
 
         dgvTR.SetBounds(12, 42, 336, 316)
         dgvTR.AllowUserToResizeRows = False
         dgvTR.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.Fill
-        dgvTR.Columns.Add("ColTRLu", "Transpondeur lu")
-        dgvTR.Columns.Add("ColTR", "Transpondeur à utiliser")
+        dgvTR.Columns.Add("ColTRLu", My.Resources.lang.TranspondeurLu)
+        dgvTR.Columns.Add("ColTR", My.Resources.lang.TranspondeurUtiliser)
 
         btOK.SetBounds(192, 368, 75, 23)
         btOK.Text = My.Resources.lang.OK

@@ -80,11 +80,12 @@ Namespace Global.MyControls
             tsBoutons.ImageScalingSize = New Size(24, 24)
             tsBoutons.Padding = New Padding(0)
 
-            tsbBaseDonnees = CreerBouton("tsbBaseDonnees", "Base de données", "Ctrl+1", BOUTON_BASE_DONNEES, Global.Elite.My.Resources.Resources.Concurrent24x24)
-            tsbGestion = CreerBouton("tsbGestion", "Gestion", "Ctrl+2", BOUTON_GESTION, Global.Elite.My.Resources.Resources.Evenement24x24)
-            tsbChronometrage = CreerBouton("tsbChronometrage", "Chronométrage", "Ctrl+3", BOUTON_CHRONOMETRAGE, Global.Elite.My.Resources.Resources.DrapeauDamier24x24)
-            tsbChampionnat = CreerBouton("tsbChampionnat", "Championnat", "Ctrl+4", BOUTON_CHAMPIONNAT, Global.Elite.My.Resources.Resources.Championnat24x24)
+            tsbBaseDonnees = CreerBouton("tsbBaseDonnees", BOUTON_BASE_DONNEES, Global.Elite.My.Resources.Resources.Concurrent24x24)
+            tsbGestion = CreerBouton("tsbGestion", BOUTON_GESTION, Global.Elite.My.Resources.Resources.Evenement24x24)
+            tsbChronometrage = CreerBouton("tsbChronometrage", BOUTON_CHRONOMETRAGE, Global.Elite.My.Resources.Resources.DrapeauDamier24x24)
+            tsbChampionnat = CreerBouton("tsbChampionnat", BOUTON_CHAMPIONNAT, Global.Elite.My.Resources.Resources.Championnat24x24)
             tsBoutons.Items.AddRange(New ToolStripItem() {tsbBaseDonnees, tsbGestion, tsbChronometrage, tsbChampionnat})
+            AfficheTexteCulture()
 
             ' l'arborescence (Fill) est ajoutée en premier pour être placée après le titre et les boutons
             Me.Controls.Add(tvCourse)
@@ -102,11 +103,9 @@ Namespace Global.MyControls
             Me.PerformLayout()
         End Sub
 
-        Private Function CreerBouton(ByVal Nom As String, ByVal Texte As String, ByVal Raccourci As String, ByVal Index As Integer, ByVal Icone As System.Drawing.Image) As ToolStripButton
+        Private Function CreerBouton(ByVal Nom As String, ByVal Index As Integer, ByVal Icone As System.Drawing.Image) As ToolStripButton
             Dim Bouton As New ToolStripButton
             Bouton.Name = Nom
-            Bouton.Text = Texte
-            Bouton.ToolTipText = Texte & " (" & Raccourci & ")"
             Bouton.Image = Icone
             Bouton.ImageAlign = ContentAlignment.MiddleLeft
             Bouton.TextAlign = ContentAlignment.MiddleLeft
@@ -117,6 +116,19 @@ Namespace Global.MyControls
             Bouton.Tag = Index
             Return Bouton
         End Function
+
+        ''' <summary>
+        ''' Textes des boutons dans la langue de l'interface, avec leur raccourci (Ctrl+1 à Ctrl+4 dans
+        ''' l'ordre des boutons) dans l'info-bulle ; le titre reprend le bouton coché.
+        ''' </summary>
+        Public Sub AfficheTexteCulture()
+            Dim Textes() As String = {Global.Elite.My.Resources.lang.BaseDonnees, Global.Elite.My.Resources.lang.Gestion, Global.Elite.My.Resources.lang.Chronometrage, Global.Elite.My.Resources.lang.Championnat}
+            For i As Integer = 0 To Textes.Length - 1
+                tsBoutons.Items(i).Text = Textes(i)
+                tsBoutons.Items(i).ToolTipText = Textes(i) & " (Ctrl+" & (i + 1).ToString & ")"
+            Next
+            BoutonActif = _BoutonActif
+        End Sub
 
 #Region "Propriétés"
 

@@ -31,13 +31,27 @@ Public Class ModulesTests
     Public Sub LangueChangeLesTextesDuChronometrage()
         Dim MaFenetre As FormMain = Contexte.Demarrer(MonEvenement)
         Dim Chrono As FormChronometrage = Global.Elite.My.MyProject.Forms.FormChronometrage
+        MaFenetre.MenuGauche_BoutonClick(Constantes.FormActive.Chronometrage)
+        MaFenetre.MenuGauche.tvCourse.SelectedNode = ContexteElite.TrouverNoeud(MaFenetre.MenuGauche.tvCourse.Nodes, MaCourse.PathFichier)
+        Application.DoEvents()
         MaFenetre.ChangerLangue("fr")
         Assert.Equal(Global.Elite.My.Resources.lang.ResourceManager.GetString("ModifierConcurrent", New CultureInfo("fr")), Chrono.tsmiConcurrentModifier.Text)
+        Assert.Equal(Texte("HistoriqueActions", "fr"), MaFenetre.tsmiHistoriqueActions.Text)
+        Assert.Equal(Texte("Chronometrage", "fr"), MaFenetre.MenuGauche.TitreMenuGauche.LabelTitre.Text)
         Assert.Contains("<Langue>fr</Langue>", File.ReadAllText(FichierSettings))
 
         MaFenetre.ChangerLangue("en")
         Assert.Equal(Global.Elite.My.Resources.lang.ResourceManager.GetString("ModifierConcurrent", CultureInfo.InvariantCulture), Chrono.tsmiConcurrentModifier.Text)
         Assert.NotEqual(Global.Elite.My.Resources.lang.ResourceManager.GetString("ModifierConcurrent", New CultureInfo("fr")), Chrono.tsmiConcurrentModifier.Text)
+        Assert.Equal(Texte("Gestion", ""), MaFenetre.MenuGauche.tsbGestion.Text)
+        ' Aucun article montré dans les menus, la barre d'outils et la barre d'état ne porte le nom d'un contrôle
+        For Each Article As ToolStripItem In Articles(MaFenetre.MenuStrip1.Items).Concat(Articles(MaFenetre.tsMenuIcone.Items)).Concat(Articles(MaFenetre.StatusStrip1.Items))
+            Assert.False(Article.Available AndAlso Article.Text <> "" AndAlso (Article.Text = Article.Name OrElse Article.Text.StartsWith("ToolStrip")), Article.Name)
+        Next
+        MaFenetre.tsmiHistoriqueActions.PerformClick()
+        Dim Historique As FormHistorique = Application.OpenForms.OfType(Of FormHistorique).Single
+        Assert.Equal(Texte("HistoriqueActions", "") & " - " & MaCourse.NomCourse, Historique.Text)
+        Historique.Close()
         Assert.Contains(GetType(FormMain).Assembly.GetName().Version.ToString, MaFenetre.TexteInformation())
     End Sub
 
@@ -68,6 +82,21 @@ Public Class ModulesTests
         Assert.Equal({"1", "2", "3"}, Repares.dtConcurrents.Select("", "Position").Select(Function(r) CStr(r("Numero"))))
         Assert.Equal(120000, CType(Repares.dtConcurrents.Select("Numero='1'")(0), DataSetElite.ConcurentsRow).TpsCumule)
     End Sub
+
+    ' Un texte des ressources dans une langue ("" : l'anglais, par défaut)
+    Private Shared Function Texte(ByVal Cle As String, ByVal Langue As String) As String
+        Return Global.Elite.My.Resources.lang.ResourceManager.GetString(Cle, New CultureInfo(Langue))
+    End Function
+
+    ' Les articles d'une barre, avec ceux de leurs menus déroulants
+    Private Shared Function Articles(ByVal MesArticles As ToolStripItemCollection) As List(Of ToolStripItem)
+        Dim Liste As New List(Of ToolStripItem)
+        For Each Article As ToolStripItem In MesArticles
+            Liste.Add(Article)
+            If TypeOf Article Is ToolStripDropDownItem Then Liste.AddRange(Articles(CType(Article, ToolStripDropDownItem).DropDownItems))
+        Next
+        Return Liste
+    End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Contexte.Dispose()

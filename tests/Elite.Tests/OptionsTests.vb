@@ -29,7 +29,7 @@ Public Class OptionsTests
     <Fact>
     Public Sub OptionsModifieesEnregistreesPuisRelues()
         Dim Transpondeur0 As Boolean = Not FormDemarrage.MySettings.NePasAfficherTranspondeur0
-        Using frm As FormOptions = Ouvrir("Affichage")
+        Using frm As FormOptions = Ouvrir(Global.Elite.My.Resources.lang.Affichage)
             frm.numTempoTempsTournant.Value = 42
             frm.chkNePasAfficherTranspondeur0.Checked = Transpondeur0
             frm.chkDeltaPassageCellule.Checked = True
@@ -73,7 +73,7 @@ Public Class OptionsTests
 
     <Fact>
     Public Sub IntituleChampModifieEnregistrePuisRelu()
-        Using frm As FormOptions = Ouvrir("Général")
+        Using frm As FormOptions = Ouvrir(Global.Elite.My.Resources.lang.General)
             frm.cbLangue.SelectedItem = frm.cbLangue.Items.Cast(Of ComboItemStringString).Single(Function(l) l.Id = "en")
             GestionTests.RepondreAuDialogue(Of FormIntituleChamps)(Sub(f)
                                                                       Dim Ligne As DataGridViewRow = f.dgvChamps.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells(0).Value) = "Nom")
