@@ -138,7 +138,7 @@ Public Class ConversionHeure
         ElseIf Precision = PrecisionTemps.Dixieme OrElse Precision = PrecisionTemps.DixiemeArrondi Then
             Return s.Substring(0, s.Length - 2)
         Else
-            Return s.Substring(0, s.Length - 3)
+            Return s.Substring(0, s.Length - 4)
         End If
     End Function
 

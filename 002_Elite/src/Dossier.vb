@@ -24,6 +24,7 @@ Imports System.Xml.Serialization
         If Not MonDossier Is Nothing Then
             MonDossier.PathFichier = fichier
             MonDossier.MonModeleImpression.Initialisation()
+            MonDossier.MesParametresTvDossier.Initialisation()
         End If
         Return MonDossier
     End Function

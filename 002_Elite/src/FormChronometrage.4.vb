@@ -1005,7 +1005,14 @@ Partial Public Class FormChronometrage
     ''' Ecrit les passages de la course affichée au format des chronomètres, une ligne chacun.
     ''' </summary>
     Friend Sub ExporterPassagesFichier(ByVal Fichier As String)
-        IO.File.WriteAllLines(Fichier, ListePassages.Where(Function(p) p.Reception <> 0 AndAlso p.TR >= 0).Select(Function(p) String.Join(";", p.IndexChronometre, p.Canal, p.TR, p.TpsCumule, p.Niveau, p.Reception, p.Accus, p.Bruit)), System.Text.Encoding.ASCII)
+        Dim MesPassages As New List(Of Passage)
+        ' Tous les passages du fichier de la course, quel que soit le filtre de la grille
+        If IO.File.Exists(AfficherFichierPassage) Then
+            Using MonFichier As New IO.FileStream(AfficherFichierPassage, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.ReadWrite)
+                MesPassages = Passages.LireTousLesPassages(MonFichier)
+            End Using
+        End If
+        IO.File.WriteAllLines(Fichier, MesPassages.Where(Function(p) p.Reception <> 0 AndAlso p.TR >= 0).Select(Function(p) String.Join(";", p.IndexChronometre, p.Canal, p.TR, p.TpsCumule, p.Niveau, p.Reception, p.Accus, p.Bruit)), System.Text.Encoding.ASCII)
     End Sub
 
 #End Region

@@ -96,38 +96,38 @@ Public Class MasqueHeure
 
             Case FormatMasque.MinuteAvecMillieme
                 Millieme = _Valeur Mod 1000
-                Seconde = _Valeur Mod 60000 \ 1000
+                Seconde = (_Valeur Mod 60000) \ 1000
                 Minute = _Valeur \ 60000
                 Me.Text = String.Format("{0:D2} : {1:D2} . {2:D3}", Minute, Seconde, Millieme)
 
             Case FormatMasque.MinuteSansMillieme
-                Seconde = _Valeur Mod 60000 \ 1000
+                Seconde = (_Valeur Mod 60000) \ 1000
                 Minute = _Valeur \ 60000
                 Me.Text = String.Format("{0:D2} : {1:D2}", Minute, Seconde)
 
             Case FormatMasque.Heure2AvecMillieme
                 Millieme = _Valeur Mod 1000
-                Seconde = _Valeur Mod 60000 \ 1000
-                Minute = _Valeur Mod 3600000 \ 60000
+                Seconde = (_Valeur Mod 60000) \ 1000
+                Minute = (_Valeur Mod 3600000) \ 60000
                 Heure = _Valeur \ 3600000
                 Me.Text = String.Format("{0:D2} : {1:D2} : {2:D2} . {3:D3}", Heure, Minute, Seconde, Millieme)
 
             Case FormatMasque.Heure2SansMillieme
-                Seconde = _Valeur Mod 60000 \ 1000
-                Minute = _Valeur Mod 3600000 \ 60000
+                Seconde = (_Valeur Mod 60000) \ 1000
+                Minute = (_Valeur Mod 3600000) \ 60000
                 Heure = _Valeur \ 3600000
                 Me.Text = String.Format("{0:D2} : {1:D2} : {2:D2}", Heure, Minute, Seconde)
 
             Case FormatMasque.Heure3AvecMillieme
                 Millieme = _Valeur Mod 1000
-                Seconde = _Valeur Mod 60000 \ 1000
-                Minute = _Valeur Mod 3600000 \ 60000
+                Seconde = (_Valeur Mod 60000) \ 1000
+                Minute = (_Valeur Mod 3600000) \ 60000
                 Heure = _Valeur \ 3600000
                 Me.Text = String.Format("{0:D3} : {1:D2} : {2:D2} . {3:D3}", Heure, Minute, Seconde, Millieme)
 
             Case FormatMasque.Heure3SansMillieme
-                Seconde = _Valeur Mod 60000 \ 1000
-                Minute = _Valeur Mod 3600000 \ 60000
+                Seconde = (_Valeur Mod 60000) \ 1000
+                Minute = (_Valeur Mod 3600000) \ 60000
                 Heure = _Valeur \ 3600000
                 Me.Text = String.Format("{0:D3} : {1:D2} : {2:D2}", Heure, Minute, Seconde)
 
@@ -392,17 +392,17 @@ Public Class MasqueHeure
             ' The segment limit also selects the digit rule, so any new limit needs its own branch
             ' here.
             If _NombreSaisieMax = 59 Then
-                _NombreSaisie = (_NombreSaisie Mod 10 * 10) + Integer.Parse(e.KeyChar)
-                ' A result over 59 restarts the segment at the typed digit alone. Example: 55
-                ' followed by 7 gives 62, which is over 59, so the segment becomes 7.
+                _NombreSaisie = (_NombreSaisie Mod 10) * 10 + Integer.Parse(e.KeyChar)
+                ' A result over 59 restarts the segment at the typed digit alone. Example: 56
+                ' followed by 7 gives 67, which is over 59, so the segment becomes 7.
                 If _NombreSaisie > 59 Then _NombreSaisie = Integer.Parse(e.KeyChar)
             ElseIf _NombreSaisieMax = 99 Then
-                _NombreSaisie = _NombreSaisie Mod 10 * 10 + Integer.Parse(e.KeyChar)
+                _NombreSaisie = (_NombreSaisie Mod 10) * 10 + Integer.Parse(e.KeyChar)
             ElseIf _NombreSaisieMax = 550 Then
-                _NombreSaisie = _NombreSaisie Mod 100 * 10 + Integer.Parse(e.KeyChar)
+                _NombreSaisie = (_NombreSaisie Mod 100) * 10 + Integer.Parse(e.KeyChar)
                 If _NombreSaisie > 550 Then _NombreSaisie = Integer.Parse(e.KeyChar)
             Else
-                _NombreSaisie = _NombreSaisie Mod 100 * 10 + Integer.Parse(e.KeyChar)
+                _NombreSaisie = (_NombreSaisie Mod 100) * 10 + Integer.Parse(e.KeyChar)
             End If
             ' Only the selected segment is rewritten, padded to its width, so the separators and
             ' every other segment keep their columns.

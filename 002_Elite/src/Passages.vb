@@ -139,7 +139,7 @@ Public Class Passages
     End Function
 
     ' Tous les passages du fichier, dans l'ordre du fichier
-    Private Shared Function LireTousLesPassages(ByVal MonFichier As FileStream) As List(Of Passage)
+    Friend Shared Function LireTousLesPassages(ByVal MonFichier As FileStream) As List(Of Passage)
         Dim MesPassages As New List(Of Passage)
         For i As Integer = 0 To CInt(MonFichier.Length \ TAILLE_PASSAGE) - 1
             MesPassages.Add(LirePassage(MonFichier, i))

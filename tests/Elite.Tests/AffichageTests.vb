@@ -44,7 +44,8 @@ Public Class AffichageTests
     <Fact>
     Public Sub ServeurTvEnvoieLeClassementEtLesMessagesAuClientTcp()
         Global.Elite.My.MyProject.Forms.FormMain.MesIntitulesChamps = New IntituleChamps("en")
-        MonDossier.MesParametresTvDossier.Initialisation()
+        ' Le dossier neuf, relu comme le fait le chronométrage : ses réglages TV sont complétés
+        MonDossier = Dossier.LireParamDossier(MonDossier.PathFichier)
         MonDossier.MesParametresTvDossier.MesTypesClassement(ParametresTvDossier.ObtenirIndexType(MaCourse)).ActiverMessages = True
         FormDemarrage.MySettings.MesParametresTV.PortLocal = ContexteElite.PortLibre()
         Dim MonServeur As New ParametresTvServeur(FormDemarrage.MySettings.MesParametresTV, FormDemarrage.MySettings.BroadCast)

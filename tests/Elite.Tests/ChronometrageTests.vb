@@ -278,9 +278,35 @@ Public Class ChronometrageTests
         Assert.Equal(61000, Concurrent("1").TpsCumule)
         Assert.Equal(62000, Concurrent("2").TpsCumule)
 
+        ' La grille ne montre que les passages d'un concurrent : l'export garde toute la course
+        Chrono.dgvClassement.Rows(0).Selected = True
+        Chrono.tsmiConcurrentAfficherPassage.PerformClick()
+        Assert.Single(Chrono.ListePassages)
         Dim Export As String = Path.Combine(Contexte.Racine, "Export.txt")
         Chrono.ExporterPassagesFichier(Export)
         Assert.Equal({"0;1;1;61000;40;90;80;5", "0;1;2;62000;40;90;80;5"}, File.ReadAllLines(Export))
+    End Sub
+
+    <Fact>
+    Public Sub TempsDUnPassageModifieAuClavierEtALaFleche()
+        ContexteElite.AjouterPassage(MaCourse, MesConcurrents, "1", 3551)
+        OuvrirChronometrage()
+        Chrono.dgvPassage.Rows(0).Selected = True
+        Dim Affiche As String = Nothing
+        ' Minutes tapées 1 puis 2, secondes montées d'un cran par la flèche
+        GestionTests.RepondreAuDialogue(Of FormPassageModifier)(Sub(f)
+                                                                    Dim Masque As MasqueHeure = f.mhTpsCumule
+                                                                    Affiche = Masque.Text
+                                                                    Dim Evenement = Sub(Methode As String, e As EventArgs) GetType(Control).GetMethod(Methode, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Masque, {e})
+                                                                    Evenement("OnKeyDown", New KeyEventArgs(Keys.Right))
+                                                                    Evenement("OnKeyPress", New KeyPressEventArgs("1"c))
+                                                                    Evenement("OnKeyPress", New KeyPressEventArgs("2"c))
+                                                                    Evenement("OnKeyDown", New KeyEventArgs(Keys.Right))
+                                                                    Masque.UpButton()
+                                                                End Sub)
+        Chrono.tsmiPassagesModifier.PerformClick()
+        Assert.Equal("00 : 00 : 03 . 551", Affiche)
+        Assert.Equal(12 * 60000 + 4000 + 551, LirePassagesFichier()(0).TpsCumule)
     End Sub
 
     <Fact>
