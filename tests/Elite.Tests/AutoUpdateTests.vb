@@ -22,6 +22,9 @@ Public Class AutoUpdateTests
         Inherits MarshalByRefObject
 
         Public Function Executer(Exe As String) As String
+            ' Sous Mono, un mouvement de souris encore en file pour la fenêtre qui s'est fermée lève
+            ' ObjectDisposedException ; toute autre exception de la boucle de messages est écrite.
+            AddHandler System.Windows.Forms.Application.ThreadException, Sub(s, e) If TypeOf e.Exception IsNot ObjectDisposedException Then Console.WriteLine(e.Exception)
             Dim Fenetre As Form = CType(Activator.CreateInstance(Assembly.LoadFrom(Exe).GetType("AutoUpdate.FormMain")), Form)
             Fenetre.Show()
             ' Le temps que la fenêtre s'affiche, comme avant le clic d'un utilisateur
