@@ -103,14 +103,14 @@ Public Class GestionTests
         Assert.Equal(0, MaFenetre.MonEvenementOuvert.ModeleDiscipline)
     End Sub
 
-    ' Répond au prochain dialogue T qui s'ouvre : Remplir y saisit, puis Entrée (son AcceptButton).
-    Friend Shared Sub RepondreAuDialogue(Of T As Form)(ByVal Remplir As Action(Of T))
+    ' Répond au prochain dialogue modal T qui s'ouvre : Remplir y saisit, puis Entrée (son AcceptButton).
+    Friend Shared Sub RepondreAuDialogue(Of T As Form)(Optional ByVal Remplir As Action(Of T) = Nothing)
         Dim Minuterie As New System.Windows.Forms.Timer With {.Interval = 100}
         AddHandler Minuterie.Tick, Sub()
-                                       Dim Dialogue As T = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(f) f.Visible)
+                                       Dim Dialogue As T = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(f) f.Visible AndAlso f.Modal)
                                        If Dialogue Is Nothing Then Exit Sub
                                        Minuterie.Stop()
-                                       Remplir(Dialogue)
+                                       If Remplir IsNot Nothing Then Remplir(Dialogue)
                                        CType(Dialogue.AcceptButton, Button).PerformClick()
                                    End Sub
         Minuterie.Start()

@@ -154,14 +154,8 @@ Public Class ImpressionTests
             frmApercu.Show()
             Application.DoEvents()
             frmApercu.Refresh()
-            Dim Minuterie As New System.Windows.Forms.Timer With {.Interval = 100}
-            AddHandler Minuterie.Tick, Sub()
-                                           Dim Dialogue As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Visible AndAlso f.Modal)
-                                           If Dialogue Is Nothing Then Exit Sub
-                                           Minuterie.Stop()
-                                           CType(Dialogue.AcceptButton, Button).PerformClick()
-                                       End Sub
-            Minuterie.Start()
+            ' La fenêtre d'impression de Mono (type interne) : OK
+            GestionTests.RepondreAuDialogue(Of Form)()
             frmApercu.tsbImprimer.PerformClick()
         End Using
         Assert.Equal({"Pilote 2", "Pilote 3", "Pilote 1", "Pilote 2"}, Pilotes(TextePdf(Debut)))
