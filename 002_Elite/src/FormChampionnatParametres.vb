@@ -322,15 +322,7 @@ Public Class FormChampionnatParametres
     End Sub
 
     Private Sub btMonter_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btMonter.Click, btDescendre.Click
-        If dgvManches.CurrentRow Is Nothing Then Exit Sub
-        dgvManches.EndEdit()
-        Dim Index As Integer = dgvManches.CurrentRow.Index
-        Dim Cible As Integer = If(sender Is btMonter, Index - 1, Index + 1)
-        If Cible < 0 OrElse Cible >= dgvManches.Rows.Count Then Exit Sub
-        Dim Ligne As DataGridViewRow = dgvManches.Rows(Index)
-        dgvManches.Rows.RemoveAt(Index)
-        dgvManches.Rows.Insert(Cible, Ligne)
-        dgvManches.CurrentCell = dgvManches.Rows(Cible).Cells(0)
+        FormFusion.DeplacerLigne(dgvManches, sender Is btMonter, 0)
     End Sub
 
     Private Sub btCourseDepartage_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btCourseDepartage.Click

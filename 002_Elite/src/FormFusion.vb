@@ -167,15 +167,23 @@ Public Class FormFusion
     End Sub
 
     Private Sub btMonter_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btMonter.Click, btDescendre.Click
-        If dgvCourses.CurrentRow Is Nothing Then Exit Sub
-        dgvCourses.EndEdit()
-        Dim Index As Integer = dgvCourses.CurrentRow.Index
-        Dim Cible As Integer = If(sender Is btMonter, Index - 1, Index + 1)
-        If Cible < 0 OrElse Cible >= dgvCourses.Rows.Count Then Exit Sub
-        Dim Ligne As DataGridViewRow = dgvCourses.Rows(Index)
-        dgvCourses.Rows.RemoveAt(Index)
-        dgvCourses.Rows.Insert(Cible, Ligne)
-        dgvCourses.CurrentCell = dgvCourses.Rows(Cible).Cells(1)
+        DeplacerLigne(dgvCourses, sender Is btMonter, 1)
+    End Sub
+
+    ''' <summary>
+    ''' Monte ou descend d'un rang la ligne courante de la grille, qui reste la ligne courante
+    ''' (sur la cellule Colonne).
+    ''' </summary>
+    Friend Shared Sub DeplacerLigne(ByVal Grille As DataGridView, ByVal Monter As Boolean, ByVal Colonne As Integer)
+        If Grille.CurrentRow Is Nothing Then Exit Sub
+        Grille.EndEdit()
+        Dim Index As Integer = Grille.CurrentRow.Index
+        Dim Cible As Integer = If(Monter, Index - 1, Index + 1)
+        If Cible < 0 OrElse Cible >= Grille.Rows.Count Then Exit Sub
+        Dim Ligne As DataGridViewRow = Grille.Rows(Index)
+        Grille.Rows.RemoveAt(Index)
+        Grille.Rows.Insert(Cible, Ligne)
+        Grille.CurrentCell = Grille.Rows(Cible).Cells(Colonne)
     End Sub
 
     ' Une fusion a un nom et au moins une course
