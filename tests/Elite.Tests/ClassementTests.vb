@@ -207,14 +207,10 @@ Public Class ClassementTests
         Dim MesConcurrents As Concurrents = Nothing
         Dim MaCourse As Course = CourseAvecTours(Constantes.TypeClassement.NT, New Dictionary(Of String, Integer()) From {
             {"1", {50000}}, {"2", {55000}}, {"3", {60000}}, {"4", {65000}}}, MesConcurrents)
+        ' Le 4e a le statut 1, que la table créée laisse vide
+        MesConcurrents.dtConcurrents.FindById(MesConcurrents.RechercheIdConcurrentParTR(4)).Statut = 1
+        MesConcurrents.Ecrire()
         ' La table 25/20/15/10/5 créée depuis le dialogue de la course devient celle de la course
-        Dim MaFenetre As FormMain = Contexte.Demarrer(MonEvenement)
-        MaFenetre.MenuGauche.tvCourse.SelectedNode = ContexteElite.TrouverNoeud(MaFenetre.MenuGauche.tvCourse.Nodes, MaCourse.PathFichier)
-        Application.DoEvents()
-        GestionTests.RepondreAuDialogue(Of FormCourse)(Sub(f)
-                                                           f.TabCourse.SelectedTab = f.pagePoints
-                                                           f.btModifierPoints.PerformClick()
-                                                       End Sub)
         GestionTests.RepondreAuDialogue(Of FormTablePoints)(Sub(f)
                                                                 Dim Nombres() As NumericUpDown = f.Controls.OfType(Of NumericUpDown).ToArray
                                                                 Nombres(0).Value = 5
@@ -222,14 +218,13 @@ Public Class ClassementTests
                                                                 f.Controls.OfType(Of TextBox).Single.Text = "Table"
                                                                 f.Controls.OfType(Of Button).Single(Function(b) b.Text = Global.Elite.My.Resources.lang.Generer).PerformClick()
                                                             End Sub)
-        MaFenetre.tsmiGestionCourseModifier.PerformClick()
-
-        ' Le 4e, avec le statut 1 que la table laisse vide, a les points de sa place
-        MaCourse = Course.LireParamCourse(MaCourse.PathFichier)
-        Assert.Equal("Table", MaCourse.NomTablePoints)
-        MesConcurrents.dtConcurrents.FindById(MesConcurrents.RechercheIdConcurrentParTR(4)).Statut = 1
-        ContexteElite.Classer(MaCourse, MesConcurrents)
-        Assert.Equal(10.0F, MesConcurrents.dtConcurrents.FindById(MesConcurrents.RechercheIdConcurrentParTR(4)).Points)
+        Dim Resultat As Concurrents = ReglerEtRecalculer(MaCourse, Sub(f)
+                                                                       f.TabCourse.SelectedTab = f.pagePoints
+                                                                       f.btModifierPoints.PerformClick()
+                                                                   End Sub)
+        Assert.Equal("Table", Course.LireParamCourse(MaCourse.PathFichier).NomTablePoints)
+        ' Il a les points de sa place
+        Assert.Equal(10.0F, CSng(Resultat.dtConcurrents.Select("Numero='4'")(0)("Points")))
     End Sub
 
     <Fact>
