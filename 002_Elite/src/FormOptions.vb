@@ -112,6 +112,12 @@ Partial Public Class FormOptions
         'FFM
         gbConfigurationFFM.Text = My.Resources.lang.ServeursFTPFFM
         btTesterFtpFFM.Text = My.Resources.lang.Tester
+        lblHoteFFM.Text = My.Resources.lang.Hote & " :"
+        lblUtilisateurFFM.Text = My.Resources.lang.Utilisateur & " :"
+        lblMotDePasseFFM.Text = My.Resources.lang.MotDePasse & " :"
+        lblRepertoireDestinationFFM.Text = My.Resources.lang.RepertoireDistant & " :"
+        lblTimeOutFFM.Text = My.Resources.lang.TempsAttenteMax & " :"
+        chkUtiliserModePassifFFM.Text = My.Resources.lang.ModePassif
         gbBaseFFM.Text = My.Resources.lang.BaseLicenciesFFM
 
         'Export XML

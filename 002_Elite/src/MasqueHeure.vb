@@ -413,6 +413,9 @@ Public Class MasqueHeure
         ' text did not change.
         ConvertirVersEntier()
         e.Handled = True
+        ' The key is spent as well: under Mono the base item search runs after this handler,
+        ' ignores Handled and would put the typed character in place of the separators.
+        e.KeyChar = ChrW(0)
         Me.ResumeLayout()
     End Sub
 

@@ -293,20 +293,25 @@ Public Class ChronometrageTests
         OuvrirChronometrage()
         Chrono.dgvPassage.Rows(0).Selected = True
         Dim Affiche As String = Nothing
-        ' Minutes tapées 1 puis 2, secondes montées d'un cran par la flèche
+        ' Touches reçues par la zone de texte du champ, comme au clavier, depuis le premier segment :
+        ' heures tapées 5, 7 puis 1, minutes 1 puis 2, secondes montées d'un cran par la flèche
         GestionTests.RepondreAuDialogue(Of FormPassageModifier)(Sub(f)
                                                                     Dim Masque As MasqueHeure = f.mhTpsCumule
                                                                     Affiche = Masque.Text
-                                                                    Dim Evenement = Sub(Methode As String, e As EventArgs) GetType(Control).GetMethod(Methode, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Masque, {e})
-                                                                    Evenement("OnKeyDown", New KeyEventArgs(Keys.Right))
-                                                                    Evenement("OnKeyPress", New KeyPressEventArgs("1"c))
-                                                                    Evenement("OnKeyPress", New KeyPressEventArgs("2"c))
-                                                                    Evenement("OnKeyDown", New KeyEventArgs(Keys.Right))
+                                                                    Dim Saisie As TextBox = Masque.Controls.OfType(Of TextBox).Single
+                                                                    Dim Evenement = Sub(Methode As String, e As EventArgs) GetType(Control).GetMethod(Methode, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Saisie, {e})
+                                                                    For Each Touche As Object In New Object() {"5"c, "7"c, "1"c, Keys.Right, "1"c, "2"c, Keys.Right}
+                                                                        If TypeOf Touche Is Keys Then
+                                                                            Evenement("OnKeyDown", New KeyEventArgs(CType(Touche, Keys)))
+                                                                        Else
+                                                                            Evenement("OnKeyPress", New KeyPressEventArgs(CChar(Touche)))
+                                                                        End If
+                                                                    Next
                                                                     Masque.UpButton()
                                                                 End Sub)
         Chrono.tsmiPassagesModifier.PerformClick()
         Assert.Equal("00 : 00 : 03 . 551", Affiche)
-        Assert.Equal(12 * 60000 + 4000 + 551, LirePassagesFichier()(0).TpsCumule)
+        Assert.Equal(71 * 3600000 + 12 * 60000 + 4000 + 551, LirePassagesFichier()(0).TpsCumule)
     End Sub
 
     <Fact>

@@ -36,6 +36,7 @@ Public Class OptionsTests
             frm.numDeltaPassageCellule.Value = 250
             ' Le serveur quitté garde sa saisie
             frm.cbChoixFtpFFM.SelectedIndex = Constantes.TypeServerFTP.ExportResultat
+            Assert.Equal(Global.Elite.My.Resources.lang.Hote & " :", frm.lblHoteFFM.Text)
             frm.txtHoteFFM.Text = "127.0.0.1"
             frm.numPortFFM.Value = 2121
             frm.cbChoixFtpFFM.SelectedIndex = Constantes.TypeServerFTP.ImportDataBase
