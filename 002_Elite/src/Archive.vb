@@ -31,6 +31,7 @@ Imports Syvivex.Fonctions
 
         Catch ex As Exception
             TraceApp.Ecrire(ex)
+            Throw
         Finally
             If FichierReader IsNot Nothing Then FichierReader.Close()
             If FichierDestinationWriter IsNot Nothing Then FichierDestinationWriter.Close()
@@ -141,6 +142,7 @@ Imports Syvivex.Fonctions
 
         Catch ex As Exception
             TraceApp.Ecrire(ex)
+            Throw
         Finally
             If FichierArchiveReader IsNot Nothing Then FichierArchiveReader.Close()
             If FichierArchiveStream IsNot Nothing Then FichierArchiveStream.Close()
@@ -150,8 +152,9 @@ Imports Syvivex.Fonctions
     End Sub
 
     Public Shared Function Compresser(ByVal FichierSource As String, ByVal FichierDestination As String) As Boolean
+        Dim Fichier As FileStream = Nothing
         Try
-            Dim Fichier As FileStream = New FileStream(FichierSource, FileMode.Open)
+            Fichier = New FileStream(FichierSource, FileMode.Open)
             Dim TailleFichier As Long = Fichier.Length
             Dim udtData() As Byte = New Byte(CInt(TailleFichier)) {}
             Fichier.Read(udtData, 0, CInt(TailleFichier))
@@ -166,13 +169,17 @@ Imports Syvivex.Fonctions
         Catch ex As Exception
             TraceApp.Ecrire(ex)
             Return False
+        Finally
+            If Fichier IsNot Nothing Then Fichier.Close()
         End Try
     End Function
 
     Public Shared Function Decompresser(ByVal FichierSource As String, ByVal FichierDestination As String) As Boolean
+        Dim Fichier As FileStream = Nothing
+        Dim gzsDecompressed As GZipStream = Nothing
         Try
-            Dim Fichier As FileStream = New FileStream(FichierSource, FileMode.Open)
-            Dim gzsDecompressed As GZipStream = New GZipStream(Fichier, CompressionMode.Decompress)
+            Fichier = New FileStream(FichierSource, FileMode.Open)
+            gzsDecompressed = New GZipStream(Fichier, CompressionMode.Decompress)
             Dim intObtained, intTotal, intPosition As Integer
             Dim udtScrap() As Byte = New Byte(3) {}
 
@@ -202,6 +209,9 @@ Imports Syvivex.Fonctions
         Catch ex As Exception
             TraceApp.Ecrire(ex)
             Return False
+        Finally
+            If gzsDecompressed IsNot Nothing Then gzsDecompressed.Close()
+            If Fichier IsNot Nothing Then Fichier.Close()
         End Try
     End Function
 

@@ -89,6 +89,15 @@ Public Class GestionTests
         Assert.Equal("Epreuve", MaFenetre.MonEvenementOuvert.NomEvenement)
         Assert.Equal(MaCourse.NomCourse, Course.ObtenirToutesCourses(MonEvenement.Path, NumeroDossier).Single.NomCourse)
         Assert.Equal(2, New Concurrents(Fichiers.ObtenirFichierConcurrent(MaCourse.PathFichier)).dtConcurrents.Count)
+
+        ' Une archive coupée juste après son premier fichier : l'import le signale
+        Dim Tronquee As String = Path.Combine(Contexte.Racine, "Tronquee.arc")
+        Using Lecteur As New BinaryReader(File.OpenRead(FichierArchive), System.Text.Encoding.Default)
+            Lecteur.ReadString()
+            Lecteur.BaseStream.Seek(Lecteur.ReadInt64() + 1, SeekOrigin.Current)
+            File.WriteAllBytes(Tronquee, File.ReadAllBytes(FichierArchive).Take(CInt(Lecteur.BaseStream.Position)).ToArray)
+        End Using
+        Assert.Throws(Of EndOfStreamException)(Sub() MaFenetre.ImporterEvenement(Tronquee))
     End Sub
 
     <Fact>
