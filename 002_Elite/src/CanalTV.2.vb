@@ -352,8 +352,13 @@ Public Class ServeurTcp
 
         ' The listener is started on this thread, not in EcouterConnexions, so a bind failure
         ' shows up here rather than in that method's Try.
-        _MonTcpListener.Start()
-        TraceApp.Ecrire(TraceLevel.Info, "Ecoute : " & _MonTcpListener.LocalEndpoint.ToString)
+        Try
+            _MonTcpListener.Start()
+            TraceApp.Ecrire(TraceLevel.Info, "Ecoute : " & _MonTcpListener.LocalEndpoint.ToString)
+        Catch ex As Exception
+            TraceApp.Ecrire(ex)
+            Return
+        End Try
 
         Do ' Ajout des nouvelles connexions dans la liste des clients connectés
             Try
@@ -380,7 +385,8 @@ Public Class ServeurTcp
         ' A VB array bound is the upper index, so this holds TAILLE_BUFFER + 1 = 256 bytes per
         ' read.
         Dim MonBuffer(TAILLE_BUFFER) As Byte
-        Dim Taille As Integer, Modification As Boolean
+        Dim MesCaracteres(Encoding.UTF8.GetMaxCharCount(MonBuffer.Length)) As Char
+        Dim Taille, NbCaracteres As Integer, Modification As Boolean
 
         Do
             Modification = False ' Aucune modification
@@ -401,7 +407,8 @@ Public Class ServeurTcp
                                 ' TrameRecu handlers run on this thread while the lock is held.
                                 ' The lock is reentrant, so they may call EnvoyerDonnees, but
                                 ' other threads that need the list wait until they return.
-                                DonneesRecu(i, Encoding.UTF8.GetString(MonBuffer, 0, Taille)) ' Gestion des données
+                                NbCaracteres = _MesClientsConnectes(i).MonDecoder.GetChars(MonBuffer, 0, Taille, MesCaracteres, 0)
+                                DonneesRecu(i, New String(MesCaracteres, 0, NbCaracteres)) ' Gestion des données
                             Else ' Fermeture du client
                                 FermerClient(i)
                                 Modification = True ' Modification
@@ -459,20 +466,23 @@ Public Class ServeurTcp
         Try
             _MesClientsConnectes(IndexClient).MonBuffer.Append(Data)
 
+            IndexDebutTrame = -1
             IndexFinTrame = -1
 
             ' Each end-of-frame character raises one frame holding the text between it and the
-            ' last start character seen. For example, with the buffer STX "AB" ETX STX "C", the
-            ' frame "AB" is raised and the trailing STX "C" is kept for the next read.
+            ' last start character seen since the previous frame. For example, with the buffer
+            ' STX "AB" ETX STX "C", the frame "AB" is raised and the trailing STX "C" is kept for
+            ' the next read.
             For j As Integer = 0 To _MesClientsConnectes(IndexClient).MonBuffer.Length - 1 ' Recherche le caractère de debut de trame et de fin de trame
                 If _MesClientsConnectes(IndexClient).MonBuffer(j) = CARACTERE_DEBUT_TRAME Then
                     IndexDebutTrame = j
                 ElseIf _MesClientsConnectes(IndexClient).MonBuffer(j) = CARACTERE_FIN_TRAME Then
                     IndexFinTrame = j
                     ' Déclenche l'evènement trame recu
-                    If _MesClientsConnectes(IndexClient).MonBuffer(IndexDebutTrame) = CARACTERE_DEBUT_TRAME Then
+                    If IndexDebutTrame <> -1 Then
                         Trame = _MesClientsConnectes(IndexClient).MonBuffer.ToString(IndexDebutTrame + 1, IndexFinTrame - IndexDebutTrame - 1)
                         RaiseEvent TrameRecu(Trame, CType(_MesClientsConnectes(IndexClient).MonTcpClient.Client.RemoteEndPoint, IPEndPoint))
+                        IndexDebutTrame = -1
                     End If
                 End If
             Next
@@ -616,6 +626,7 @@ Public Class ClientsConnectes
     ''' MonBuffer keeps text received across reads until a complete frame has been found in it.
     ''' </summary>
     Public MonBuffer As StringBuilder
+    Public MonDecoder As Decoder = Encoding.UTF8.GetDecoder
 
     Public Sub New(ByVal MonTcpClient As TcpClient)
         Me.MonTcpClient = MonTcpClient
