@@ -222,7 +222,7 @@ Public Class ClassementBroadcasting
             Next
 
         Catch ex As Exception
-
+            TraceApp.Ecrire(ex)
         End Try
     End Sub
 
