@@ -154,7 +154,9 @@ End Class
       'Sauvegarder Array de bytes dans Bitmap
       If Value IsNot Nothing Then
         Using ms As New MemoryStream(Value)
-          _Image = New Bitmap(ms)
+          Using tmp As New Bitmap(ms)
+            _Image = New Bitmap(tmp)
+          End Using
         End Using
       Else
         _Image = Nothing
