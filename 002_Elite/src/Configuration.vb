@@ -195,7 +195,7 @@ Public Class IntituleChamps
 
     ReadOnly Property EstChampsTexte(ByVal Champs As String) As Boolean
         Get
-            If Champs <> "Image" Then Return False Else Return True
+            If Champs <> "Image" Then Return True Else Return False
         End Get
     End Property
 
@@ -225,6 +225,8 @@ Public Class IntituleChamps
 
             Catch ex As Exception
                 Syvivex.MyTrace.TraceApp.Ecrire(ex)
+                If MesChamps Is Nothing Then MesChamps = New Dictionary(Of String, String)
+                If MesAlignement Is Nothing Then MesAlignement = New Dictionary(Of String, Integer)
             Finally
                 If monFichier IsNot Nothing Then monFichier.Close()
             End Try
@@ -260,8 +262,9 @@ Public Class IntituleChamps
             Next
 
             For i As Integer = 0 To Constantes.CHAMPS_STATUTS.Length - 1
-                ChampsTemp = Rm.GetString("Statut", CultureFichier) & " " & (i + 1).ToString
-                If ChampsTemp Is Nothing Then ChampsTemp = Rm.GetString("Statut", CultureAnglais) & " " & (i + 1).ToString
+                ChampsTemp = Rm.GetString("Statut", CultureFichier)
+                If ChampsTemp Is Nothing Then ChampsTemp = Rm.GetString("Statut", CultureAnglais)
+                ChampsTemp &= " " & (i + 1).ToString
                 MesChamps.Add(Constantes.CHAMPS_STATUTS(i), ChampsTemp)
                 MesAlignement.Add(Constantes.CHAMPS_STATUTS(i), 0)
             Next
