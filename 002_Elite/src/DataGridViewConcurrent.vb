@@ -1481,7 +1481,7 @@ Public Class DataGridViewConcurrent
                         End If
                     End If
 
-                    If mMaFusion.TypeFusion = 0 Then
+                    If mMaFusion.TypeFusion = 0 OrElse mMaFusion.TypeFusion = 6 OrElse mMaFusion.TypeFusion = 7 Then
                         If Col.Name = "MeilleurTour" Then
                             Columns(i).AutoSizeMode = AutoColumnMod
                         End If
@@ -1526,7 +1526,7 @@ Public Class DataGridViewConcurrent
                         End If
                     End If
 
-                    If mMaFusion.TypeFusion = 0 Then
+                    If mMaFusion.TypeFusion = 0 OrElse mMaFusion.TypeFusion = 6 OrElse mMaFusion.TypeFusion = 7 Then
                         If Col.Name = "MeilleurTour" Then
                             Columns.RemoveAt(i)
                         End If
