@@ -179,6 +179,7 @@ Public Class FFM
     Public Shared Sub MiseEnformeFichierEngage(ByVal fichier As String)
         Dim Reader As System.IO.StreamReader = Nothing
         Dim Writer As System.IO.StreamWriter = Nothing
+        Dim LectureTerminee As Boolean = False
         Dim Tableau() As String
 
         Dim sb As New System.Text.StringBuilder
@@ -219,6 +220,8 @@ Public Class FFM
 
             End While
 
+            LectureTerminee = True
+
         Catch ex As Exception
             Syvivex.MyTrace.TraceApp.Ecrire(ex)
         Finally
@@ -226,8 +229,10 @@ Public Class FFM
             If Writer IsNot Nothing Then Writer.Close()
             ' Runs after both streams are closed, so their handles are released before the
             ' original is deleted and the temp file takes its name.
-            System.IO.File.Delete(fichier)
-            System.IO.File.Move(fichier & ".tmp", fichier)
+            If LectureTerminee Then
+                System.IO.File.Delete(fichier)
+                System.IO.File.Move(fichier & ".tmp", fichier)
+            End If
         End Try
     End Sub
 
