@@ -112,6 +112,7 @@ Public Class FTP
                 Reponse.Close()
                 Reponse = Nothing
             End If
+            Me.TransfertEnCours = False
         End Try
     End Sub
 #End Region
@@ -134,7 +135,7 @@ Public Class FTP
         ' VB sizes an array by its upper bound, so 4095 gives a 4096-byte buffer.
         Dim Data(TAILLE_BUFFER) As Byte
         Dim Longeur As Integer
-        Dim TailleTotaleEnvoye As Integer
+        Dim TailleTotaleEnvoye As Long
         Dim ErreurUpload As Boolean
         Dim FichierDestinationTMP As String
         ErreurUpload = False
@@ -168,7 +169,7 @@ Public Class FTP
             While Not Longeur = 0
                 StreamAEnvoyer.Write(Data, 0, Longeur)
                 TailleTotaleEnvoye += Longeur
-                ' Integer divided by Long gives a Double that VB rounds to Integer, so 2048 of
+                ' Long divided by Long gives a Double that VB rounds to Integer, so 2048 of
                 ' 8192 bytes gives 25. An empty file raises no progress event.
                 RaiseEvent ProgressionTransfert((TailleTotaleEnvoye / FichierSourceStream.Length * 100))
                 ' Leaving the loop still completes the STOR below, so the partial data lands
@@ -230,6 +231,7 @@ Public Class FTP
                         Me.TransfertReussi = True
                     Catch exren As Exception
                         MyTrace.TraceApp.Ecrire(TraceLevel.Info, "FTP Rename " & exren.Message & vbCrLf & exren.StackTrace)
+                        Throw
                     Finally
                         If Not Reponse Is Nothing Then
                             Reponse.Close()
@@ -291,12 +293,12 @@ Public Class FTP
     Private Sub ThreadDownloadFichierFTP()
         Dim Requete As FtpWebRequest
         Dim Reponse As FtpWebResponse = Nothing
-        Dim TailleFichierAOuvrir As Integer
+        Dim TailleFichierAOuvrir As Long
         Dim StreamDeTransfert As Stream = Nothing
         Dim FichierDestinationStream As FileStream = Nothing
         Dim Data(TAILLE_BUFFER) As Byte
         Dim Longeur As Integer
-        Dim TailleTotaleRecu As Integer
+        Dim TailleTotaleRecu As Long
         Dim ErreurDownload As Boolean
         'Downloading du fichier
         ErreurDownload = False
@@ -334,9 +336,9 @@ Public Class FTP
             While Not Longeur = 0
                 FichierDestinationStream.Write(Data, 0, Longeur)
                 TailleTotaleRecu += Longeur
-                ' Mod 100 wraps a complete transfer back to 0. For example, 4096 of 8192 bytes
-                ' reports 50, but 8192 of 8192 reports 0.
-                RaiseEvent ProgressionTransfert((CInt(TailleTotaleRecu / TailleFichierAOuvrir * 100) Mod 100))
+                ' Capped at 100. For example, 4096 of 8192 bytes reports 50, and 8192 of 8192
+                ' reports 100.
+                RaiseEvent ProgressionTransfert(Math.Min(100, CInt(TailleTotaleRecu / TailleFichierAOuvrir * 100)))
                 If Me.AnnulerTransfert Then
                     Exit While
                 End If
@@ -359,12 +361,13 @@ Public Class FTP
             If Not FichierDestinationStream Is Nothing Then
                 FichierDestinationStream.Close()
                 FichierDestinationStream = Nothing
+                If ErreurDownload Then IO.File.Delete(Me.FichierDestination)
             End If
             If Not Reponse Is Nothing Then
                 Reponse.Close()
                 Reponse = Nothing
             End If
-            ' On cancel the partial local file is removed. After an error it is kept.
+            ' On cancel the partial local file is removed. After an error it is removed above.
             If Me.AnnulerTransfert Then IO.File.Delete(Me.FichierDestination)
             Me.TransfertReussi = Not ErreurDownload AndAlso Not Me.AnnulerTransfert
             Me.TransfertEnCours = False
@@ -410,6 +413,7 @@ Public Class FTP
             Reponse = Nothing
         Catch ex As Exception
             MyTrace.TraceApp.Ecrire(ex)
+            ResultatReponse.Length = 0
         Finally
             If Not ListeReponse Is Nothing Then
                 ListeReponse.Close()
@@ -425,7 +429,7 @@ Public Class FTP
                 Reponse = Nothing
             End If
             ' On cancel the collected names are dropped, so the event receives an empty array.
-            ' After an error the names read so far are still reported.
+            ' After an error the names read so far are dropped as well.
             If Me.AnnulerTransfert AndAlso ResultatReponse.Length <> 0 Then
                 ResultatReponse = ResultatReponse.Remove(0, ResultatReponse.Length)
             End If
