@@ -150,7 +150,7 @@ Public Class FormAfficheurEmbarque
     Private Sub dgvAfficheurEmbarque_CellValidating(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellValidatingEventArgs) Handles dgvAfficheurEmbarque.CellValidating
         ' A combo cell only accepts values present in its Items, so typed text is added to the
         ' list before the value is assigned.
-        If dgvAfficheurEmbarque.CurrentCell.ColumnIndex = colCategorie.Index AndAlso Not colCategorie.Items.Contains(e.FormattedValue) Then
+        If dgvAfficheurEmbarque.CurrentCell.ColumnIndex = colCategorie.Index AndAlso Not String.IsNullOrEmpty(CStr(e.FormattedValue)) AndAlso Not colCategorie.Items.Contains(e.FormattedValue) Then
             AjouterCategories({e.FormattedValue})
             dgvAfficheurEmbarque.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = e.FormattedValue
         End If
@@ -164,7 +164,7 @@ Public Class FormAfficheurEmbarque
         ' Ne pas vérifier la derniere ligne (nouvelle ligne pour ajouter un éléments)
         If row.IsNewRow Then Return
 
-        If row.Cells(Me.colCategorie.Index).Value Is Nothing Then
+        If row.Cells(Me.colCategorie.Index).Value Is Nothing AndAlso Me.colCategorie.Items.Count > 0 Then
             ' The column is sorted, so an empty category takes the first name in sorted order.
             row.Cells(Me.colCategorie.Index).Value = Me.colCategorie.Items(0)
         End If
