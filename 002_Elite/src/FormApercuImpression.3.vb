@@ -213,6 +213,8 @@ Partial Public Class FormApercuImpression
                             AffichageFichierExportImpression &= InfoConcurrent
                         End If
                     End If
+                    PoliceConcurrent.Dispose()
+                    PoliceImpressionBrush.Dispose()
 
                     PosX += RectangleInfoBas.Width
                 End If
@@ -418,8 +420,11 @@ LabelAffichageChamp:
                             ' Data cells keep the column's own font style, while headers are
                             ' always bold. Both are scaled by ZoomImpression.
                             PoliceConcurrent = New Font(dgvApercu.Columns(.NomColonne).DefaultCellStyle.Font.Name, dgvApercu.Columns(.NomColonne).DefaultCellStyle.Font.Size * ZoomImpression, dgvApercu.Columns(.NomColonne).DefaultCellStyle.Font.Style)
+                            PoliceImpressionBrush = New SolidBrush(Color.FromName(dgvApercu.Columns(.NomColonne).DefaultCellStyle.ForeColor.Name))
 
-                            e.Graphics.DrawString(InfoConcurrent, PoliceConcurrent, New SolidBrush(Color.FromName(dgvApercu.Columns(.NomColonne).DefaultCellStyle.ForeColor.Name)), RectangleInfoBas, sfCentreG)
+                            e.Graphics.DrawString(InfoConcurrent, PoliceConcurrent, PoliceImpressionBrush, RectangleInfoBas, sfCentreG)
+                            PoliceConcurrent.Dispose()
+                            PoliceImpressionBrush.Dispose()
 
                             'Fichier export
                             If AffichageFichierExportImpression <> "" Then
@@ -448,6 +453,7 @@ LabelAffichageChamp:
                         LargeurColonne = ((.Width + 1) * 100 / DpiX)
 
                         PoliceConcurrent = New Font(.DefaultCellStyle.Font.Name, .DefaultCellStyle.Font.Size * ZoomImpression, .DefaultCellStyle.Font.Style)
+                        PoliceImpressionBrush = New SolidBrush(Color.FromName(.DefaultCellStyle.ForeColor.Name))
 
                         k = 1
 
@@ -459,8 +465,10 @@ LabelAffichageChamp:
                                 NbPageX = MaCourse.NomsCourses.Length - 1
                             ElseIf Not MaFusion Is Nothing Then
                                 NbPageX = MaFusion.NomsCourses.Length - 1
-                            Else
+                            ElseIf Not MaFusionChampionnat Is Nothing Then
                                 NbPageX = MaFusionChampionnat.NomsCourses.Length - 1
+                            Else
+                                NbPageX = MaCopieConcurrent.NomsCourses.Length - 1
                             End If
                         Else
                             NbPageX = 8
@@ -501,7 +509,7 @@ LabelAffichageChamp:
                                     If Not ImprimerChampsInfoTitre2emeLigne Then
                                         ' The field suffix is j + 1 because Info and Nom fields
                                         ' count from 1, while NomsCourses(j) counts from 0.
-                                        e.Graphics.DrawString(RecConcurrents(i)("Info" & (j + 1).ToString).ToString, PoliceConcurrent, New SolidBrush(Color.FromName(.DefaultCellStyle.ForeColor.Name)), RectangleInfoBas, sfCentreG)
+                                        e.Graphics.DrawString(RecConcurrents(i)("Info" & (j + 1).ToString).ToString, PoliceConcurrent, PoliceImpressionBrush, RectangleInfoBas, sfCentreG)
 
                                         'Fichier export
                                         If AffichageFichierExportImpression <> "" Then
@@ -512,7 +520,7 @@ LabelAffichageChamp:
                                         'FIN Fichier export
                                     Else
                                         If Not MaCourse Is Nothing Then
-                                            e.Graphics.DrawString(MaCourse.NomsCourses(j) & " : " & RecConcurrents(i)("Info" & (j + 1).ToString).ToString, PoliceConcurrent, New SolidBrush(Color.FromName(.DefaultCellStyle.ForeColor.Name)), RectangleInfoBas, sfCentreG)
+                                            e.Graphics.DrawString(MaCourse.NomsCourses(j) & " : " & RecConcurrents(i)("Info" & (j + 1).ToString).ToString, PoliceConcurrent, PoliceImpressionBrush, RectangleInfoBas, sfCentreG)
 
                                             'Fichier export
                                             If AffichageFichierExportImpression <> "" Then
@@ -522,7 +530,7 @@ LabelAffichageChamp:
                                             End If
                                             'FIN Fichier export
                                         ElseIf Not MaFusion Is Nothing Then
-                                            e.Graphics.DrawString(MaFusion.NomsCourses(j) & " : " & RecConcurrents(i)("Info" & (j + 1).ToString).ToString, PoliceConcurrent, New SolidBrush(Color.FromName(.DefaultCellStyle.ForeColor.Name)), RectangleInfoBas, sfCentreG)
+                                            e.Graphics.DrawString(MaFusion.NomsCourses(j) & " : " & RecConcurrents(i)("Info" & (j + 1).ToString).ToString, PoliceConcurrent, PoliceImpressionBrush, RectangleInfoBas, sfCentreG)
 
                                             'Fichier export
                                             If AffichageFichierExportImpression <> "" Then
@@ -532,7 +540,7 @@ LabelAffichageChamp:
                                             End If
                                             'FIN Fichier export
                                         ElseIf Not MaFusionChampionnat Is Nothing Then
-                                            e.Graphics.DrawString(MaFusionChampionnat.NomsCourses(j) & " : " & RecConcurrents(i)("Info" & (j + 1).ToString).ToString, PoliceConcurrent, New SolidBrush(Color.FromName(.DefaultCellStyle.ForeColor.Name)), RectangleInfoBas, sfCentreG)
+                                            e.Graphics.DrawString(MaFusionChampionnat.NomsCourses(j) & " : " & RecConcurrents(i)("Info" & (j + 1).ToString).ToString, PoliceConcurrent, PoliceImpressionBrush, RectangleInfoBas, sfCentreG)
 
                                             'Fichier export
                                             If AffichageFichierExportImpression <> "" Then
@@ -545,7 +553,7 @@ LabelAffichageChamp:
                                     End If
                                 Else
                                     If Not ImprimerChampsInfoTitre2emeLigne Then
-                                        e.Graphics.DrawString(RecConcurrents(i)("Nom" & (j + 1).ToString).ToString, PoliceConcurrent, New SolidBrush(Color.FromName(.DefaultCellStyle.ForeColor.Name)), RectangleInfoBas, sfCentreG)
+                                        e.Graphics.DrawString(RecConcurrents(i)("Nom" & (j + 1).ToString).ToString, PoliceConcurrent, PoliceImpressionBrush, RectangleInfoBas, sfCentreG)
                                         'Fichier export
                                         If AffichageFichierExportImpression <> "" Then
                                             AffichageFichierExportImpression &= vbTab & RecConcurrents(i)("Nom" & (j + 1).ToString).ToString
@@ -554,7 +562,7 @@ LabelAffichageChamp:
                                         End If
                                         'FIN Fichier export
                                     Else
-                                        e.Graphics.DrawString(MesIntitulesChamps("Nom" & (j + 1).ToString) & " : " & RecConcurrents(i)("Nom" & (j + 1).ToString).ToString, PoliceConcurrent, New SolidBrush(Color.FromName(.DefaultCellStyle.ForeColor.Name)), RectangleInfoBas, sfCentreG)
+                                        e.Graphics.DrawString(MesIntitulesChamps("Nom" & (j + 1).ToString) & " : " & RecConcurrents(i)("Nom" & (j + 1).ToString).ToString, PoliceConcurrent, PoliceImpressionBrush, RectangleInfoBas, sfCentreG)
 
                                         'Fichier export
                                         If AffichageFichierExportImpression <> "" Then
@@ -574,6 +582,8 @@ LabelAffichageChamp:
                         'Fichier export
                         swFichierExport.WriteLine(AffichageFichierExportImpression)
                         'FIN Fichier export
+                        PoliceConcurrent.Dispose()
+                        PoliceImpressionBrush.Dispose()
                     End With
 
                     ' Both branches advance PosY by HauteurLigne2eme + 3, so rows have the same
