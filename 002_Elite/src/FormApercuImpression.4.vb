@@ -93,6 +93,7 @@ Partial Public Class FormApercuImpression
             End If
 
             e.Graphics.DrawString(My.Resources.lang.PolePosition, FontPolePosition, Brushes.Black, positionx, PositionY)
+            FontPolePosition.Dispose()
 
             ' The pole label goes to the file first only when the pole is at the top. When it is
             ' at the bottom, it is written after the body.
@@ -306,7 +307,9 @@ Partial Public Class FormApercuImpression
                         Numero = New RectangleF(PosXMin + Decalage, PositionY + (TailleTexte.Height * 2 - TailleNumeroMuserolle.Height) / 2, TailleNumeroConcurrent.Width, TailleNumeroConcurrent.Height)
 
                         e.Graphics.DrawString(NumeroCategorieConcurrent.ToString, FontNumero, Brushes.Black, Numero, sFormatDroit)
-                        e.Graphics.DrawEllipse(New Pen(Color.Black, 2), Numero)
+                        Using PenNumero As New Pen(Color.Black, 2)
+                            e.Graphics.DrawEllipse(PenNumero, Numero)
+                        End Using
 
                         ' The row number goes up once per row, after being written into both the
                         ' circle and the export line.
@@ -383,7 +386,9 @@ Partial Public Class FormApercuImpression
                         Numero = New RectangleF(PosXMin + Decalage, PositionY - (TailleTexte.Height * 3) + (TailleTexte.Height * 2 - TailleNumeroMuserolle.Height) / 2, TailleNumeroConcurrent.Width, TailleNumeroConcurrent.Height)
 
                         e.Graphics.DrawString(NumeroCategorieConcurrent.ToString, FontNumero, Brushes.Black, Numero, sFormatDroit)
-                        e.Graphics.DrawEllipse(New Pen(Color.Black, 2), Numero)
+                        Using PenNumero As New Pen(Color.Black, 2)
+                            e.Graphics.DrawEllipse(PenNumero, Numero)
+                        End Using
 
                         NumeroCategorieConcurrent += 1
 
@@ -459,7 +464,9 @@ Partial Public Class FormApercuImpression
                         Numero = New RectangleF(PosXMax - Decalage - TailleNumeroConcurrent.Width, PositionY + (TailleTexte.Height * 2 - TailleNumeroMuserolle.Height) / 2, TailleNumeroConcurrent.Width, TailleNumeroConcurrent.Height)
 
                         e.Graphics.DrawString(NumeroCategorieConcurrent.ToString, FontNumero, Brushes.Black, Numero, sFormatDroit)
-                        e.Graphics.DrawEllipse(New Pen(Color.Black, 2), Numero)
+                        Using PenNumero As New Pen(Color.Black, 2)
+                            e.Graphics.DrawEllipse(PenNumero, Numero)
+                        End Using
 
                         NumeroCategorieConcurrent += 1
 
@@ -523,7 +530,9 @@ Partial Public Class FormApercuImpression
                         Numero = New RectangleF(PosXMax - Decalage - TailleNumeroConcurrent.Width, PositionY - (TailleTexte.Height * 3) + (TailleTexte.Height * 2 - TailleNumeroMuserolle.Height) / 2, TailleNumeroConcurrent.Width, TailleNumeroConcurrent.Height)
 
                         e.Graphics.DrawString(NumeroCategorieConcurrent.ToString, FontNumero, Brushes.Black, Numero, sFormatDroit)
-                        e.Graphics.DrawEllipse(New Pen(Color.Black, 2), Numero)
+                        Using PenNumero As New Pen(Color.Black, 2)
+                            e.Graphics.DrawEllipse(PenNumero, Numero)
+                        End Using
 
                         NumeroCategorieConcurrent += 1
 
@@ -662,8 +671,8 @@ Partial Public Class FormApercuImpression
             If Not MaGrilleDepart.PolePositionGauche Then
 
                 ' After the reversal the first line is the last row, which is an odd row exactly
-                ' when the line count is odd.
-                If LigneCorps.Count Mod 2 = 1 Then
+                ' when the line count is odd. Without reversal the first line is row 1, an odd row.
+                If MaGrilleDepart.PolePositionHaut OrElse LigneCorps.Count Mod 2 = 1 Then
                     MarqueurDepartPageImpaire = True
                 Else
                     MarqueurDepartPageImpaire = False
@@ -737,6 +746,8 @@ Partial Public Class FormApercuImpression
             AfficherPiedPageSignature(e, PositionY)
 
         End If
+
+        FontPositionDepart.Dispose()
     End Sub
 
     ''' <summary>
