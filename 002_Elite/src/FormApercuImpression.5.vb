@@ -240,6 +240,7 @@ Partial Public Class FormApercuImpression
                                                 mafont = New Font(Me.dgvApercu.Columns(.NomColonne).DefaultCellStyle.Font.Name, Me.dgvApercu.Columns(.NomColonne).DefaultCellStyle.Font.Size * Me.ZoomImpression, FontStyle.Bold)
                                                 Dim pen As Pen = New Pen(Color.Black, 2)
                                                 e.Graphics.DrawRectangle(pen, Rectangle.Truncate(rst))
+                                                pen.Dispose()
                                             End If
 
                                         Else
@@ -259,6 +260,8 @@ Partial Public Class FormApercuImpression
                                             IntituleLigne = LignesPassages(IndexTour).Item("CompteurBoucle").ToString
                                         End If
                                         e.Graphics.DrawString(IntituleLigne, mafont, mybrush, rst, stf)
+                                        mafont.Dispose()
+                                        mybrush.Dispose()
                                         If sb.Length Then sb.Append(vbTab)
                                         sb.Append(IntituleLigne)
 
@@ -382,6 +385,7 @@ Partial Public Class FormApercuImpression
                             e.Graphics.DrawString(IntituleLigne, mafont, mybrush, rst, stf)
                             ' The first export field has no leading tab, and the rest are prefixed
                             ' with one.
+                            If i = 0 Then sb.Remove(0, sb.Length)
                             sb.Append(IntituleLigne)
                             'position avant le prochaine sous colonne
                             Position += rst.Width
@@ -515,6 +519,7 @@ Partial Public Class FormApercuImpression
                                                     mafont = New Font(Me.dgvApercu.Columns(.NomColonne).DefaultCellStyle.Font.Name, Me.dgvApercu.Columns(.NomColonne).DefaultCellStyle.Font.Size * Me.ZoomImpression, FontStyle.Bold)
                                                     Dim pen As Pen = New Pen(Color.Black, 2)
                                                     e.Graphics.DrawRectangle(pen, Rectangle.Truncate(rst))
+                                                    pen.Dispose()
                                                 End If
                                             Else
                                                 mafont = New Font(Me.dgvApercu.Columns(.NomColonne).DefaultCellStyle.Font.Name, Me.dgvApercu.Columns(.NomColonne).DefaultCellStyle.Font.Size * Me.ZoomImpression, Me.dgvApercu.Columns(.NomColonne).DefaultCellStyle.Font.Style)
@@ -523,6 +528,8 @@ Partial Public Class FormApercuImpression
                                             stf.Alignment = Me.MesIntitulesChamps.GetAlignement(.NomColonne)
                                             IntituleLigne = ListRowsConcurrentConstructionColonne(m)(k).Item(.NomColonne).ToString
                                             e.Graphics.DrawString(IntituleLigne, mafont, mybrush, rst, stf)
+                                            mafont.Dispose()
+                                            mybrush.Dispose()
                                         Else
                                             IntituleLigne = ""
                                         End If
