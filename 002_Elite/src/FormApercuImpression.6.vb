@@ -403,7 +403,12 @@ Partial Public Class FormApercuImpression
                         ' becomes incomplete.
                         If MaCourse.BoucleJokerAnnuleTour Then
                             If lArrivee(lConc)(lIndex) = True Then
-                                lComplet = True
+                                If lComplet1 Then
+                                    lArrivee(lConc)(lIndex) = False
+                                    lComplet = False
+                                Else
+                                    lComplet = True
+                                End If
                             Else
                                 If lComplet2 Then
                                     lArrivee(lConc)(lIndex) = True
