@@ -355,8 +355,8 @@ Partial Public Class FormApercuImpression
                     MonRow2.Item("Position") = RowTab(0).Item("Position")
                     MonRow2.Item("PiloteActif") = EstPiloteActif
 
-                    MonRow.Item("intTpsCumule") = RowTab(0).Item("intTpsCumule")
-                    MonRow.Item("TpsCumule") = RowTab(0).Item("TpsCumule")
+                    MonRow2.Item("intTpsCumule") = RowTab(0).Item("intTpsCumule")
+                    MonRow2.Item("TpsCumule") = RowTab(0).Item("TpsCumule")
 
                     MonRow2.Item("intEntreeStand") = RowTab(0).Item("intEntreeStand")
                     MonRow2.Item("EntreeStand") = "(" & RowTab(0).Item("EntreeStand").ToString & ")"
@@ -364,7 +364,7 @@ Partial Public Class FormApercuImpression
                     MonRow2.Item("SortieStand") = RowTab(0).Item("SortieStand").ToString
                     MonRow2.Item("TpsStand") = ConversionHeure.FromMillseconde(CInt(RowTab(0).Item("intSortieStand")) - CInt(RowTab(0).Item("intEntreeStand")), ConversionHeure.AfficherFormat.SansLesZeros, Precision)
                     If Not ConcurrentsTempsTotalStand.ContainsKey(MonConcurrent.Id) Then
-                        ConcurrentsTempsTotalStand.Add(MonConcurrent.Id, TableauBrut)
+                        ConcurrentsTempsTotalStand.Add(MonConcurrent.Id, New Integer(9) {})
                     End If
                     TableauTab = ConcurrentsTempsTotalStand.Item(MonConcurrent.Id)
                     TableauTab(EstPiloteActif) = TableauTab(EstPiloteActif) + (CInt(RowTab(0).Item("intSortieStand")) - CInt(RowTab(0).Item("intEntreeStand")))
@@ -396,7 +396,7 @@ Partial Public Class FormApercuImpression
         Else
             'Le passage est l'equipier / Il s'agit d'une sortie stand
             RowTab = DataTablePassageConcurrent.Select("Id='" & MonPassage.IdConcurrent.ToString _
-                                                       & "' AND NbTour=" & MonPassage.NbTour, "intEntreeStand")
+                                                       & "' AND NbTour=" & MonPassage.NbTour, "intEntreeStand DESC")
             If RowTab.Length <> 0 Then
                 RowTab(0).Item("intSortieStand") = TpsCumule
                 RowTab(0).Item("SortieStand") = ConversionHeure.FromMillseconde(TpsCumule, ConversionHeure.AfficherFormat.SansLesZeros, Precision)
