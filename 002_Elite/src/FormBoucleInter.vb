@@ -128,7 +128,7 @@ Public Class FormBoucleInter
             With dgvBoucleIntermediaire.Rows(i)
                 bDebut = CByte([Enum].Parse(GetType(Passages.TypeBoucles), .Cells("ColBoucleDepart").Value.ToString))
                 bFin = CByte([Enum].Parse(GetType(Passages.TypeBoucles), .Cells("ColBoucleArrivee").Value.ToString))
-                nDist = Integer.Parse(.Cells("ColDistance").Value.ToString)
+                nDist = CInt(Single.Parse(.Cells("ColDistance").Value.ToString, Globalization.NumberStyles.Float, Globalization.CultureInfo.InvariantCulture))
                 If .Cells("ColUnite").Value.ToString = "m" Then
                     bFt = True
                 Else
@@ -240,7 +240,7 @@ Public Class FormBoucleInter
             Dim iIndex As Integer = dgvBoucleIntermediaire.SelectedRows(0).Index
 
             'Pas possible de descendre le dernier élément
-            If iIndex <> dgvBoucleIntermediaire.RowCount - 2 Then
+            If iIndex < dgvBoucleIntermediaire.RowCount - 2 Then
                 With dgvBoucleIntermediaire.SelectedRows(0)
                     ' The copy goes below the next row. For example, with row 2: insert at 4,
                     ' remove 2, and the copy ends at 3.
