@@ -273,7 +273,7 @@ Partial Public Class FormChronometrage
             Else
                 ' Start times still at 01/01/0001 are treated as unset. Compute returns DBNull
                 ' when no competitor has a start time, and the PC start time is used instead.
-                Dim TmpDrapeauVert As Object = FormMain.ConcurrentsAfficher.dtConcurrents.Compute("MIN(HoraireDepart)", "HoraireDepart<>'#01/01/0001#'")
+                Dim TmpDrapeauVert As Object = FormMain.ConcurrentsAfficher.dtConcurrents.Compute("MIN(HoraireDepart)", "HoraireDepart<>#01/01/0001#")
                 If TmpDrapeauVert Is DBNull.Value Then
                     AfficherParamCourse.DateHeureDrapeauVert = AfficherParamCourse.DateHeureDepartPC
                 Else
