@@ -292,7 +292,7 @@ Partial Class FormChronometrage
         Me.tsmiConcurrentStatut9.Image = My.Resources.Resources.Statut9_16x16
         Me.tsmiConcurrentStatut9.Name = "tsmiConcurrentStatut9"
         Me.tsmiConcurrentStatut9.Size = New System.Drawing.Size(117, 22)
-        Me.tsmiConcurrentStatut9.Tag = "5"
+        Me.tsmiConcurrentStatut9.Tag = "9"
         Me.tsmiConcurrentStatut9.Text = "Statut9"
         '
         'tsmiConcurrentStatut10
@@ -300,7 +300,7 @@ Partial Class FormChronometrage
         Me.tsmiConcurrentStatut10.Image = My.Resources.Resources.Statut10_16x16
         Me.tsmiConcurrentStatut10.Name = "tsmiConcurrentStatut10"
         Me.tsmiConcurrentStatut10.Size = New System.Drawing.Size(117, 22)
-        Me.tsmiConcurrentStatut10.Tag = "6"
+        Me.tsmiConcurrentStatut10.Tag = "10"
         Me.tsmiConcurrentStatut10.Text = "Statut10"
         '
         'tsmiConcurrentStatut11
@@ -308,7 +308,7 @@ Partial Class FormChronometrage
         Me.tsmiConcurrentStatut11.Image = My.Resources.Resources.Statut11_16x16
         Me.tsmiConcurrentStatut11.Name = "tsmiConcurrentStatut11"
         Me.tsmiConcurrentStatut11.Size = New System.Drawing.Size(117, 22)
-        Me.tsmiConcurrentStatut11.Tag = "7"
+        Me.tsmiConcurrentStatut11.Tag = "11"
         Me.tsmiConcurrentStatut11.Text = "Statut11"
         '
         'tsmiConcurrentStatut12
@@ -316,7 +316,7 @@ Partial Class FormChronometrage
         Me.tsmiConcurrentStatut12.Image = My.Resources.Resources.Statut12_16x16
         Me.tsmiConcurrentStatut12.Name = "tsmiConcurrentStatut12"
         Me.tsmiConcurrentStatut12.Size = New System.Drawing.Size(117, 22)
-        Me.tsmiConcurrentStatut12.Tag = "8"
+        Me.tsmiConcurrentStatut12.Tag = "12"
         Me.tsmiConcurrentStatut12.Text = "Statut12"
         '
         'tsmiConcurrentFiltrer
