@@ -149,7 +149,7 @@ Public Class FormCompteur
         End SyncLock
         _AutoResetEvent.Set()
         ' Waits at most 2000 ms; a beep in progress blocks the thread for 100 ms.
-        _ThreadBip.Join(2000)
+        If _ThreadBip.Join(2000) Then _AutoResetEvent.Close()
     End Sub
 #End Region
 
