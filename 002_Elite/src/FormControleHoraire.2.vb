@@ -205,7 +205,11 @@ Partial Public Class FormControleHoraire
 
         pbProgression.Visible = False
         flpBtEnregistrer.Enabled = True
-        MessageBox.Show(My.Resources.lang.MsgGenererSpecialeCHTermine, My.Resources.lang.MsgInformation, MessageBoxButtons.OK, MessageBoxIcon.Information)
+        If e.Error IsNot Nothing Then
+            MessageBox.Show(e.Error.Message, My.Resources.lang.MsgErreur, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Else
+            MessageBox.Show(My.Resources.lang.MsgGenererSpecialeCHTermine, My.Resources.lang.MsgInformation, MessageBoxButtons.OK, MessageBoxIcon.Information)
+        End If
 
     End Sub
 
@@ -290,9 +294,9 @@ Partial Public Class FormControleHoraire
                                         ' at 5 (dd), 8 (MM) and 11 (yy), transponder at 19 (6
                                         ' digits), hours at 26, minutes at 29 and seconds at 32.
                                         ' "0001_" is 5 characters and "_<C00 " fills 13 to 18.
-                                        Sw.WriteLine(OrdreDepart.ToString("0000") & "_" & MesParamCourse.DateHeure.ToString("dd/MM/yy") & "_<C00 " & MonConcurrentTrouve.TR1.ToString("000000") & " " & ConversionHeure.FromMillseconde(MonPassageLoc.TpsCumule, ConversionHeure.AfficherFormat.AvecZeroSurHeures, ConversionHeure.PrecisionTemps.Millieme) & " 00 00 0 0000>0000")
+                                        Sw.WriteLine(OrdreDepart.ToString("0000") & "_" & MesParamCourse.DateHeure.ToString("dd\/MM\/yy") & "_<C00 " & MonConcurrentTrouve.TR1.ToString("000000") & " " & ConversionHeure.FromMillseconde(MonPassageLoc.TpsCumule, ConversionHeure.AfficherFormat.AvecZeroSurHeures, ConversionHeure.PrecisionTemps.Millieme) & " 00 00 0 0000>0000")
                                     Else
-                                        Sw.WriteLine(OrdreDepart.ToString("0000") & "_" & MesParamCourse.DateHeure.AddDays(1).ToString("dd/MM/yy") & "_<C00 " & MonConcurrentTrouve.TR1.ToString("000000") & " " & ConversionHeure.FromMillseconde(MonPassageLoc.TpsCumule, ConversionHeure.AfficherFormat.AvecZeroSurHeures, ConversionHeure.PrecisionTemps.Millieme) & " 00 00 0 0000>0000")
+                                        Sw.WriteLine(OrdreDepart.ToString("0000") & "_" & MesParamCourse.DateHeure.AddDays(1).ToString("dd\/MM\/yy") & "_<C00 " & MonConcurrentTrouve.TR1.ToString("000000") & " " & ConversionHeure.FromMillseconde(MonPassageLoc.TpsCumule, ConversionHeure.AfficherFormat.AvecZeroSurHeures, ConversionHeure.PrecisionTemps.Millieme) & " 00 00 0 0000>0000")
                                     End If
                                     OrdreDepart += 1
                                 End If
@@ -315,6 +319,7 @@ Partial Public Class FormControleHoraire
 
         Catch ex As Exception
             TraceApp.Ecrire(ex)
+            Throw
         Finally
             ' Closes the streams left open when an exception stops the loop. Closing an already
             ' closed stream has no effect.
@@ -395,7 +400,11 @@ Partial Public Class FormControleHoraire
 
         pbProgression.Visible = False
         flpBtEnregistrer.Enabled = True
-        MessageBox.Show(My.Resources.lang.MsgImportCHTermine, My.Resources.lang.MsgInformation, MessageBoxButtons.OK, MessageBoxIcon.Information)
+        If e.Error IsNot Nothing Then
+            MessageBox.Show(e.Error.Message, My.Resources.lang.MsgErreur, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Else
+            MessageBox.Show(My.Resources.lang.MsgImportCHTermine, My.Resources.lang.MsgInformation, MessageBoxButtons.OK, MessageBoxIcon.Information)
+        End If
 
     End Sub
 
@@ -553,6 +562,7 @@ Partial Public Class FormControleHoraire
 
         Catch ex As Exception
             TraceApp.Ecrire(ex)
+            Throw
         Finally
             If FsPassage IsNot Nothing Then
                 FsPassage.Close()
@@ -565,7 +575,7 @@ Partial Public Class FormControleHoraire
         ' Calcul des pénalites
         Dim MonDecompte As Integer = 1
         ' Penalties are recalculated for every competitor that is not hidden, not only those in
-        ' the imported files. This also happens after an exception caught above.
+        ' the imported files.
         For Each MonConcurrent In MesConcurrents.dtConcurrents
             If MonConcurrent.StatutMasquer = False Then
 
