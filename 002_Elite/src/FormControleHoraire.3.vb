@@ -411,19 +411,20 @@ Partial Public Class FormControleHoraire
                 For i = 0 To dgvTraitementPassageManuel.RowCount - 1
                     TR = CInt(dgvTraitementPassageManuel.Rows(i).Tag)
                     HorairePassageReel = CDate(dgvTraitementPassageManuel.Rows(i).Cells("ColTraitementHeureReelle").Value)
-                    ' TR 42 at 09:05 is written as <MAN 000042 09:05'00"000 ...>. The colon is
-                    ' escaped and always literal, but the / in dd/MM/yy is the culture's date
-                    ' separator.
-                    EcritureFichier.WriteLine(String.Format("0000_{0}_<MAN {1:D6} {2} 00 00 0 0000>0000", HorairePassageReel.ToString("dd/MM/yy"), TR, HorairePassageReel.ToString("HH\:mm\'ss\""000")))
+                    ' TR 42 at 09:05 is written as <MAN 000042 09:05'00"000 ...>. The colon and
+                    ' the slashes in dd/MM/yy are escaped and always literal.
+                    EcritureFichier.WriteLine(String.Format("0000_{0}_<MAN {1:D6} {2} 00 00 0 0000>0000", HorairePassageReel.ToString("dd\/MM\/yy"), TR, HorairePassageReel.ToString("HH\:mm\'ss\""000")))
                 Next
             Catch ex As Exception
                 TraceApp.Ecrire(ex)
+                MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Return
             Finally
                 ' Closing in Finally releases the file even when a write throws.
                 If EcritureFichier IsNot Nothing Then EcritureFichier.Close()
             End Try
-            ' Also reached after a failed write, since the exception is only traced, so the grid
-            ' is emptied in both cases.
+            ' Reached only after a successful write, so the grid keeps its rows when the write
+            ' fails.
             dgvTraitementPassageManuel.Rows.Clear()
         End If
     End Sub
@@ -660,7 +661,7 @@ Partial Public Class FormControleHoraire
                 x = MaLigneCH.CH - 1
 
                 'si le concurrent est passé de la CH
-                If x <= MesPassages.Length - 1 Then
+                If x >= 0 AndAlso x <= MesPassages.Length - 1 AndAlso x <= MesTemps.Length - 1 Then
                     ' x = CH - 1 treats the neutralised CH number as a 1-based position in the
                     ' competitor's passages sorted by HeureReelle, so CH 3 maps to the third
                     ' passage in time order. The time is applied only when TempsCH at that
@@ -743,12 +744,14 @@ Partial Public Class FormControleHoraire
     End Sub
 
     ''' <summary>
-    ''' Each penalty row is written at grid index i. Statut is used as an index into the status
-    ''' column's items, so it must lie within that list. The raw Penalite is kept in the cell Tag.
+    ''' Each penalty row is written at the grid index returned by Rows.Add. Statut is used as an
+    ''' index into the status column's items, so it must lie within that list. The raw Penalite is
+    ''' kept in the cell Tag.
     ''' </summary>
     Private Sub AfficherPenaliteConcurrent()
         dgvModificationPenalite.Rows.Clear()
         Dim i As Integer
+        Dim RowIndex As Integer
         Dim MesPenalites() As DataSetCH.PenaliteRow = CType(MonCH.Penalite.Select, DataSetCH.PenaliteRow())
         Dim MaLigneConcurrent As DataSetElite.ConcurentsRow
         For i = 0 To MesPenalites.Length - 1
@@ -756,14 +759,14 @@ Partial Public Class FormControleHoraire
             MaLigneConcurrent = MesConcurrents.dtConcurrents.FindById(MesPenalites(i).IdConcurrent)
             'ajout de l'enregistrement de pénalite au datagrid view
             If MaLigneConcurrent IsNot Nothing Then
-                dgvModificationPenalite.Rows.Add(MaLigneConcurrent.Numero, ConversionHeure.FromMillsecondeHH(MesPenalites(i).Penalite), ColModificationPenaliteStatut.Items(MesPenalites(i).Statut))
-                dgvModificationPenalite.Rows(i).Tag = MesPenalites(i).IdConcurrent
-                dgvModificationPenalite.Rows(i).Cells("ColModificationPenaliteTempsCumule").Tag = MesPenalites(i).Penalite
+                RowIndex = dgvModificationPenalite.Rows.Add(MaLigneConcurrent.Numero, ConversionHeure.FromMillsecondeHH(MesPenalites(i).Penalite), ColModificationPenaliteStatut.Items(MesPenalites(i).Statut))
+                dgvModificationPenalite.Rows(RowIndex).Tag = MesPenalites(i).IdConcurrent
+                dgvModificationPenalite.Rows(RowIndex).Cells("ColModificationPenaliteTempsCumule").Tag = MesPenalites(i).Penalite
                 If Not MesPenalites(i).IsCommentaireNull Then
-                    dgvModificationPenalite.Rows(i).Cells("ColModificationPenaliteCommentaire").Value = MesPenalites(i).Commentaire
+                    dgvModificationPenalite.Rows(RowIndex).Cells("ColModificationPenaliteCommentaire").Value = MesPenalites(i).Commentaire
                 Else
                     ' A null comment shows as empty text.
-                    dgvModificationPenalite.Rows(i).Cells("ColModificationPenaliteCommentaire").Value = ""
+                    dgvModificationPenalite.Rows(RowIndex).Cells("ColModificationPenaliteCommentaire").Value = ""
                 End If
             End If
         Next

@@ -139,6 +139,22 @@ Public Class ControleHoraireTests
     End Sub
 
     <Fact>
+    Public Sub PenalitesAfficheesSurLeurLigneApresUnePenaliteSansConcurrent()
+        ' La première pénalité est celle d'un concurrent qui n'est plus dans la course
+        Dim MonCH As DataSetCH = DataSetCH.Lire(MaCourse.PathFichier)
+        MonCH.Penalite.AddPenaliteRow(Guid.NewGuid, 30000, 0, "")
+        MonCH.Penalite.AddPenaliteRow(Concurrent(MesConcurrents, "3").Id, 60000, 0, "Retard")
+        MonCH.Ecrire()
+
+        Dim MaFenetreCH As FormControleHoraire = OuvrirCH()
+        Dim MaLigne As DataGridViewRow = MaFenetreCH.dgvModificationPenalite.Rows.Cast(Of DataGridViewRow).Single
+        Assert.Equal(Concurrent(MesConcurrents, "3").Id, MaLigne.Tag)
+        Assert.Equal(60000, MaLigne.Cells("ColModificationPenaliteTempsCumule").Tag)
+        Assert.Equal("Retard", MaLigne.Cells("ColModificationPenaliteCommentaire").Value)
+        MaFenetreCH.Close()
+    End Sub
+
+    <Fact>
     Public Sub ImportCHIdentifieALaMainUnPointageSansTranspondeur()
         ' Un pointage du transpondeur de 1, et un sans transpondeur, attribué à 3 dans la fenêtre
         Dim Repertoire As String = Path.Combine(Contexte.Racine, "Pointages")
