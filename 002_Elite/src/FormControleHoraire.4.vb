@@ -329,8 +329,10 @@ Partial Public Class FormControleHoraire
 
         Dim idConcurrent As Guid
         If dgvAnomaliesConcurrent.Visible Then
+            If dgvAnomaliesConcurrent.SelectedRows.Count = 0 Then Exit Sub
             idConcurrent = CType(dgvAnomaliesConcurrent.SelectedRows(0).Tag, Guid)
         Else
+            If dgvAnomaliesDepartConcurrent.SelectedRows.Count = 0 Then Exit Sub
             idConcurrent = CType(dgvAnomaliesDepartConcurrent.SelectedRows(0).Tag, Guid)
         End If
 
@@ -862,7 +864,7 @@ Partial Public Class FormControleHoraire
             Dim drPassage() As DataSetCH.PassageCHRow = CType(MonCH.PassageCH.Select("IdConcurrent='" & idConcurrent.ToString & "'", "HeureReelle"), DataSetCH.PassageCHRow())
             Dim indexCH As Integer
             Dim r As DataGridViewRow
-            For indexCH = 0 To drPassage.Length - 1
+            For indexCH = 0 To Math.Min(drPassage.Length, dgvPassagesListePassage.Rows.Count) - 1
                 r = dgvPassagesListePassage.Rows(indexCH)
                 If r.Cells("ColPassagesNeutralisationCH").Value IsNot Nothing Then
                     drPassage(indexCH).NeutralisationCH = CInt(r.Cells("ColPassagesNeutralisationCH").Value)
