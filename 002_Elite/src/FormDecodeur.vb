@@ -246,6 +246,8 @@ Public Class FormDecodeur
                     MonDecodeurSyvivex.AutoriserReceptionPassages = True
                     MonDecodeurSyvivex.EnvoiEtatDecodeur()
                     TimerTesterPortCom.Enabled = True
+                Else
+                    tbDecodeur.Enabled = True
                 End If
             Else
                 ' In IP mode, the address string goes to the same constructor that receives a port
@@ -286,6 +288,8 @@ Public Class FormDecodeur
                 MonDecodeurAmb.AutoriserReceptionPassages = True
                 MonDecodeurAmb.EnvoiEtatDecodeur()
                 TimerTesterPortCom.Enabled = True
+            Else
+                tbDecodeur.Enabled = True
             End If
         Catch
             MessageBox.Show(My.Resources.lang.MsgPortComErreur, My.Resources.lang.MsgErreur, MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -313,11 +317,18 @@ Public Class FormDecodeur
         Prot = cbProtocoleTagHeuer.SelectedValue
 
         Try
-            If cbPortComTagHeuer.Text <> "" Then
+            If rbPortComTagHeuer.Checked = False Then
+                MonChronoPrinterTagHeuer = New Decodeur(mkAdresseIpTagHeuer.Valeur, Prot)
+                MonChronoPrinterTagHeuer.AutoriserReceptionPassages = True
+                MonChronoPrinterTagHeuer.EnvoiEtatDecodeur()
+                TimerTesterPortCom.Enabled = True
+            ElseIf cbPortComTagHeuer.Text <> "" Then
                 MonChronoPrinterTagHeuer = New Decodeur(cbPortComTagHeuer.Text, Prot)
                 MonChronoPrinterTagHeuer.AutoriserReceptionPassages = True
                 MonChronoPrinterTagHeuer.EnvoiEtatDecodeur()
                 TimerTesterPortCom.Enabled = True
+            Else
+                tbDecodeur.Enabled = True
             End If
         Catch
             MessageBox.Show(My.Resources.lang.MsgPortComErreur, My.Resources.lang.MsgErreur, MessageBoxButtons.OK, MessageBoxIcon.Error)
