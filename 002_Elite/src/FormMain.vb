@@ -96,10 +96,9 @@ Partial Public Class FormMain
                         e.Handled = True
                 End Select
             ElseIf IndexFormActive = FormActive.Chronometrage Then
-                ' Read-only is not checked here, so flags, manual laps and deletions stay
-                ' available on read-only events. Only a running race on a network event blocks
-                ' them.
-                If FormMain.EpreuveRepertoireReseau AndAlso FormChronometrage.AfficherParamCourse.StatutCourse = StatutFile.Running Then
+                ' Flags, manual laps and deletions are blocked on read-only events, and when a
+                ' race is running on a network event.
+                If FormMain.EpreuveLectureSeule OrElse (FormMain.EpreuveRepertoireReseau AndAlso FormChronometrage.AfficherParamCourse.StatutCourse = StatutFile.Running) Then
                     e.Handled = True
                     Exit Sub
                 End If
