@@ -84,6 +84,7 @@ Partial Public Class FormParametreTvDossier
         For Each Font As Drawing.FontFamily In InstalledFontCollection.Families
             cbTypeClassementElementGrillePolice.Items.Add(Font.Name)
         Next
+        InstalledFontCollection.Dispose()
 
         ' Type classement Element Grille Taille
         lblTypeClassementElementGrilleTaille.Text = My.Resources.lang.Taille & " :"
