@@ -123,11 +123,12 @@ Partial Public Class FormTriathlon
 
         ' Calcul du nombre de page
         If TabControl1.SelectedTab Is tpAnomalies Then
-            ' An empty grid gives 0 pages, but one page with headers is still printed.
             NbPagesTotal = Math.Ceiling(dgvAnomaliesConcurrent.RowCount / NbLigneParPage)
         Else
             NbPagesTotal = Math.Ceiling(dgvPassagesListeZone.RowCount / NbLigneParPage)
         End If
+        ' An empty grid still prints one page with headers, so the count is at least 1.
+        If NbPagesTotal < 1 Then NbPagesTotal = 1
     End Sub
 
 
