@@ -175,6 +175,7 @@ Public Partial Class FormTvParametre
         For Each ffFamille In FontCollection.Families
             cbTypeClassementElementGrillePolice.Items.Add(ffFamille.Name)
         Next
+        FontCollection.Dispose()
 
         ' Taille (6 à 24)
 
@@ -277,7 +278,7 @@ Public Partial Class FormTvParametre
         btTemplate.TexteNouveauModele = lang.NouveauModele
         btTemplate.TexteMessageNouveauModele = lang.MsgNouveauModele
         btTemplate.TexteEcraserModele = lang.EcraserModele
-        btTemplate.TexteMessageEcraserModele = lang.MsgEcraserModele1 & vbCrLf & lang.MsgEcraserModele1
+        btTemplate.TexteMessageEcraserModele = lang.MsgEcraserModele1 & vbCrLf & lang.MsgEcraserModele2
         btTemplate.TexteSupprimerModele = lang.SupprimerModele
         btTemplate.TexteMessageSupprimerModele = lang.MsgSupprimerModele
 
@@ -426,12 +427,16 @@ Public Partial Class FormTvParametre
         ' Texte Panneau Haut
         If iCanalTypeClassement.TextePanneauHaut <> "" Then
             chkRemplacerTextePanneauHaut.Checked = True
+        Else
+            chkRemplacerTextePanneauHaut.Checked = False
         End If
         txtTextePanneauHaut.Text = iCanalTypeClassement.TextePanneauHaut
 
         ' Texte Panneau Bas
         If iCanalTypeClassement.TextePanneauBas <> "" Then
             chkRemplacerTextePanneauBas.Checked = True
+        Else
+            chkRemplacerTextePanneauBas.Checked = False
         End If
         txtTextePanneauBas.Text = iCanalTypeClassement.TextePanneauBas
 
@@ -506,9 +511,9 @@ Public Partial Class FormTvParametre
 
         iCanalClassement.Langue = cbLangue.SelectedValue.ToString
 
-        iCanalClassement.TextePanneauHaut = txtTextePanneauHaut.Text
+        iCanalClassement.TextePanneauHaut = If(chkRemplacerTextePanneauHaut.Checked, txtTextePanneauHaut.Text, "")
 
-        iCanalClassement.TextePanneauBas = txtTextePanneauBas.Text
+        iCanalClassement.TextePanneauBas = If(chkRemplacerTextePanneauBas.Checked, txtTextePanneauBas.Text, "")
 
     End Sub
 
