@@ -358,10 +358,10 @@ Imports System.Reflection
                 ElseIf Not maCopie Is Nothing Then
                     Return maCopie.NomCopie
                 End If
-            Case TypeChamps.DateHeureCourse : If Not uneCourse Is Nothing Then Return uneCourse.DateHeure.ToShortDateString & " " & uneCourse.DateHeure.ToShortTimeString
+            Case TypeChamps.DateHeureCourse : If Not uneCourse Is Nothing Then Return uneCourse.DateHeure.ToString("d", MonCulture) & " " & uneCourse.DateHeure.ToString("t", MonCulture)
             Case TypeChamps.NomCourseDateHeure
                 If Not uneCourse Is Nothing Then
-                    Return uneCourse.NomCourse & ", " & uneCourse.DateHeure.ToShortDateString & " " & uneCourse.DateHeure.ToShortTimeString
+                    Return uneCourse.NomCourse & ", " & uneCourse.DateHeure.ToString("d", MonCulture) & " " & uneCourse.DateHeure.ToString("t", MonCulture)
                 ElseIf Not maFusion Is Nothing Then
                     Return maFusion.NomFusion
                 ElseIf Not maCopie Is Nothing Then
