@@ -95,9 +95,9 @@ Public Class PassageComparer
             End If
         Else
             ' ResetTempsCourseStop = True
-            If Me._HeureCourse < x.TpsCumule AndAlso Me._HeureCourse > y.TpsCumule Then
+            If Me._HeureCourse < x.TpsCumule AndAlso Me._HeureCourse >= y.TpsCumule Then
                 Return -1
-            ElseIf Me._HeureCourse > x.TpsCumule AndAlso Me._HeureCourse < y.TpsCumule Then
+            ElseIf Me._HeureCourse >= x.TpsCumule AndAlso Me._HeureCourse < y.TpsCumule Then
                 Return 1
             Else
                 If x.TpsCumule < y.TpsCumule Then
