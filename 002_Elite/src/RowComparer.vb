@@ -29,8 +29,8 @@ Public Class RowComparer
             ' TryParse leaves 0 when the text is not an integer, so blank positions sort before
             ' position 1 in ascending order.
             If (Me.MesColonnes(i) = "Position") Then
-                Int32.TryParse(a.Cells("Position").Value.ToString, iResultatA)
-                Int32.TryParse(b.Cells("Position").Value.ToString, iResultatB)
+                Int32.TryParse(Convert.ToString(a.Cells("Position").Value), iResultatA)
+                Int32.TryParse(Convert.ToString(b.Cells("Position").Value), iResultatB)
                 If iResultatA < iResultatB Then
                     Return -1 * Me.MesOrdresTri(i)
                 ElseIf iResultatA > iResultatB Then
