@@ -281,6 +281,10 @@ Public Class SerialPort
       End SyncLock
     Catch ex As Exception
       TraceApp.Ecrire(ex)
+      _SignalReception.Set()
+      If Not _FermetureEnCours Then
+        FermerConnexion()
+      End If
     End Try
   End Sub
 
@@ -575,7 +579,7 @@ Public Class SerialPort
     Dim Flow() As Byte = New Byte(NbOctets - 1) {}
     ' The token's countdown starts here, once for the whole call, while Task.Delay restarts on
     ' every pass.
-    Dim TokenSource = New Threading.CancellationTokenSource(TimeOut)
+    Using TokenSource As New Threading.CancellationTokenSource(TimeOut)
     Dim ReadTask As Task(Of Integer)
 
     Dim TotalBytesRead As Integer = 0
@@ -591,6 +595,7 @@ Public Class SerialPort
         NbOctets = TotalBytesRead
       End If
     Loop While NbOctets <> TotalBytesRead 'nbread determines whether a timeout occurred.
+    End Using
 
     Return Flow
   End Function
