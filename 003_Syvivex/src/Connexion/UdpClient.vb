@@ -91,7 +91,11 @@ Namespace Connexion
 
         Public ReadOnly Property PortLocal() As Integer
             Get
-                Return IpLocaleEndPoint.Port
+                If IpLocaleEndPoint IsNot Nothing Then
+                    Return IpLocaleEndPoint.Port
+                Else
+                    Return 0
+                End If
             End Get
         End Property
 
@@ -363,7 +367,7 @@ Namespace Connexion
         Private Sub BeginSendCallBack(ByVal ar As IAsyncResult)
             Try
                 SyncLock _SyncObjet
-                    If _Connecte = True Then
+                    If _Connecte = True AndAlso _UdpClient IsNot Nothing Then
                         _UdpClient.EndSend(ar)
                     End If
                 End SyncLock
