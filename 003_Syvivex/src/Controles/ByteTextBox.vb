@@ -61,6 +61,7 @@ Public Class ByteTextBox
             Else
                 _TotalOctets = 0
             End If
+            MesurerLargeurCaracteres()
             AfficherTexte()
         End Set
     End Property
@@ -167,13 +168,14 @@ Public Class ByteTextBox
             Affichage.Replace("-"c, " "c)
             If _OctetsParLigne Then
                 Dim EspacementLigne As Integer = _OctetsParLigne * 3
-                ' Changing Position inside the loop adds one to the step, which matches the one
-                ' character each CR LF adds. For example, with 4 per line the breaks fall at 11
-                ' and then 24. The upper bound is evaluated once, before any replacement.
-                For Position As Integer = EspacementLigne - 1 To Affichage.Length - 1 Step EspacementLigne
+                ' Each step adds one to the spacing, which matches the one character each CR LF
+                ' adds. For example, with 4 per line the breaks fall at 11 and then 24. The bound
+                ' follows the length as it grows.
+                Dim Position As Integer = EspacementLigne - 1
+                While Position < Affichage.Length
                     Affichage.Replace(" ", vbCrLf, Position, 1)
-                    Position += 1
-                Next
+                    Position += EspacementLigne + 1
+                End While
             End If
             MyBase.Text = Affichage.ToString
         Else
@@ -251,6 +253,7 @@ Public Class ByteTextBox
             Dim OldIndex As Integer = _Index
             ' Uses a fixed per-byte width, which holds only because the font is always monospace.
             Dim Abscisse As Integer = Math.Floor(e.X / _TailleOctet.Width)
+            If _OctetsParLigne AndAlso Abscisse > _OctetsParLigne - 1 Then Abscisse = _OctetsParLigne - 1
             Dim Ordonnee As Integer = GetLineFromCharIndex(GetCharIndexFromPosition(e.Location))
             ' With no bytes per line, the row term is zero and only the column counts.
             _Index = Abscisse + Ordonnee * _OctetsParLigne
@@ -270,10 +273,11 @@ Public Class ByteTextBox
     Protected Overrides Sub OnKeyDown(e As KeyEventArgs)
         If e.Control Then
             If e.KeyCode = Keys.C Then
-                Clipboard.SetText(Text, TextDataFormat.Text)
+                If Text <> "" Then Clipboard.SetText(Text, TextDataFormat.Text)
             ElseIf e.KeyCode = Keys.V AndAlso _LectureSeule = False Then
                 If Clipboard.ContainsText(TextDataFormat.Text) Then
                     Dim Contenu As String = Clipboard.GetText(TextDataFormat.Text)
+                    Contenu = Contenu.Replace(vbCrLf, " ")
                     ' Paste is accepted only when the piece count equals the current length, so
                     ' pasting never changes the byte count.
                     If _Valeur IsNot Nothing AndAlso Contenu.Split("-"c, " "c).Length = _Valeur.Length Then
