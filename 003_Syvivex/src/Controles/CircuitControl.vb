@@ -847,6 +847,7 @@ Namespace MyControls
                 ' until "00" fits in the circle width. Two-character car numbers then fit.
                 Do
                     TailleMaxVehicule -= 1
+                    If _PoliceCarcatereVehicule IsNot Nothing Then _PoliceCarcatereVehicule.Dispose()
                     _PoliceCarcatereVehicule = New Font("Microsoft Sans Serif", TailleMaxVehicule, FontStyle.Bold)
                     MaTaille = TextRenderer.MeasureText("00", _PoliceCarcatereVehicule)
 
@@ -1059,8 +1060,8 @@ Namespace MyControls
         Private Sub CreerVoiesCircuit()
 
             'Voie principale
+            _GraphicsPathVoiePrincipale.Reset()
             If _MonCircuit.PointsVoiePrincipale.Count > 1 Then
-                _GraphicsPathVoiePrincipale.Reset()
                 CreerGraphicsPath(_GraphicsPathVoiePrincipale, _MonCircuit.PointsVoiePrincipale)
             End If
 
@@ -1070,8 +1071,8 @@ Namespace MyControls
             _MonCircuit.VoiePrincipaleSensHoraire = VoieSensHoraire(_MonCircuit.PointsVoiePrincipale)
 
             'Voies stands
+            _GraphicsPathVoieStands.Reset()
             If _MonCircuit.PointsVoieStands.Count > 1 Then
-                _GraphicsPathVoieStands.Reset()
                 CreerGraphicsPath(_GraphicsPathVoieStands, _MonCircuit.PointsVoieStands)
             End If
             ' The stand lane always takes the main track's direction; its own points are never
@@ -2303,9 +2304,9 @@ Namespace MyControls
 
                     End If
 
-                    MaMatrice.Dispose()
-
                 End If
+
+                MaMatrice.Dispose()
 
                 MyBase.OnPaint(e)
 
@@ -2463,18 +2464,21 @@ Namespace MyControls
 
             'Dessiner les différents secteurs vert
             If _GraphicsPathSecteursVert.PointCount <> 0 Then
+                MonCrayon.Dispose()
                 MonCrayon = New Pen(Color.Lime, _TailleVoie / Zoom + 1)
                 g.DrawPath(MonCrayon, _GraphicsPathSecteursVert)
             End If
 
             'Dessiner les différents secteurs jaune
             If _GraphicsPathSecteursJaune.PointCount <> 0 Then
+                MonCrayon.Dispose()
                 MonCrayon = New Pen(Color.Yellow, _TailleVoie / Zoom + 1)
                 g.DrawPath(MonCrayon, _GraphicsPathSecteursJaune)
             End If
 
             'Dessiner les différents secteurs rouge
             If _GraphicsPathSecteursRouge.PointCount <> 0 Then
+                MonCrayon.Dispose()
                 MonCrayon = New Pen(Color.Red, _TailleVoie / Zoom + 1)
                 g.DrawPath(MonCrayon, _GraphicsPathSecteursRouge)
             End If
@@ -2485,6 +2489,7 @@ Namespace MyControls
             Dim MonPinceau As New SolidBrush(_CouleurPointChronometrage)
 
             'Dessiner les points de chronométrage et texte libre
+            MonCrayon.Dispose()
             MonCrayon = New Pen(_CouleurVoiePrincipale, 3 / Zoom)
             Dim MaPolice As New Font(_PoliceCarcatereVehicule.FontFamily, _TaillePointChronometrage / Zoom, FontStyle.Regular)
 
@@ -3026,6 +3031,7 @@ Namespace MyControls
 
                             If _MesVehicules(IndexVehicule).TempsSimuler > MonTempsPassage Then
                                 _MesVehicules(IndexVehicule).IndexCoordonneeDebut = _MesPointsChronometrageVoiePrincipale(IndexPointChronometrage).Index
+                                _MesVehicules(IndexVehicule).DateHeurePassage = DateTime.Now
                                 _MesVehicules(IndexVehicule).TempsSimuler = _MesVehicules(IndexVehicule).TempsSimuler.Subtract(MonTempsPassage)
                                 _MesVehicules(IndexVehicule).Arreter = False
 
@@ -3034,8 +3040,6 @@ Namespace MyControls
                                 _MesVehicules(IndexVehicule).Arreter = True
 
                             End If
-
-                            _MesVehicules(IndexVehicule).TempsSimuler = _MesVehicules(IndexVehicule).TempsSimuler.Subtract(MonTempsPassage)
 
                             TraceApp.Ecrire(TraceLevel.Verbose, "NouveauTempsPassage=" & MonTempsPassage.ToString() & ", NouveauTempsSimuler=" & _MesVehicules(IndexVehicule).TempsSimuler.ToString())
 
@@ -3082,7 +3086,7 @@ Namespace MyControls
                         ' at the timing point returned here.
                         IndexPointChronometrage = RechercherPointChronometrageIntersection()
 
-                        If IndexPointChronometrage <> -1 Then
+                        If IndexPointChronometrage <> -1 AndAlso _MesPointsChronometrageVoiePrincipale.Length > 0 Then
 
                             'Temps passage intersection
                             MonTempsPassage = _MesVehicules(IndexVehicule).TempsPassage(_MesPointsChronometrageVoiePrincipale(IndexPointChronometrage).Chronometre - 1, _MesPointsChronometrageVoiePrincipale(IndexPointChronometrage).Canal - 1)
