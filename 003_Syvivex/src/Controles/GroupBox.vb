@@ -130,6 +130,8 @@ Namespace MyControls
             End Get
             Set(ByVal value As Boolean)
                 _TexteSurDeuxLignes = value
+                _GraphicsPath.Reset()
+                Invalidate()
             End Set
         End Property
 
@@ -329,19 +331,20 @@ Namespace MyControls
                     rectMesure.Width -= rectTexte.Width
                     ' After the subtraction above, rectMesure.Width is the space left over. For
                     ' example, width 200, margin 5, icon 16 and text 60 leave 114. Centre puts the
-                    ' icon at X = 5 + 57 = 62. Droite puts it at X = 114, so the block ends at
-                    ' 190.
+                    ' icon at X = 5 + 57 = 62. Droite puts it at X = 5 + 114 = 119, so the block
+                    ' ends at 195.
                     If _EmplacementTexte = EnumEmplacementTexte.Gauche Then
                         rectImg.X = MargeGauche
                     ElseIf _EmplacementTexte = EnumEmplacementTexte.Centre Then
                         rectImg.X = MargeGauche + rectMesure.Width \ 2
                     ElseIf _EmplacementTexte = EnumEmplacementTexte.Droite Then
-                        rectImg.X = rectMesure.Width
+                        rectImg.X = MargeGauche + rectMesure.Width
                     End If
                     If imgOrigin IsNot Nothing Then
-                        ' The title is centred vertically on the icon. Y is negative when the text
-                        ' is taller than the icon.
-                        rectTexte.Location = New Point(rectImg.Right, (rectImg.Height - rectTexte.Height) \ 2)
+                        ' The shorter of the icon and the title is centred vertically on the
+                        ' taller one.
+                        rectImg.Y = Math.Max(0, (rectTexte.Height - rectImg.Height) \ 2)
+                        rectTexte.Location = New Point(rectImg.Right, Math.Max(0, (rectImg.Height - rectTexte.Height) \ 2))
                     Else
                         rectTexte.Location = New Point(rectImg.Right, 0)
                     End If
@@ -385,6 +388,7 @@ Namespace MyControls
                             sf.LineAlignment = StringAlignment.Center
 
                             ' draws the text
+                            bgBrush.Dispose()
                             bgBrush = New SolidBrush(ForeColor)
                             e.Graphics.DrawString(Text, Font, bgBrush, rectTexte, sf)
                         End If
@@ -432,16 +436,17 @@ Namespace MyControls
                 If (EnumArrondi.HautDroite And _Arrondi) = EnumArrondi.HautDroite AndAlso _Rayon <> 0 Then
                     ' The line stops MoitieRayon short of the corner when the next side starts
                     ' with an arc.
-                    _GraphicsPath.AddLine(ClientRectangle.Left + MoitieRayon, CoordonneeHaut, _
+                    _GraphicsPath.AddLine(ClientRectangle.Left + DecalageCoin(EnumArrondi.HautGauche), CoordonneeHaut, _
                     ClientRectangle.Right - MoitieRayon - 1, CoordonneeHaut)
                 Else
-                    _GraphicsPath.AddLine(ClientRectangle.Left + MoitieRayon, CoordonneeHaut, _
+                    _GraphicsPath.AddLine(ClientRectangle.Left + DecalageCoin(EnumArrondi.HautGauche), CoordonneeHaut, _
                     ClientRectangle.Right - 1, CoordonneeHaut)
                 End If
             End If
 
             ' right line
             If (EnumBordure.Droite And _Bordure) = EnumBordure.Droite Then
+                If (EnumBordure.Haut And _Bordure) <> EnumBordure.Haut Then _GraphicsPath.StartFigure()
                 ' top right arc
                 If (EnumArrondi.HautDroite And _Arrondi) = EnumArrondi.HautDroite AndAlso _Rayon <> 0 Then
                     ' X = Right - 1 - _Rayon makes the arc box end on the last pixel column, the
@@ -450,14 +455,15 @@ Namespace MyControls
                 End If
                 ' right line
                 If (EnumArrondi.BasDroite And _Arrondi) = EnumArrondi.BasDroite AndAlso _Rayon <> 0 Then
-                    _GraphicsPath.AddLine(ClientRectangle.Right - 1, CoordonneeHaut + MoitieRayon, ClientRectangle.Right - 1, ClientRectangle.Bottom - 1 - MoitieRayon)
+                    _GraphicsPath.AddLine(ClientRectangle.Right - 1, CoordonneeHaut + DecalageCoin(EnumArrondi.HautDroite), ClientRectangle.Right - 1, ClientRectangle.Bottom - 1 - MoitieRayon)
                 Else
-                    _GraphicsPath.AddLine(ClientRectangle.Right - 1, CoordonneeHaut + MoitieRayon, ClientRectangle.Right - 1, ClientRectangle.Bottom - 1)
+                    _GraphicsPath.AddLine(ClientRectangle.Right - 1, CoordonneeHaut + DecalageCoin(EnumArrondi.HautDroite), ClientRectangle.Right - 1, ClientRectangle.Bottom - 1)
                 End If
             End If
 
             ' bottom line
             If (EnumBordure.Bas And _Bordure) = EnumBordure.Bas Then
+                If (EnumBordure.Droite And _Bordure) <> EnumBordure.Droite Then _GraphicsPath.StartFigure()
                 ' bottom right corner
                 If (EnumArrondi.BasDroite And _Arrondi) = EnumArrondi.BasDroite AndAlso _Rayon <> 0 Then
                     ' Both offsets use the last pixel (Right - 1, Bottom - 1), matching the
@@ -466,14 +472,15 @@ Namespace MyControls
                 End If
                 ' bas line
                 If (EnumArrondi.BasGauche And _Arrondi) = EnumArrondi.BasGauche AndAlso _Rayon <> 0 Then
-                    _GraphicsPath.AddLine(ClientRectangle.Right - 1 - MoitieRayon, ClientRectangle.Bottom - 1, ClientRectangle.Left + MoitieRayon, ClientRectangle.Bottom - 1)
+                    _GraphicsPath.AddLine(ClientRectangle.Right - 1 - DecalageCoin(EnumArrondi.BasDroite), ClientRectangle.Bottom - 1, ClientRectangle.Left + MoitieRayon, ClientRectangle.Bottom - 1)
                 Else
-                    _GraphicsPath.AddLine(ClientRectangle.Right - 1 - MoitieRayon, ClientRectangle.Bottom - 1, ClientRectangle.Left, ClientRectangle.Bottom - 1)
+                    _GraphicsPath.AddLine(ClientRectangle.Right - 1 - DecalageCoin(EnumArrondi.BasDroite), ClientRectangle.Bottom - 1, ClientRectangle.Left, ClientRectangle.Bottom - 1)
                 End If
             End If
 
             ' left line
             If (EnumBordure.Gauche And _Bordure) = EnumBordure.Gauche Then
+                If (EnumBordure.Bas And _Bordure) <> EnumBordure.Bas Then _GraphicsPath.StartFigure()
                 'bottom left corner
                 If (EnumArrondi.BasGauche And _Arrondi) = EnumArrondi.BasGauche AndAlso _Rayon <> 0 Then
                     _GraphicsPath.AddArc(ClientRectangle.Left, ClientRectangle.Bottom - 1 - _Rayon, _Rayon, _Rayon, 90, 90)
@@ -482,12 +489,18 @@ Namespace MyControls
                 If (EnumArrondi.HautGauche And _Arrondi) = EnumArrondi.HautGauche AndAlso _Rayon <> 0 Then
                     ' The line stops MoitieRayon below the top when the top-left corner is
                     ' rounded, meeting the arc added first.
-                    _GraphicsPath.AddLine(ClientRectangle.Left, ClientRectangle.Bottom - 1 - MoitieRayon, ClientRectangle.Left, CoordonneeHaut + MoitieRayon)
+                    _GraphicsPath.AddLine(ClientRectangle.Left, ClientRectangle.Bottom - 1 - DecalageCoin(EnumArrondi.BasGauche), ClientRectangle.Left, CoordonneeHaut + MoitieRayon)
                 Else
-                    _GraphicsPath.AddLine(ClientRectangle.Left, ClientRectangle.Bottom - 1 - MoitieRayon, ClientRectangle.Left, CoordonneeHaut)
+                    _GraphicsPath.AddLine(ClientRectangle.Left, ClientRectangle.Bottom - 1 - DecalageCoin(EnumArrondi.BasGauche), ClientRectangle.Left, CoordonneeHaut)
                 End If
             End If
         End Sub
+
+        ' offset taken by a corner: half the radius when it is rounded, else 0
+        Private Function DecalageCoin(ByVal Coin As EnumArrondi) As Integer
+            If (Coin And _Arrondi) = Coin AndAlso _Rayon <> 0 Then Return _Rayon \ 2
+            Return 0
+        End Function
 
 #End Region
 
