@@ -173,7 +173,7 @@ Namespace MyControls
         ' Calculer la valeur
         Private Sub CalculerValeur()
             ' tmp value in case the value hasn't changed
-            Dim tmp(3) As Byte
+            Dim tmp As Byte = _Valeur(_index)
 
             ' hack ...
             If _Nombre < 0 Then
@@ -191,7 +191,7 @@ Namespace MyControls
             SelectionnerChamps()
 
             'raises the ValueChanged event
-            If Object.Equals(_Valeur, tmp) = False Then
+            If _Valeur(_index) <> tmp Then
                 RaiseEvent ValueChanged(Me, New EventArgs)
             End If
         End Sub
@@ -266,6 +266,9 @@ Namespace MyControls
                 End If
                 CalculerValeur()
             End If
+            ' The field has already been stepped above, so the base class must not step it again.
+            Dim MonEvenement As HandledMouseEventArgs = TryCast(e, HandledMouseEventArgs)
+            If MonEvenement IsNot Nothing Then MonEvenement.Handled = True
             Fonctions.API.HideCaret(Controls(1).Handle)
             MyBase.OnMouseWheel(e)
         End Sub
@@ -377,6 +380,8 @@ Namespace MyControls
                     ' cannot be altered.
                     e.SuppressKeyPress = True
                 End If
+            ElseIf e.KeyCode = Keys.Delete Then
+                e.SuppressKeyPress = True
             End If
             MyBase.OnKeyDown(e)
         End Sub
@@ -399,6 +404,8 @@ Namespace MyControls
                     CalculerValeur()   'set the value
                 End If
                 ' Every character is marked handled, so the edit never inserts it.
+                e.Handled = True
+            Else
                 e.Handled = True
             End If
             MyBase.OnKeyPress(e)
