@@ -117,7 +117,7 @@ Namespace MyControls
         End Sub
 
         Protected Overrides Sub OnBeforeCollapse(e As TreeViewCancelEventArgs)
-            ' _DoubleClic stays set until the next mouse press.
+            ' _DoubleClic stays set until the mouse button is released.
             If _DoubleClic AndAlso _EmpecherDevelopperReduireDoubleClic Then
                 e.Cancel = True
             End If
@@ -129,7 +129,7 @@ Namespace MyControls
                 e.Cancel = True
             End If
 
-            If _DevelopperNoeudReduireAutresNoeuds AndAlso e.Node.Parent Is Nothing Then
+            If _DevelopperNoeudReduireAutresNoeuds AndAlso e.Node.Parent Is Nothing AndAlso Not e.Cancel Then
                 ' Expanding a root first collapses every other expanded root.
                 For i As Integer = 0 To Nodes.Count - 1
                     If Nodes(i).GetHashCode <> e.Node.GetHashCode AndAlso Nodes(i).IsExpanded Then Nodes(i).Collapse()
@@ -149,6 +149,11 @@ Namespace MyControls
             End If
 
             MyBase.OnMouseDown(e)
+        End Sub
+
+        Protected Overrides Sub OnMouseUp(e As MouseEventArgs)
+            _DoubleClic = False
+            MyBase.OnMouseUp(e)
         End Sub
 
         Protected Overrides Sub OnNodeMouseClick(e As TreeNodeMouseClickEventArgs)
