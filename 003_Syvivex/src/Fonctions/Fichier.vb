@@ -28,6 +28,7 @@ Namespace Fonctions
                 ' OpenOrCreate keeps any existing content, and FileShare.ReadWrite lets LireTexte
                 ' read the log while it is still open here.
                 _fsFichierLog = New IO.FileStream(Fichier, IO.FileMode.OpenOrCreate, IO.FileAccess.ReadWrite, IO.FileShare.ReadWrite)
+                _fsFichierLog.Seek(0, IO.SeekOrigin.End)
                 _swFichierLog = New IO.StreamWriter(_fsFichierLog, Encoding.UTF8)
                 ' AutoFlush keeps the writer's buffer empty after each Write, so moving the stream
                 ' position in EcrireFichierLog cannot misplace pending text.
@@ -128,8 +129,8 @@ Namespace Fonctions
                 ' OpenOrCreate plus the seek to the end appends to an existing file. Any error is
                 ' ignored, so a failed write leaves no trace.
                 fs = New IO.FileStream(Fichier, IO.FileMode.OpenOrCreate, IO.FileAccess.Write, IO.FileShare.Read)
-                sw = New IO.StreamWriter(fs, Encodage)
                 fs.Seek(0, IO.SeekOrigin.End)
+                sw = New IO.StreamWriter(fs, Encodage)
                 sw.Write(Texte)
             Catch ex As Exception
                 ' Ne rien faire
