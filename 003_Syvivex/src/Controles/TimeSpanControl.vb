@@ -500,6 +500,9 @@ Namespace MyControls
                 CalculerValeur()
             End If
 
+            ' The field has already been stepped above, so the base class must not step it again.
+            Dim MonEvenement As HandledMouseEventArgs = TryCast(e, HandledMouseEventArgs)
+            If MonEvenement IsNot Nothing Then MonEvenement.Handled = True
             Fonctions.API.HideCaret(Controls(1).Handle)
             MyBase.OnMouseWheel(e)
         End Sub
@@ -638,6 +641,8 @@ Namespace MyControls
                     e.Handled = True
                     e.SuppressKeyPress = True '---- Pour désactiver le comportement normal du keydown
                 End If
+            ElseIf e.KeyCode = Keys.Delete Then
+                e.SuppressKeyPress = True
             End If
 
             MyBase.OnKeyDown(e)
@@ -686,6 +691,8 @@ Namespace MyControls
 
                 FormatChamps = Nothing
                 ' Marked as handled so the base never inserts the character into the text.
+                e.Handled = True
+            Else
                 e.Handled = True
             End If
 
