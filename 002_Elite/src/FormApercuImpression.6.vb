@@ -309,7 +309,7 @@ Partial Public Class FormApercuImpression
                 MonFileStreamPassage = New System.IO.FileStream(Fichiers.ObtenirFichierPassage(Me.MaCourse.PathFichier), System.IO.FileMode.Open, System.IO.FileAccess.Read, System.IO.FileShare.ReadWrite)
                 ' The passage file is read as fixed 52-byte records. Integer division drops a
                 ' partial trailing record, so 1050 bytes gives 20 passages.
-                lnbpassage = CInt(MonFileStreamPassage.Length \ 52)
+                lnbpassage = CInt(MonFileStreamPassage.Length \ Passages.TAILLE_PASSAGE)
                 For l = 0 To lnbpassage - 1
                     lPassageProvisoire = Passages.LirePassage(MonFileStreamPassage, l)
                     ' Passages with TR = -1 bypass the status filter only when flag passages are

@@ -271,7 +271,7 @@ Partial Public Class FormControleHoraire
 
                         ' Passage records are 52 bytes each. A trailing partial record is dropped
                         ' by the integer division.
-                        NbMax = FsPassage.Length \ 52
+                        NbMax = FsPassage.Length \ Passages.TAILLE_PASSAGE
 
                         For j As Integer = 0 To NbMax - 1
 

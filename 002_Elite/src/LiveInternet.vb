@@ -1020,7 +1020,7 @@ Public Class LiveInternet
 
 					' Records are 52 bytes long and any trailing partial record is ignored.
 					' Example: 5230 bytes give 100 records.
-					FinFichierTemp = CInt(swFichierTemp.Length \ 52)
+					FinFichierTemp = CInt(swFichierTemp.Length \ Passages.TAILLE_PASSAGE)
 
 					'Lire le fichier
 					For NumEnregistrement = 0 To FinFichierTemp - 1
