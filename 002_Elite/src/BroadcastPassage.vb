@@ -27,7 +27,7 @@ Public Class BroadcastPassage
                 If Integer.TryParse(MonConcurrent("Info" & CStr(iCST)).ToString, DTpsCumule) Then
                     TpsCumuleSecteur(i) = DTpsCumule
                 Else
-                    TpsCumuleSecteur(i) = 2000000000
+                    TpsCumuleSecteur(i) = Constantes.TEMPS_MAX
                 End If
                 ' Inter columns are numbered from 1, so sector index 0 reads Inter1.
                 TpsSecteur(i) = CInt(MonConcurrent("Inter" & (i + 1).ToString))

@@ -76,7 +76,7 @@ Public Class ConversionHeure
         'Demande d'afficher le temps en :H:M:S:MSEC
 
         'Vérification des données
-        If Temps <= 0 OrElse Temps = 2000000000 Then
+        If Temps <= 0 OrElse Temps = Constantes.TEMPS_MAX Then
             Return "-"
         End If
 
@@ -146,7 +146,7 @@ Public Class ConversionHeure
         'Demande d'afficher le temps en :H:M:S:MSEC
 
         'Vérification des données
-        If Temps <= 0 OrElse Temps = 2000000000 Then
+        If Temps <= 0 OrElse Temps = Constantes.TEMPS_MAX Then
             Return "-"
         End If
 
@@ -266,7 +266,7 @@ Public Class ConversionHeure
         'Demande d'afficher le temps en :HH:M:S
 
         'Vérification
-        If tps <= 0 OrElse tps = 2000000000 Then tps = 0
+        If tps <= 0 OrElse tps = Constantes.TEMPS_MAX Then tps = 0
 
         'Calcule le temps
         Dim sec As Integer = (tps Mod 60000) \ 1000

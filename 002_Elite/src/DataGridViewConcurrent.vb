@@ -1887,9 +1887,9 @@ Public Class DataGridViewConcurrent
                                 If Not MaCourse.MAC3 Then
                                     MeilleurInter = CType(RowConcurrents(i).Item(Columns(j).Name), Integer)
                                     IndexIntercalaire = CType(Columns(j).Name.Substring(5), Integer)
-                                    If Not MeilleurInter = 2000000000 AndAlso MeilleurInter = MaCourse.MeilleurInter(IndexIntercalaire - 1) Then
+                                    If Not MeilleurInter = Constantes.TEMPS_MAX AndAlso MeilleurInter = MaCourse.MeilleurInter(IndexIntercalaire - 1) Then
                                         Me.Rows(i).Cells(j).Style.ForeColor = Color.Purple
-                                    ElseIf Not MeilleurInter = 2000000000 AndAlso MeilleurInter = CType(RowConcurrents(i).Item("MeilleurInter" & IndexIntercalaire), Integer) Then
+                                    ElseIf Not MeilleurInter = Constantes.TEMPS_MAX AndAlso MeilleurInter = CType(RowConcurrents(i).Item("MeilleurInter" & IndexIntercalaire), Integer) Then
                                         Me.Rows(i).Cells(j).Style.ForeColor = Color.Green
                                     Else
                                         Me.Rows(i).Cells(j).Style = Nothing

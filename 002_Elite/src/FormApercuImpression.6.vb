@@ -276,7 +276,7 @@ Partial Public Class FormApercuImpression
             Me.DataTablePassageConcurrent.Columns.Add("TpsCumuleInter" & l.ToString(), GetType(System.Int32))
             ' Missing cumulative splits default to a very large value, so ascending sorts put them
             ' last.
-            Me.DataTablePassageConcurrent.Columns("TpsCumuleInter" & l.ToString()).DefaultValue = 2000000000
+            Me.DataTablePassageConcurrent.Columns("TpsCumuleInter" & l.ToString()).DefaultValue = Constantes.TEMPS_MAX
         Next
 
         For l = 1 To 10

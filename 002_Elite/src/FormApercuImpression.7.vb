@@ -596,10 +596,10 @@ Partial Public Class FormApercuImpression
                     Tps >= CInt(RowPassageConcurrent.Item("intTpsCumule")) Then 'Si premier inter est un canal debut, et qu'il y avait déjà eu un passage
                         Tps = TempsCumule - Tps
                         If Tps <= 0 Then
-                            Tps = 2000000000
+                            Tps = Constantes.TEMPS_MAX
                         End If
                     Else     'Sinon le temps est infini
-                        Tps = 2000000000
+                        Tps = Constantes.TEMPS_MAX
                     End If
                 Else
                     ' Column 45 means the sector runs from the competitor's start. ".000" is
@@ -607,7 +607,7 @@ Partial Public Class FormApercuImpression
                     Tps = ConversionHeure.ToMilliseconde(MonConcurrent.HoraireDepart.ToString("HH:mm:ss.000"))
                     Tps = TempsCumule - Tps
                     If Tps <= 0 Then
-                        Tps = 2000000000
+                        Tps = Constantes.TEMPS_MAX
                     End If
                 End If
                 'saving speed
@@ -628,7 +628,7 @@ Partial Public Class FormApercuImpression
                         RowPassageConcurrent.Item("EstMeilleurInter" & (j + 1).ToString) = False
                     End If
                 Else     'vitesse 
-                    If Tps <> 2000000000 AndAlso Tps <> 0 Then
+                    If Tps <> Constantes.TEMPS_MAX AndAlso Tps <> 0 Then
                         ' Distance times 3600 is divided by milliseconds. Example: 100 over 3600
                         ' ms gives 100.0, which is km/h when the distance is in metres. Speeds
                         ' outside the displayed range drop to 0 and print as "-".

@@ -575,7 +575,7 @@ Partial Public Class FormChronometrage
         End If
 
         'Récupération Passage et configuration concurrent
-        If MonConcurrent.TpsCumule = 2000000000 OrElse MonPassage.TpsCumule > MonConcurrent.TpsCumule Then
+        If MonConcurrent.TpsCumule = Constantes.TEMPS_MAX OrElse MonPassage.TpsCumule > MonConcurrent.TpsCumule Then
             Passages.RemplirPassage(MonPassage, MonConcurrent, AfficherParamCourse, AfficherParamDossier, AfficherCanauxChronometrage)
 
             Position = RechercheIdPassage(IdPassage)

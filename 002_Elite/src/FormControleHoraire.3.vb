@@ -61,12 +61,12 @@ Partial Public Class FormControleHoraire
             MaCourse = Course.LireParamCourse(MesCourses(j))
             If MaCourse.TypeClassement = 0 Then
                 ' Rows whose time equals 2000000000 are excluded, as are hidden ones.
-                MesConcurrentsClassement = MesConcurrentsSpec.dtConcurrents.Select("StatutMasquer = False AND TotalMeilleurTour <> " & 2000000000)
+                MesConcurrentsClassement = MesConcurrentsSpec.dtConcurrents.Select("StatutMasquer = False AND TotalMeilleurTour <> " & Constantes.TEMPS_MAX)
             Else
                 ' Sorted by Position, so row 0 is the leader. With TypeClassement 1, a competitor
                 ' counts as having done the special only with the same TotalNbTour as row 0.
                 ' TypeClassement values other than 0 and 1 count nobody.
-                MesConcurrentsClassement = MesConcurrentsSpec.dtConcurrents.Select("StatutMasquer = False AND TotalNbTour <> 0 AND TotalTpsCumule <> " & 2000000000, "Position")
+                MesConcurrentsClassement = MesConcurrentsSpec.dtConcurrents.Select("StatutMasquer = False AND TotalNbTour <> 0 AND TotalTpsCumule <> " & Constantes.TEMPS_MAX, "Position")
             End If
 
             For i = 0 To MesConcurrentsClassement.Length - 1
@@ -194,9 +194,9 @@ Partial Public Class FormControleHoraire
 
             MaCourse = Course.LireParamCourse(MesCourses(j))
             If MaCourse.TypeClassement = 0 Then
-                MesConcurrentsClassement = MesConcurrentsSpec.dtConcurrents.Select("StatutMasquer = False AND TotalMeilleurTour <> " & 2000000000)
+                MesConcurrentsClassement = MesConcurrentsSpec.dtConcurrents.Select("StatutMasquer = False AND TotalMeilleurTour <> " & Constantes.TEMPS_MAX)
             Else
-                MesConcurrentsClassement = MesConcurrentsSpec.dtConcurrents.Select("StatutMasquer = False AND TotalNbTour <> 0 AND TotalTpsCumule <> " & 2000000000, "Position")
+                MesConcurrentsClassement = MesConcurrentsSpec.dtConcurrents.Select("StatutMasquer = False AND TotalNbTour <> 0 AND TotalTpsCumule <> " & Constantes.TEMPS_MAX, "Position")
             End If
 
             For i = 0 To MesConcurrentsClassement.Length - 1

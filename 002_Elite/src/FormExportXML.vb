@@ -867,7 +867,7 @@ Public Class FormExportXML
 
                             ' When TotalTpsCumule equals 2000000000, race_time is left empty and
                             ' lap_delay is the leader's full lap count, formatted "0.##".
-                            If LesConcurrentsTrieAll(IndexConcurrent).TotalTpsCumule <> 2000000000 Then
+                            If LesConcurrentsTrieAll(IndexConcurrent).TotalTpsCumule <> Constantes.TEMPS_MAX Then
                                 If LesConcurrentsTrieAll(IndexConcurrent).Statut = 0 Then
                                     myXmlElementClassement.SetAttribute("race_time", LesConcurrentsTrieAll(IndexConcurrent).TotalTpsCumule.ToString)
                                     ' lap_delay is the first row's laps minus this row's, where

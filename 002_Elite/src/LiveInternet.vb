@@ -734,7 +734,7 @@ Public Class LiveInternet
 								' A leading "-" in the gap gets the overall-best style.
 								' TpsCumule equal to 2000000000 is the no-time marker and is
 								' skipped.
-								If RowConcurrents(i).TpsCumule <> 2000000000 AndAlso RowConcurrents(i).Ecart1er <> "" AndAlso RowConcurrents(i).Ecart1er.Chars(0) = "-"c Then
+								If RowConcurrents(i).TpsCumule <> Constantes.TEMPS_MAX AndAlso RowConcurrents(i).Ecart1er <> "" AndAlso RowConcurrents(i).Ecart1er.Chars(0) = "-"c Then
 									ChampStyleCell = "BestTimeOverall"
 								End If
 							End If
@@ -772,7 +772,7 @@ Public Class LiveInternet
 								If Not MaCourse Is Nothing Then
 									' 2000000000 is the no-time marker. Such cells get no
 									' best-time style.
-									If CInt(RowConcurrents(i)(MonModeleColonne(j).NomColonne)) <> 2000000000 Then
+									If CInt(RowConcurrents(i)(MonModeleColonne(j).NomColonne)) <> Constantes.TEMPS_MAX Then
 										If CInt(RowConcurrents(i)(MonModeleColonne(j).NomColonne)) = MaCourse.MeilleurInter(CInt(MonModeleColonne(j).NomColonne.Substring(5)) - 1) Then
 											ChampStyleCell = "BestTimeOverall"
 										ElseIf CInt(RowConcurrents(i)(MonModeleColonne(j).NomColonne)) = CInt(RowConcurrents(i)("Meilleur" & MonModeleColonne(j).NomColonne)) Then
@@ -1038,7 +1038,7 @@ Public Class LiveInternet
 								' MeilleurTour starts at the no-time marker 2000000000. The
 								' first stage replaces it, and later stages add to it, so it
 								' ends up holding the total time.
-								If UnConcurrent.MeilleurTour = 2000000000 Then
+								If UnConcurrent.MeilleurTour = Constantes.TEMPS_MAX Then
 									UnConcurrent.MeilleurTour = UnPassage.TpsTour
 								Else
 									UnConcurrent.MeilleurTour += UnPassage.TpsTour
@@ -1095,7 +1095,7 @@ Public Class LiveInternet
 						.Ecart1er = "-"
 						.EcartPrec = "-"
 						.Ecart = "-"
-					ElseIf .TotalMeilleurTour <> 2000000000 Then
+					ElseIf .TotalMeilleurTour <> Constantes.TEMPS_MAX Then
 						.Ecart1er = ConversionHeure.FromMillseconde(Result(NumLigne).TotalMeilleurTour - Result(0).TotalMeilleurTour, ConversionHeure.AfficherFormat.SansLesZeros, ConversionHeure.PrecisionTemps.Millieme)
 						.EcartPrec = ConversionHeure.FromMillseconde(Result(NumLigne).TotalMeilleurTour - Result(NumLigne - 1).TotalMeilleurTour, ConversionHeure.AfficherFormat.SansLesZeros, ConversionHeure.PrecisionTemps.Millieme)
 						.Ecart = .Ecart1er

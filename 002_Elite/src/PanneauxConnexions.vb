@@ -248,18 +248,18 @@ Public Class PanneauxConnexions
                             If _MonDossier.MesCanauxChronometrage.Type = 1 Then
                                 With MesPanneaux.MonPanneau(i).Configuration.ModelePanneau(_IndexModele)
                                     If .AfficherPassageTour = False Then
-                                        _RowConcurrentsPassageArrivee(i) = _MesConcurrents.dtConcurrents.Select("StatutMasquer=False AND NbStand = 0 AND TotalMeilleurTour<>" & 2000000000, "TpsCumulePassage DESC")
+                                        _RowConcurrentsPassageArrivee(i) = _MesConcurrents.dtConcurrents.Select("StatutMasquer=False AND NbStand = 0 AND TotalMeilleurTour<>" & Constantes.TEMPS_MAX, "TpsCumulePassage DESC")
                                     Else
-                                        _RowConcurrentsPassageArrivee(i) = _MesConcurrents.dtConcurrents.Select("StatutMasquer=False AND NbStand = 0 AND TotalMeilleurTour<>" & 2000000000 & " AND TotalNbTour=" & .PassageTour, "TpsCumulePassage DESC")
+                                        _RowConcurrentsPassageArrivee(i) = _MesConcurrents.dtConcurrents.Select("StatutMasquer=False AND NbStand = 0 AND TotalMeilleurTour<>" & Constantes.TEMPS_MAX & " AND TotalNbTour=" & .PassageTour, "TpsCumulePassage DESC")
                                     End If
                                 End With
                                 CalculerNbConcurrentsArriveTempsTournant(i)
                             Else
                                 With MesPanneaux.MonPanneau(i).Configuration.ModelePanneau(_IndexModele)
                                     If .AfficherPassageTour = False Then
-                                        _RowConcurrentsPassageArrivee(i) = _MesConcurrents.dtConcurrents.Select("StatutMasquer=False AND TotalTpsCumule<>" & 2000000000, "TpsCumulePassage DESC")
+                                        _RowConcurrentsPassageArrivee(i) = _MesConcurrents.dtConcurrents.Select("StatutMasquer=False AND TotalTpsCumule<>" & Constantes.TEMPS_MAX, "TpsCumulePassage DESC")
                                     Else
-                                        _RowConcurrentsPassageArrivee(i) = _MesConcurrents.dtConcurrents.Select("StatutMasquer=False AND TotalTpsCumule<>" & 2000000000 & " AND TotalNbTour=" & .PassageTour, "TpsCumulePassage DESC")
+                                        _RowConcurrentsPassageArrivee(i) = _MesConcurrents.dtConcurrents.Select("StatutMasquer=False AND TotalTpsCumule<>" & Constantes.TEMPS_MAX & " AND TotalNbTour=" & .PassageTour, "TpsCumulePassage DESC")
                                     End If
                                 End With
                                 _RowConcurrentsPassageDepart(i) = _RowConcurrentsPassageArrivee(i)
@@ -270,11 +270,11 @@ Public Class PanneauxConnexions
                                 With MesPanneaux.MonPanneau(i).Configuration.ModelePanneau(_IndexModele)
                                     Dim RowConcurrents As List(Of DataSetElite.ConcurentsRow) = New List(Of DataSetElite.ConcurentsRow)()
                                     If .AfficherPassageTour = False Then
-                                        RowConcurrents.AddRange(_MesConcurrents.dtConcurrents.Select("StatutMasquer=False AND NbStand = 0 AND TotalMeilleurTour<>" & 2000000000 & " AND TotalTpsCumule<" & TempsCourse, "TpsCumulePassage DESC"))
-                                        RowConcurrents.AddRange(_MesConcurrents.dtConcurrents.Select("StatutMasquer=False AND NbStand = 0 AND TotalMeilleurTour<>" & 2000000000 & " AND TotalTpsCumule>=" & TempsCourse, "TpsCumulePassage DESC"))
+                                        RowConcurrents.AddRange(_MesConcurrents.dtConcurrents.Select("StatutMasquer=False AND NbStand = 0 AND TotalMeilleurTour<>" & Constantes.TEMPS_MAX & " AND TotalTpsCumule<" & TempsCourse, "TpsCumulePassage DESC"))
+                                        RowConcurrents.AddRange(_MesConcurrents.dtConcurrents.Select("StatutMasquer=False AND NbStand = 0 AND TotalMeilleurTour<>" & Constantes.TEMPS_MAX & " AND TotalTpsCumule>=" & TempsCourse, "TpsCumulePassage DESC"))
                                     Else
-                                        RowConcurrents.AddRange(_MesConcurrents.dtConcurrents.Select("StatutMasquer=False AND NbStand = 0 AND TotalMeilleurTour<>" & 2000000000 & " AND TotalTpsCumule<" & TempsCourse & " AND TotalNbTour=" & .PassageTour, "TpsCumulePassage DESC"))
-                                        RowConcurrents.AddRange(_MesConcurrents.dtConcurrents.Select("StatutMasquer=False AND NbStand = 0 AND TotalMeilleurTour<>" & 2000000000 & " AND TotalTpsCumule>=" & TempsCourse & " AND TotalNbTour=" & .PassageTour, "TpsCumulePassage DESC"))
+                                        RowConcurrents.AddRange(_MesConcurrents.dtConcurrents.Select("StatutMasquer=False AND NbStand = 0 AND TotalMeilleurTour<>" & Constantes.TEMPS_MAX & " AND TotalTpsCumule<" & TempsCourse & " AND TotalNbTour=" & .PassageTour, "TpsCumulePassage DESC"))
+                                        RowConcurrents.AddRange(_MesConcurrents.dtConcurrents.Select("StatutMasquer=False AND NbStand = 0 AND TotalMeilleurTour<>" & Constantes.TEMPS_MAX & " AND TotalTpsCumule>=" & TempsCourse & " AND TotalNbTour=" & .PassageTour, "TpsCumulePassage DESC"))
                                     End If
                                     _RowConcurrentsPassageArrivee(i) = RowConcurrents.ToArray()
                                 End With
@@ -283,11 +283,11 @@ Public Class PanneauxConnexions
                                 With MesPanneaux.MonPanneau(i).Configuration.ModelePanneau(_IndexModele)
                                     Dim RowConcurrents As List(Of DataSetElite.ConcurentsRow) = New List(Of DataSetElite.ConcurentsRow)()
                                     If .AfficherPassageTour = False Then
-                                        RowConcurrents.AddRange(_MesConcurrents.dtConcurrents.Select("StatutMasquer=False AND TotalTpsCumule<>" & 2000000000 & " AND TotalTpsCumule<" & TempsCourse, "TpsCumulePassage DESC"))
-                                        RowConcurrents.AddRange(_MesConcurrents.dtConcurrents.Select("StatutMasquer=False AND TotalTpsCumule<>" & 2000000000 & " AND TotalTpsCumule>=" & TempsCourse, "TpsCumulePassage DESC"))
+                                        RowConcurrents.AddRange(_MesConcurrents.dtConcurrents.Select("StatutMasquer=False AND TotalTpsCumule<>" & Constantes.TEMPS_MAX & " AND TotalTpsCumule<" & TempsCourse, "TpsCumulePassage DESC"))
+                                        RowConcurrents.AddRange(_MesConcurrents.dtConcurrents.Select("StatutMasquer=False AND TotalTpsCumule<>" & Constantes.TEMPS_MAX & " AND TotalTpsCumule>=" & TempsCourse, "TpsCumulePassage DESC"))
                                     Else
-                                        RowConcurrents.AddRange(_MesConcurrents.dtConcurrents.Select("StatutMasquer=False AND TotalTpsCumule<>" & 2000000000 & " AND TotalTpsCumule<" & TempsCourse & " AND TotalNbTour=" & .PassageTour, "TpsCumulePassage DESC"))
-                                        RowConcurrents.AddRange(_MesConcurrents.dtConcurrents.Select("StatutMasquer=False AND TotalTpsCumule<>" & 2000000000 & " AND TotalTpsCumule>=" & TempsCourse & " AND TotalNbTour=" & .PassageTour, "TpsCumulePassage DESC"))
+                                        RowConcurrents.AddRange(_MesConcurrents.dtConcurrents.Select("StatutMasquer=False AND TotalTpsCumule<>" & Constantes.TEMPS_MAX & " AND TotalTpsCumule<" & TempsCourse & " AND TotalNbTour=" & .PassageTour, "TpsCumulePassage DESC"))
+                                        RowConcurrents.AddRange(_MesConcurrents.dtConcurrents.Select("StatutMasquer=False AND TotalTpsCumule<>" & Constantes.TEMPS_MAX & " AND TotalTpsCumule>=" & TempsCourse & " AND TotalNbTour=" & .PassageTour, "TpsCumulePassage DESC"))
                                     End If
                                     _RowConcurrentsPassageArrivee(i) = RowConcurrents.ToArray()
                                     _RowConcurrentsPassageDepart(i) = _RowConcurrentsPassageArrivee(i)
@@ -313,9 +313,9 @@ Public Class PanneauxConnexions
                 Dim NbConcurrents As Object
                 Dim NbConcurrentsArriveeTempsTournant As Integer
                 If .AfficherPassageTour = False Then
-                    NbConcurrents = _MesConcurrents.dtConcurrents.Compute("Count(Position)", "StatutMasquer=False AND NbStand = 0 AND TotalMeilleurTour<>" & 2000000000 & " AND TempsTournant<" & _TempoTempsTournant)
+                    NbConcurrents = _MesConcurrents.dtConcurrents.Compute("Count(Position)", "StatutMasquer=False AND NbStand = 0 AND TotalMeilleurTour<>" & Constantes.TEMPS_MAX & " AND TempsTournant<" & _TempoTempsTournant)
                 Else
-                    NbConcurrents = _MesConcurrents.dtConcurrents.Compute("Count(Position)", "StatutMasquer=False AND NbStand = 0 AND TotalMeilleurTour<>" & 2000000000 & " AND TempsTournant<" & _TempoTempsTournant & " AND TotalNbTour=" & .PassageTour)
+                    NbConcurrents = _MesConcurrents.dtConcurrents.Compute("Count(Position)", "StatutMasquer=False AND NbStand = 0 AND TotalMeilleurTour<>" & Constantes.TEMPS_MAX & " AND TempsTournant<" & _TempoTempsTournant & " AND TotalNbTour=" & .PassageTour)
                 End If
                 If NbConcurrents Is DBNull.Value Then
                     NbConcurrentsArriveeTempsTournant = 0
@@ -328,10 +328,10 @@ Public Class PanneauxConnexions
                     If _MaCourse.ResetTempsCourseStop = False Then
                         If .AfficherPassageTour = False Then
                             RowConcurrents.AddRange(_MesConcurrents.dtConcurrents.Select("StatutMasquer=False AND NbStand = 1", "TpsCumulePassage DESC"))
-                            RowConcurrents.AddRange(_MesConcurrents.dtConcurrents.Select("StatutMasquer=False AND NbStand = 0 AND TotalMeilleurTour<>" & 2000000000 & " AND TempsTournant<" & _TempoTempsTournant, "TpsCumulePassage DESC"))
+                            RowConcurrents.AddRange(_MesConcurrents.dtConcurrents.Select("StatutMasquer=False AND NbStand = 0 AND TotalMeilleurTour<>" & Constantes.TEMPS_MAX & " AND TempsTournant<" & _TempoTempsTournant, "TpsCumulePassage DESC"))
                         Else
                             RowConcurrents.AddRange(_MesConcurrents.dtConcurrents.Select("StatutMasquer=False AND NbStand = 1 AND TotalNbTour=" & .PassageTour, "TpsCumulePassage DESC"))
-                            RowConcurrents.AddRange(_MesConcurrents.dtConcurrents.Select("StatutMasquer=False AND NbStand = 0 AND TotalMeilleurTour<>" & 2000000000 & " AND TempsTournant<" & _TempoTempsTournant & " AND TotalNbTour=" & .PassageTour, "TpsCumulePassage DESC"))
+                            RowConcurrents.AddRange(_MesConcurrents.dtConcurrents.Select("StatutMasquer=False AND NbStand = 0 AND TotalMeilleurTour<>" & Constantes.TEMPS_MAX & " AND TempsTournant<" & _TempoTempsTournant & " AND TotalNbTour=" & .PassageTour, "TpsCumulePassage DESC"))
                         End If
                         _RowConcurrentsPassageDepart(Index) = RowConcurrents.ToArray()
                     Else
@@ -339,14 +339,14 @@ Public Class PanneauxConnexions
                         TempsCourse = Math.Floor(_MaCourse.DateHeureDrapeauVert.TimeOfDay.TotalMilliseconds)
                         If .AfficherPassageTour = False Then
                             RowConcurrents.AddRange(_MesConcurrents.dtConcurrents.Select("StatutMasquer=False AND NbStand = 1 AND TotalTpsCumule<" & TempsCourse, "TpsCumulePassage DESC"))
-                            RowConcurrents.AddRange(_MesConcurrents.dtConcurrents.Select("StatutMasquer=False AND NbStand = 0 AND TotalMeilleurTour<>" & 2000000000 & " AND TotalTpsCumule<" & TempsCourse & " AND TempsTournant<" & _TempoTempsTournant, "TpsCumulePassage DESC"))
+                            RowConcurrents.AddRange(_MesConcurrents.dtConcurrents.Select("StatutMasquer=False AND NbStand = 0 AND TotalMeilleurTour<>" & Constantes.TEMPS_MAX & " AND TotalTpsCumule<" & TempsCourse & " AND TempsTournant<" & _TempoTempsTournant, "TpsCumulePassage DESC"))
                             RowConcurrents.AddRange(_MesConcurrents.dtConcurrents.Select("StatutMasquer=False AND NbStand = 1 AND TotalTpsCumule>=" & TempsCourse, "TpsCumulePassage DESC"))
-                            RowConcurrents.AddRange(_MesConcurrents.dtConcurrents.Select("StatutMasquer=False AND NbStand = 0 AND TotalMeilleurTour<>" & 2000000000 & " AND TotalTpsCumule>=" & TempsCourse & " AND TempsTournant<" & _TempoTempsTournant, "TpsCumulePassage DESC"))
+                            RowConcurrents.AddRange(_MesConcurrents.dtConcurrents.Select("StatutMasquer=False AND NbStand = 0 AND TotalMeilleurTour<>" & Constantes.TEMPS_MAX & " AND TotalTpsCumule>=" & TempsCourse & " AND TempsTournant<" & _TempoTempsTournant, "TpsCumulePassage DESC"))
                         Else
                             RowConcurrents.AddRange(_MesConcurrents.dtConcurrents.Select("StatutMasquer=False AND NbStand = 1 AND TotalTpsCumule<" & TempsCourse & " AND TotalNbTour=" & .PassageTour, "TpsCumulePassage DESC"))
-                            RowConcurrents.AddRange(_MesConcurrents.dtConcurrents.Select("StatutMasquer=False AND NbStand = 0 AND TotalMeilleurTour<>" & 2000000000 & " AND TotalTpsCumule<" & TempsCourse & " AND TempsTournant<" & _TempoTempsTournant & " AND TotalNbTour=" & .PassageTour, "TpsCumulePassage DESC"))
+                            RowConcurrents.AddRange(_MesConcurrents.dtConcurrents.Select("StatutMasquer=False AND NbStand = 0 AND TotalMeilleurTour<>" & Constantes.TEMPS_MAX & " AND TotalTpsCumule<" & TempsCourse & " AND TempsTournant<" & _TempoTempsTournant & " AND TotalNbTour=" & .PassageTour, "TpsCumulePassage DESC"))
                             RowConcurrents.AddRange(_MesConcurrents.dtConcurrents.Select("StatutMasquer=False AND NbStand = 1 AND TotalTpsCumule>=" & TempsCourse & " AND TotalNbTour=" & .PassageTour, "TpsCumulePassage DESC"))
-                            RowConcurrents.AddRange(_MesConcurrents.dtConcurrents.Select("StatutMasquer=False AND NbStand = 0 AND TotalMeilleurTour<>" & 2000000000 & " AND TotalTpsCumule>=" & TempsCourse & " AND TempsTournant<" & _TempoTempsTournant & " AND TotalNbTour=" & .PassageTour, "TpsCumulePassage DESC"))
+                            RowConcurrents.AddRange(_MesConcurrents.dtConcurrents.Select("StatutMasquer=False AND NbStand = 0 AND TotalMeilleurTour<>" & Constantes.TEMPS_MAX & " AND TotalTpsCumule>=" & TempsCourse & " AND TempsTournant<" & _TempoTempsTournant & " AND TotalNbTour=" & .PassageTour, "TpsCumulePassage DESC"))
                         End If
                         _RowConcurrentsPassageDepart(Index) = RowConcurrents.ToArray()
                     End If
