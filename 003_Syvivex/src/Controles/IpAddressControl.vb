@@ -403,11 +403,9 @@ Namespace MyControls
                     _ResetNombreSaisie = False
                     CalculerValeur()   'set the value
                 End If
-                ' Every character is marked handled, so the edit never inserts it.
-                e.Handled = True
-            Else
-                e.Handled = True
             End If
+            ' Every character is marked handled, so the edit never inserts it.
+            e.Handled = True
             MyBase.OnKeyPress(e)
 
         End Sub

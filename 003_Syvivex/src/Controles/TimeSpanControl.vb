@@ -690,11 +690,9 @@ Namespace MyControls
                 End If
 
                 FormatChamps = Nothing
-                ' Marked as handled so the base never inserts the character into the text.
-                e.Handled = True
-            Else
-                e.Handled = True
             End If
+            ' Marked as handled so the base never inserts the character into the text.
+            e.Handled = True
 
             MyBase.OnKeyPress(e)
         End Sub
