@@ -154,8 +154,9 @@ End Class
       'Sauvegarder Array de bytes dans Bitmap
       If Value IsNot Nothing Then
         Using ms As New MemoryStream(Value)
-          Using tmp As New Bitmap(ms)
-            _Image = New Bitmap(tmp)
+          ' A bitmap needs its stream for as long as it lives, so the copy is kept instead.
+          Using ImageLue As New Bitmap(ms)
+            _Image = New Bitmap(ImageLue)
           End Using
         End Using
       Else
