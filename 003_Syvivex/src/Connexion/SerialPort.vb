@@ -580,21 +580,21 @@ Public Class SerialPort
     ' The token's countdown starts here, once for the whole call, while Task.Delay restarts on
     ' every pass.
     Using TokenSource As New Threading.CancellationTokenSource(TimeOut)
-    Dim ReadTask As Task(Of Integer)
+      Dim ReadTask As Task(Of Integer)
 
-    Dim TotalBytesRead As Integer = 0
+      Dim TotalBytesRead As Integer = 0
 
-    Do 'loop until all NbBytes are read or timeout
-      ReadTask = Me.BaseStream.ReadAsync(Flow, TotalBytesRead, Flow.Length - TotalBytesRead, TokenSource.Token)
-      Dim TacheTerminee As Task = Await Task.WhenAny(ReadTask, Task.Delay(TimeOut))
-      If TacheTerminee Is ReadTask Then
-        TotalBytesRead += ReadTask.Result
-      Else
-        TokenSource.Cancel()
-        ' Setting NbOctets to the count read so far ends the loop.
-        NbOctets = TotalBytesRead
-      End If
-    Loop While NbOctets <> TotalBytesRead 'nbread determines whether a timeout occurred.
+      Do 'loop until all NbBytes are read or timeout
+        ReadTask = Me.BaseStream.ReadAsync(Flow, TotalBytesRead, Flow.Length - TotalBytesRead, TokenSource.Token)
+        Dim TacheTerminee As Task = Await Task.WhenAny(ReadTask, Task.Delay(TimeOut))
+        If TacheTerminee Is ReadTask Then
+          TotalBytesRead += ReadTask.Result
+        Else
+          TokenSource.Cancel()
+          ' Setting NbOctets to the count read so far ends the loop.
+          NbOctets = TotalBytesRead
+        End If
+      Loop While NbOctets <> TotalBytesRead 'nbread determines whether a timeout occurred.
     End Using
 
     Return Flow
