@@ -413,11 +413,6 @@ Partial Public Class FormApercuImpression
                                 If lComplet2 Then
                                     lArrivee(lConc)(lIndex) = True
                                     lComplet = True
-                                Else
-                                    If lComplet1 AndAlso lArrivee(lConc)(lIndex) = True Then
-                                        lArrivee(lConc)(lIndex) = False
-                                        lComplet = False
-                                    End If
                                 End If
                             End If
                         End If
