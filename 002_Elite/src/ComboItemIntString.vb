@@ -56,8 +56,7 @@ Public Class ComboItemIntString
     Return list.ToArray
   End Function
   ''' <summary>
-  ''' From index 5 on, the Ids no longer follow list order (index 5 has Id 2), so read the chosen
-  ''' item's Id rather than SelectedIndex.
+  ''' Each Id is the ConversionHeure.PrecisionTemps value of its item, the same as its index.
   ''' </summary>
   Public Shared Function RetourneChampsPrecisionTemps() As ComboItemIntString()
     Dim list As New List(Of ComboItemIntString)
@@ -67,8 +66,8 @@ Public Class ComboItemIntString
       .Add(New ComboItemIntString(2, My.Resources.lang.Dixieme))
       .Add(New ComboItemIntString(3, My.Resources.lang.Seconde))
       .Add(New ComboItemIntString(4, My.Resources.lang.Centieme + " (" + My.Resources.lang.Arrondi + ")"))
-      .Add(New ComboItemIntString(2, My.Resources.lang.Dixieme + " (" + My.Resources.lang.Arrondi + ")"))
-      .Add(New ComboItemIntString(3, My.Resources.lang.Seconde + " (" + My.Resources.lang.Arrondi + ")"))
+      .Add(New ComboItemIntString(5, My.Resources.lang.Dixieme + " (" + My.Resources.lang.Arrondi + ")"))
+      .Add(New ComboItemIntString(6, My.Resources.lang.Seconde + " (" + My.Resources.lang.Arrondi + ")"))
     End With
     Return list.ToArray
   End Function

@@ -150,6 +150,9 @@ Public Class ConversionHeure
             Return "-"
         End If
 
+        ' Rounded as in FromMillseconde, before the split into units.
+        Temps = RetournePrecision(Temps, Precision)
+
         'Calcule le temps
         Dim s As String
         Dim msec As Integer = Temps Mod 1000
@@ -195,9 +198,9 @@ Public Class ConversionHeure
         'Enlever l'excédent selon la précision voulue
         If Precision = PrecisionTemps.Millieme Then
             Return s
-        ElseIf Precision = PrecisionTemps.Centieme Then
+        ElseIf Precision = PrecisionTemps.Centieme OrElse Precision = PrecisionTemps.CentiemeArrondi Then
             Return s.Substring(0, s.Length - 1)
-        ElseIf Precision = PrecisionTemps.Dixieme Then
+        ElseIf Precision = PrecisionTemps.Dixieme OrElse Precision = PrecisionTemps.DixiemeArrondi Then
             Return s.Substring(0, s.Length - 2)
         Else
             Return s.Substring(0, s.Length - 3)

@@ -142,9 +142,10 @@ Partial Public Class FormApercuImpression
                         Else
                             ' A block is split across pages only when at least 5 lines remain.
                             ' With fewer lines, or when ImprimerPassagesConcurrentMemePage is
-                            ' True, the whole block moves to the next page.
+                            ' True, the whole block moves to the next page, unless the page holds
+                            ' that block alone: a block taller than a page is split even then.
                             If NbLignesTypeTransfert >= 5 Then
-                                If Me.ImprimerPassagesConcurrentMemePage = False OrElse ListRowConcurrent.Count = 0 Then
+                                If Me.ImprimerPassagesConcurrentMemePage = False OrElse ListRowConcurrent.Count = LigneTour Then
                                     ListDebutTour.Add(Position)
                                     If InfoPremierPassage Then
                                         Position = Position + NbLignesTypeTransfert - 3

@@ -558,11 +558,11 @@ Partial Class FormControleHoraire
             End If
         Else
             ' When both cells are empty, this edit is overridden below and focus ends on the time
-            ' cell.
+            ' cell. The grid refuses a change of current cell while it validates a row, so the
+            ' move waits until the validation is over.
             e.Cancel = True
             myRow.ErrorText = My.Resources.lang.MsgNombreInvalide
-            dgvConfigurationListeCH.CurrentCell = myRow.Cells("ColConfigurationCHReel")
-            dgvConfigurationListeCH.BeginEdit(True)
+            Me.BeginInvoke(New Action(Sub() EditerCellule(myRow.Cells("ColConfigurationCHReel"))))
         End If
 
         If myRow.Cells("ColConfigurationTemps").Value IsNot Nothing Then
@@ -573,10 +573,14 @@ Partial Class FormControleHoraire
         Else
             e.Cancel = True
             myRow.ErrorText = My.Resources.lang.MsgNombreInvalide
-            dgvConfigurationListeCH.CurrentCell = myRow.Cells("ColConfigurationTemps")
-            dgvConfigurationListeCH.BeginEdit(True)
+            Me.BeginInvoke(New Action(Sub() EditerCellule(myRow.Cells("ColConfigurationTemps"))))
         End If
 
+    End Sub
+
+    Private Sub EditerCellule(ByVal Cellule As DataGridViewCell)
+        dgvConfigurationListeCH.CurrentCell = Cellule
+        dgvConfigurationListeCH.BeginEdit(True)
     End Sub
 
     Private Sub dgvConfigurationListeCH_SelectionChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dgvConfigurationListeCH.SelectionChanged

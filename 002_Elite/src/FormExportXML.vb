@@ -282,7 +282,7 @@ Public Class FormExportXML
             Next
 
             'Ajout de la dernière section
-            myXmlElementHoraires.AppendChild(myXmlElementDates)
+            If myXmlElementDates IsNot Nothing Then myXmlElementHoraires.AppendChild(myXmlElementDates)
             XmlNomFichier.AppendChild(myXmlElementHoraires)
 
             'Création du fichier sur le hard disk
@@ -293,6 +293,8 @@ Public Class FormExportXML
             XmlNomFichier.Save(LectureFichier)
 
         Catch Ex As Exception
+            TraceApp.Ecrire(Ex)
+            MessageBox.Show(Ex.Message, My.Resources.lang.MsgErreur, MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         Finally
             If LectureFichier IsNot Nothing Then LectureFichier.Close()
@@ -755,6 +757,9 @@ Public Class FormExportXML
 
             'Boucle des fichiers Compris la course ou la fusion
             For IndexFichier = 0 To LesFichiers.Count - 1
+                ' A path that is neither a race nor a merge, such as a folder, reads no competitors
+                ' and writes no file.
+                MesConcurrents = Nothing
 
                 ' The kind of entry is chosen from a case-sensitive substring of its path, and
                 ' "Race" is tested first. A path containing both words is therefore read as a
@@ -772,7 +777,7 @@ Public Class FormExportXML
                     MesConcurrents = New Concurrents(Fichiers.ObtenirFichierConcurrent(MaFusion.PathFichier))
 
                     'Récupères les données de la course
-                    If MaFusion.FichiersCourses.Contains("Race") Then
+                    If MaFusion.FichiersCourses.Last.Contains("Race") Then
                         ' A merge takes its race settings from the last file in its source list.
                         ' That file is looked up by name alone in the merge's own directory.
                         MaCourse = Course.LireParamCourse(IO.Path.GetDirectoryName(LesFichiers(IndexFichier)) & "\" & IO.Path.GetFileName(MaFusion.FichiersCourses.Last))
@@ -967,12 +972,13 @@ Public Class FormExportXML
                     ' the position of the path in the ticked list plus one. Paths that produce no
                     ' file still use up a number.
                     myXmlDocument.Save(LectureFichier)
+                    LectureFichier.Close()
                 End If
             Next
 
         Catch Ex As Exception
-            ' Unlike the other generators, an error here is traced, and it ends the whole FIM
-            ' export, including the remaining legs.
+            ' Unlike the per-file FFSA generators, an error here is traced, and it ends the whole
+            ' FIM export, including the remaining legs.
             TraceApp.Ecrire(Ex)
 
         Finally

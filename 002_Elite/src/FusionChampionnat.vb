@@ -180,8 +180,8 @@ Imports System.Xml.Serialization
         'Supprimer tous les points des concurrents de la fusion
         If SupprimeConcurrentFusion Then
             ' Clearing drops every merged row, so competitors are re-created from the rounds.
-            ' Otherwise rows are kept and only Points and VitesseMoyTotal are reset, which keeps
-            ' their penalties.
+            ' Otherwise rows are kept and only Points, VitesseMoyTotal and the result count NbStand
+            ' are reset, which keeps their penalties.
             MesConcurrentsFusion.dtConcurrents.Clear()
         Else
             RowCourseConcurrentsInscrit = MesConcurrentsFusion.dtConcurrents.Select()
@@ -189,6 +189,7 @@ Imports System.Xml.Serialization
                 RowCourseConcurrentsInscrit(i).BeginEdit()
                 RowCourseConcurrentsInscrit(i).Points = 0
                 RowCourseConcurrentsInscrit(i).VitesseMoyTotal = 0
+                RowCourseConcurrentsInscrit(i).NbStand = 0
                 RowCourseConcurrentsInscrit(i).EndEdit()
             Next
         End If

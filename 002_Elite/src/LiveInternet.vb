@@ -99,16 +99,16 @@ Public Class LiveInternet
 	Public Shared Function LireModeleColonneInternet(ByVal fichier As String) As DataGridViewConcurrent.PoliceTexte()
 		Dim MonModeleColonneTemp As DataGridViewConcurrent.PoliceTexte() = CType(XmlSerialiser.Lire(fichier, GetType(DataGridViewConcurrent.PoliceTexte())), DataGridViewConcurrent.PoliceTexte())
 		If MonModeleColonneTemp Is Nothing Then
-			Dim RepertoireTemp As String = Fichiers.ObtenirRepertoireSousChaine(fichier, "Config")
+			' The folder constants are full paths, so they are looked for in the full path of the
+			' file. Each ends with its backslash, so BestLap does not match BestLap3. A path
+			' matching none of them gets the Distance defaults.
+			Dim RepertoireTemp As String = fichier
 
-			' IndexOf is a substring test. If one folder constant is contained in another, the
-			' first match in this order wins. A path matching none of them gets the Distance
-			' defaults.
-			If RepertoireTemp.IndexOf(Constantes.REPERTOIRE_MODELE_INTERNET_MT) <> -1 Then
+			If RepertoireTemp.IndexOf(Constantes.REPERTOIRE_MODELE_INTERNET_MT & "\") <> -1 Then
 				MonModeleColonneTemp = GetDefaultModeleMT()
-			ElseIf RepertoireTemp.IndexOf(Constantes.REPERTOIRE_MODELE_INTERNET_MT3) <> -1 Then
+			ElseIf RepertoireTemp.IndexOf(Constantes.REPERTOIRE_MODELE_INTERNET_MT3 & "\") <> -1 Then
 				MonModeleColonneTemp = GetDefaultModeleMT3()
-			ElseIf RepertoireTemp.IndexOf(Constantes.REPERTOIRE_MODELE_INTERNET_NT) <> -1 Then
+			ElseIf RepertoireTemp.IndexOf(Constantes.REPERTOIRE_MODELE_INTERNET_NT & "\") <> -1 Then
 				MonModeleColonneTemp = GetDefaultModeleNT()
 			Else
 				MonModeleColonneTemp = GetDefaultModeleDistance()
@@ -497,6 +497,8 @@ Public Class LiveInternet
 				MonModeleColonne = LireModeleColonneInternet(Constantes.REPERTOIRE_MODELE_INTERNET_MT & "\" & Me.ModelesMTParDefaut & ".xml")
 			ElseIf MaCourse.TypeClassement = ModeGestionCourse.MT3 Then
 				MonModeleColonne = LireModeleColonneInternet(Constantes.REPERTOIRE_MODELE_INTERNET_MT3 & "\" & Me.ModelesMT3ParDefaut & ".xml")
+			ElseIf MaCourse.TypeClassement = Constantes.TypeClassement.Distance Then
+				MonModeleColonne = LireModeleColonneInternet(Constantes.REPERTOIRE_MODELE_INTERNET_DISTANCE & "\" & Me.ModelesDistanceParDefaut & ".xml")
 			Else
 				MonModeleColonne = LireModeleColonneInternet(Constantes.REPERTOIRE_MODELE_INTERNET_NT & "\" & Me.ModelesNTParDefaut & ".xml")
 			End If

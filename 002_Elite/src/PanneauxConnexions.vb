@@ -41,7 +41,8 @@ Public Class PanneauxConnexions
     Private _RowConcurrentsPassageArrivee(2)() As DataSetElite.ConcurentsRow
     Private _RowConcurrentsPassageDepart(2)() As DataSetElite.ConcurentsRow
     Private _NbConcurrentsAvecPassage As Integer
-    Private _NbConcurrentsArriveeTempsTournant As Integer
+    ' One count per panel, as each panel keeps its own departure rows.
+    Private _NbConcurrentsArriveeTempsTournant(2) As Integer
     Private _MonObjetLock As Object = New Object()
     Private Const TEMPS_AFFICHAGE_ADRESSE = 3
     Private Const TEMPS_AFFICHAGE_CHIFFRE = 1
@@ -241,7 +242,7 @@ Public Class PanneauxConnexions
                 _RowConcurrentsClassement = _MesConcurrents.dtConcurrents.Select("StatutMasquer=False", "Position")
                 _RowConcurrentsClassementTous = _MesConcurrents.dtConcurrents.Select("", "Position")
                 _NbConcurrentsAvecPassage = _MesConcurrents.ObtenirNombreConcurrentAvecAuMoinsUnPassage()
-                _NbConcurrentsArriveeTempsTournant = -1
+                _NbConcurrentsArriveeTempsTournant = New Integer() {-1, -1, -1}
                 For i As Integer = 0 To 2
                     If MesPanneaux.MonPanneau(i).ActiverPanneau Then
                         If _MaCourse.ResetTempsCourseStop = False Then
@@ -322,8 +323,8 @@ Public Class PanneauxConnexions
                 Else
                     NbConcurrentsArriveeTempsTournant = NbConcurrents
                 End If
-                If NbConcurrentsArriveeTempsTournant <> _NbConcurrentsArriveeTempsTournant Then
-                    _NbConcurrentsArriveeTempsTournant = NbConcurrentsArriveeTempsTournant
+                If NbConcurrentsArriveeTempsTournant <> _NbConcurrentsArriveeTempsTournant(Index) Then
+                    _NbConcurrentsArriveeTempsTournant(Index) = NbConcurrentsArriveeTempsTournant
                     Dim RowConcurrents As List(Of DataSetElite.ConcurentsRow) = New List(Of DataSetElite.ConcurentsRow)()
                     If _MaCourse.ResetTempsCourseStop = False Then
                         If .AfficherPassageTour = False Then
@@ -412,7 +413,7 @@ Public Class PanneauxConnexions
         SyncLock _MonObjetLock
             If _TimerStop = False Then
                 Try
-                    If _NbConcurrentsArriveeTempsTournant <> 0 Then
+                    If _NbConcurrentsArriveeTempsTournant.Any(Function(Nb) Nb <> 0) Then
                         For i As Integer = 0 To 2
                             CalculerNbConcurrentsArriveTempsTournant(i)
                         Next
@@ -911,8 +912,9 @@ Public Class PanneauxConnexions
                         Next
                     End With
                     Dim Ligne1 As New StringBuilder(64)
-                    ' On envoi l'ordre du dessin
-                    For i As Integer = LigneDebut To LigneFin
+                    ' On envoi l'ordre du dessin. With no line of the model on the panel, LigneDebut
+                    ' and LigneFin stay -1 and nothing is sent.
+                    For i As Integer = Math.Max(LigneDebut, 0) To LigneFin
                         Ligne1.Remove(0, Ligne1.Length)
                         Ligne1.Append(Chr(&HAA) & "-" & Chr(&HD4) & Chr(48 + (i * 2)) & Chr(&HF) & Chr(&H10))
                         For j As Integer = 0 To Matrice.GetUpperBound(1)
@@ -923,7 +925,7 @@ Public Class PanneauxConnexions
                         _MesPortsSeries(IndexPort).EnvoyerDonnees(Ligne1.ToString)
                     Next
                     ' On envoi les ordres de luminosité
-                    For i As Integer = LigneDebut To LigneFin
+                    For i As Integer = Math.Max(LigneDebut, 0) To LigneFin
                         Ligne1.Remove(0, Ligne1.Length)
                         Ligne1.Append(Chr(&HAA) & "-" & Chr(&HD4) & Chr(48 + (i * 2)) & Chr(&HC) & _CommandeLuminosite(IndexPanneau, MesPanneaux.MonPanneau(IndexPanneau).Luminosite))
                         CheckSum = CalculerChecksumSyvivexGraphic(Ligne1.ToString(), 3, Ligne1.Length - 1)

@@ -591,6 +591,9 @@ Public Class SerialPort
           TotalBytesRead += ReadTask.Result
         Else
           TokenSource.Cancel()
+          ' The port's stream ignores the token once its read has started. Clearing the input
+          ' buffer aborts that read, so it cannot later take bytes into the array returned here.
+          DiscardInBuffer()
           ' Setting NbOctets to the count read so far ends the loop.
           NbOctets = TotalBytesRead
         End If

@@ -277,7 +277,9 @@ Namespace Connexion
                                         Client.BufferPaquets.RemoveAt(0)
                                     Loop
                                 End If
-                                If DateHeureReception.Subtract(Client.DateHeureReception).TotalMilliseconds >= _TemporisationPaquets Then
+                                ' A new client's first packet is announced at once: its reception time was
+                                ' only just set.
+                                If NouveauClient OrElse DateHeureReception.Subtract(Client.DateHeureReception).TotalMilliseconds >= _TemporisationPaquets Then
                                     ReceptionDonnees = True
                                     Client.DateHeureReception = DateHeureReception
                                 End If

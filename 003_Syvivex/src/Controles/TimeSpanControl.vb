@@ -249,6 +249,7 @@ Namespace MyControls
                         FormatChamps = New FormatChamps()
                         FormatChamps.Format = Format
                         FormatChamps.IndexDebut = IndexDebut
+                        FormatChamps.TailleFormat = NombreChiffre
 
                         If Format = "h"c Then
                             ' Hours always carry the total hours and may grow wider than the
@@ -338,7 +339,8 @@ Namespace MyControls
             ' are not recomputed here, so they keep the values set by the last
             ' InitialiserFormatChamps.
             Dim i, DecalX10 As Integer
-            Dim ValeurAncienne As TimeSpan = _Valeur
+            ' The signed value, so that a change of sign alone is raised too.
+            Dim ValeurAncienne As TimeSpan = Value
             _Valeur = TimeSpan.Zero
             Dim PremierFormatChamps As Boolean = True
 
@@ -392,7 +394,7 @@ Namespace MyControls
             AfficherTexte()
             SelectionnerChamps()
 
-            If _Valeur <> ValeurAncienne Then
+            If Value <> ValeurAncienne Then
                 RaiseEvent ValueChanged(Me, New EventArgs)
             End If
         End Sub
@@ -406,9 +408,10 @@ Namespace MyControls
 
             For i = 0 To _FormatChamps.Count - 1
                 If _FormatChamps(i).Format <> "-"c Then
-                    ' Replaces the field letter repeated Taille times with the number zero-padded
-                    ' to Taille digits, so minutes of 5 under "mm" show as "05".
-                    Texte = Texte.Replace(_FormatChamps(i).Format.ToString.PadRight(_FormatChamps(i).Taille, _FormatChamps(i).Format), _FormatChamps(i).Nombre.ToString("D" & _FormatChamps(i).Taille))
+                    ' Replaces the field's letters as the pattern writes them with the number
+                    ' zero-padded to Taille digits, so minutes of 5 under "mm" show as "05" and
+                    ' 132 hours under "hh" show as "132".
+                    Texte = Texte.Replace(New String(_FormatChamps(i).Format, _FormatChamps(i).TailleFormat), _FormatChamps(i).Nombre.ToString("D" & _FormatChamps(i).Taille))
                 End If
             Next
 
@@ -733,6 +736,8 @@ Namespace MyControls
             Public Format As Char
             Public IndexDebut As Integer
             Public Taille As Integer
+            ' Number of letters of the field in the pattern; Taille may be wider.
+            Public TailleFormat As Integer
             Public Nombre As Integer
             Public NombreMin As Integer
             Public NombreMax As Integer
