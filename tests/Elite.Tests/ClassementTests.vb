@@ -169,11 +169,14 @@ Public Class ClassementTests
         MonChampionnat.PathFichier = FusionChampionnat.CreerChampionnat(MonChampionnat)
         MonChampionnat.CollecterManches()
         MonChampionnat.CalculClassement(True)
+        ' Recalculé en gardant ses lignes : deux résultats chacun, pas quatre
+        MonChampionnat.CalculClassement(False)
 
         Dim Resultat As New Concurrents(Fichiers.ObtenirFichierConcurrent(MonChampionnat.PathFichier))
         Dim Classement() As DataRow = Resultat.dtConcurrents.Select("", "Position")
         Assert.Equal({"1", "2"}, Classement.Select(Function(r) CStr(r("Numero"))).ToArray)
         Assert.Equal(45.0F, CSng(Classement(0)("TotalPoints")))
+        Assert.Equal({2, 2}, Classement.Select(Function(r) CInt(r("NbStand"))))
     End Sub
 
     <Fact>

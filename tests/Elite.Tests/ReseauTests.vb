@@ -198,8 +198,31 @@ Public Class ReseauTests
         FormDemarrage.MySettings.RepertoireExportXML = Path.Combine(Contexte.Racine, "xml")
         Directory.CreateDirectory(FormDemarrage.MySettings.RepertoireExportXML)
         Using frm As New FormExportXML
+            ' Les dossiers seuls : l'index est écrit, sans jour de course
             For Each Noeud As TreeNode In frm.tvListeCourse.Nodes
                 Noeud.Checked = True
+            Next
+            frm.GenererFichiersFFSA(False)
+            Assert.True(File.Exists(Path.Combine(FormDemarrage.MySettings.RepertoireExportXML, "HORAIRES.XML")))
+
+            ' Un répertoire d'export absent : l'échec est dit
+            Dim Repertoire As String = FormDemarrage.MySettings.RepertoireExportXML
+            FormDemarrage.MySettings.RepertoireExportXML = Path.Combine(Contexte.Racine, "absent")
+            Dim Message As String = Nothing
+            Dim Minuterie As New System.Windows.Forms.Timer With {.Interval = 100}
+            AddHandler Minuterie.Tick, Sub()
+                                           Dim Boite As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Modal AndAlso f.Text = Global.Elite.My.Resources.lang.MsgErreur)
+                                           If Boite Is Nothing Then Exit Sub
+                                           Minuterie.Stop()
+                                           Message = Boite.Text
+                                           Boite.Close()
+                                       End Sub
+            Minuterie.Start()
+            frm.GenererFichiersFFSA(False)
+            Assert.NotNull(Message)
+            FormDemarrage.MySettings.RepertoireExportXML = Repertoire
+
+            For Each Noeud As TreeNode In frm.tvListeCourse.Nodes
                 For Each NoeudCourse As TreeNode In Noeud.Nodes
                     NoeudCourse.Checked = True
                 Next
@@ -221,6 +244,35 @@ Public Class ReseauTests
         Resultats.Load(Path.Combine(FormDemarrage.MySettings.RepertoireExportXML, "COURSE1_01.XML"))
         Assert.Equal({"2", "1"}, Resultats.SelectNodes("/resultats/pilote/numeroPilote").Cast(Of XmlNode).Select(Function(n) n.InnerText))
         Assert.Equal({"1", "2"}, Resultats.SelectNodes("/resultats/pilote/numeroClassement").Cast(Of XmlNode).Select(Function(n) n.InnerText))
+    End Sub
+
+    <Fact>
+    Public Sub ExportXMLFIMDeLaCourseEtDeSaFusion()
+        ' Une fusion de la course, et un second dossier coché après elles
+        Dim MaFusion As New Fusion With {.NomFusion = "Fusion", .TypeFusion = Fusion.TypeFusions.Points, .NumeroDossier = Fichiers.ObtenirNumeroDossier(MonDossier.PathFichier),
+            .FichiersCourses = {Fichiers.ObtenirRepertoireSousChaine(MaCourse.PathFichier, "Data")}, .NomsCourses = {"M1"}}
+        Fusion.CreerFusion(MonEvenement.Path, MaFusion)
+        MaFusion.CalculClassement()
+        Dossier.CreerDossier(MonEvenement.Path, New Dossier With {.NomDossier = "Dossier 2"})
+        Contexte.Demarrer(MonEvenement)
+        Using frm As New FormExportXML
+            For Each Noeud As TreeNode In frm.tvListeCourse.Nodes
+                Noeud.Checked = Noeud.Text = "Dossier 2"
+                For Each NoeudCourse As TreeNode In Noeud.Nodes
+                    NoeudCourse.Checked = True
+                Next
+            Next
+            frm.GenererFichiersFIM(Path.Combine(Contexte.Racine, "fim.xml"))
+        End Using
+
+        ' Un fichier pour la course, un pour la fusion, lue avec sa course ; aucun pour le dossier
+        Dim Exportes() As String = Directory.GetFiles(Contexte.Racine, "fim*.xml")
+        Assert.Equal(2, Exportes.Length)
+        For Each Fichier As String In Exportes
+            Dim Document As New XmlDocument
+            Document.Load(Fichier)
+            Assert.Equal(2, Document.SelectNodes("/XML_DOCUMENT/body/classification_info/classification").Count)
+        Next
     End Sub
 
     <Fact>

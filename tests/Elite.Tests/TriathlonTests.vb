@@ -62,8 +62,11 @@ Public Class TriathlonTests
             frm.ModifierPenaliteZone(1, -30000)
             frm.btPassagesSauvegarderPenalite.PerformClick()
             frm.AppliquerClassement(frm.CalculerClassement(ConversionHeure.PrecisionTemps.Millieme, False, Nothing))
+            ' Les dixièmes arrondis choisis sont enregistrés tels quels
+            frm.cbTraitementPrecisionTemps.SelectedIndex = 5
             frm.btAppliquer.PerformClick()
         End Using
+        Assert.Equal(CInt(ConversionHeure.PrecisionTemps.DixiemeArrondi), Triathlon.Lire(MaCourse.PathFichier).PrecisionTemps)
 
         Dim Lus As New Concurrents(MesConcurrents.Fichier)
         Assert.Equal({"3", "1"}, Lus.dtConcurrents.Select("", "Position").Select(Function(r) CStr(r("Numero"))))
