@@ -77,6 +77,23 @@ Public Class ImpressionTests
     End Sub
 
     <Fact>
+    Public Sub PassagesEnTableauPlusLongsQuUnePageCoupesSurLaPage()
+        ' 150 tours du 2 : gardé sur sa page, son bloc plus haut qu'une page y est coupé
+        For Tour As Integer = 4 To 150
+            ContexteElite.AjouterPassage(MaCourse, MesConcurrents, "2", Tour * 60000)
+        Next
+        ContexteElite.Classer(MaCourse, MesConcurrents)
+        MesConcurrents.Ecrire()
+        Ouvrir()
+        FormDemarrage.MySettings.ModeTableau = True
+        FormDemarrage.MySettings.ImprimerPassagesConcurrentMemePage = True
+        Using frmApercu As FormApercuImpression = ImpressionsFormMain.ApercuCourse(Constantes.TypeModeleImpression.PASSAGE)
+            Assert.Equal(3, Rendre(frmApercu))
+            frmApercu.Close()
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ClassementExporteEnTexteDansSonOrdre()
         Ouvrir()
         Using frmApercu As FormApercuImpression = ImpressionsFormMain.ApercuClassement()
