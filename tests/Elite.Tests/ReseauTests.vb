@@ -276,6 +276,24 @@ Public Class ReseauTests
     End Sub
 
     <Fact>
+    Public Sub PageLiveAvecLeModeleDuTypeDeCourse()
+        ' Le modèle Distance choisi ne tient que le véhicule ; la course aux tours, sans modèle, prend les colonnes des tours
+        Dim Pilotes As Concurrents = Nothing
+        Dim CourseDistance As Course = Contexte.CreerCourse(MonEvenement, MonDossier, Constantes.TypeClassement.Distance, {"3"}, Pilotes)
+        LiveInternet.EcrireModeleColonneInternet(Constantes.REPERTOIRE_MODELE_INTERNET_DISTANCE & "\Vehicule.xml", {New DataGridViewConcurrent.PoliceTexte With {.NomColonne = "Vehicule", .Largeur = 100, .NomFont = "", .CouleurFont = "White", .TailleFont = 12}})
+        Dim Live As New LiveInternet With {.ModelesDistanceParDefaut = "Vehicule"}
+        Dim PageLive As String = Path.Combine(Path.GetDirectoryName(GetType(FormMain).Assembly.Location), "p1.html")
+        Try
+            Live.GenererPageHTML(Pilotes.dtConcurrents.Select(), Nothing, CourseDistance, MonDossier)
+            Assert.Equal({"Id_Vehicule"}, Text.RegularExpressions.Regex.Matches(File.ReadAllText(PageLive), "id=""(Id_\w+)""").Cast(Of Text.RegularExpressions.Match).Select(Function(m) m.Groups(1).Value))
+            Live.GenererPageHTML(MesConcurrents.dtConcurrents.Select(), Nothing, MaCourse, MonDossier)
+            Assert.Contains("id=""Id_NbTour""", File.ReadAllText(PageLive))
+        Finally
+            File.Delete(PageLive)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub PagesLiveDeLaCourseEtDeLEnduroEnvoyees()
         Dim Pilotes As Concurrents = Nothing
         Dim CourseLive As Course = Contexte.CreerCourse(MonEvenement, MonDossier, Constantes.TypeClassement.NT, {"3", "4"}, Pilotes)
