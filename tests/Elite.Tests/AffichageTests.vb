@@ -141,6 +141,44 @@ Public Class AffichageTests
         Assert.Contains("Panneau 1 :" & vbCrLf & "Ligne 1=2   " & vbCrLf & "Ligne 2=1   ", Sortie.ToString)
     End Sub
 
+    <Fact>
+    Public Sub DeuxPanneauxAffichentLesDepartsDuStand()
+        ' Chronométrage kart, les deux pilotes au stand : chaque panneau affiche le dernier sorti
+        Global.Elite.My.MyProject.Forms.FormMain.MesIntitulesChamps = New IntituleChamps("en")
+        MonDossier.MesCanauxChronometrage.Type = CanauxChronometrage.TypeCanauxChronometrage.Karts
+        For Each MonConcurrent As DataSetElite.ConcurentsRow In MesConcurrents.dtConcurrents.Rows
+            MonConcurrent.NbStand = 1
+        Next
+        For Index As Integer = 0 To 1
+            With FormDemarrage.MySettings.MesPanneaux.MonPanneau(Index)
+                .ActiverPanneau = True
+                .UtiliserPortCom = False
+                .Protocole = Panneau.EnumProtocolePanneau.SyvivexAN
+                .CaracteresLigne = 4
+                .Configuration.ModelePanneau(ModelesPanneau.ObtenirIndexModele(MaCourse.TypeClassement)).Lignes.Add(New PanneauConfigurationLigne With {
+                    .NumeroLigne = 1, .CaractereDebut = 1, .CaractereFin = 3, .Champs = PanneauConfigurationLigne.TypeChampsPanneau.PassageDepart, .Index = 1, .Valeur = "Numero"})
+            End With
+        Next
+        Dim Sortie As New StringWriter
+        Dim SortieOrigine As TextWriter = Console.Out
+        Dim MesPanneauxConnexion As New PanneauxConnexions With {.MesPanneaux = FormDemarrage.MySettings.MesPanneaux}
+        Try
+            Console.SetOut(TextWriter.Synchronized(Sortie))
+            MesPanneauxConnexion.OuvrirConnexions()
+            MesPanneauxConnexion.InitialiserConcurrentsCourse(MesConcurrents, MaCourse, MonDossier)
+            MesPanneauxConnexion.MajClassement()
+            Dim Limite As Date = Date.Now.AddSeconds(5)
+            While Not Sortie.ToString.Contains("Panneau 2 :" & vbCrLf & "Ligne 1=1") AndAlso Date.Now < Limite
+                Threading.Thread.Sleep(50)
+            End While
+        Finally
+            MesPanneauxConnexion.FermerConnexion()
+            Console.SetOut(SortieOrigine)
+        End Try
+        Assert.Contains("Panneau 1 :" & vbCrLf & "Ligne 1=1   ", Sortie.ToString)
+        Assert.Contains("Panneau 2 :" & vbCrLf & "Ligne 1=1   ", Sortie.ToString)
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Contexte.Dispose()
         ' La fenêtre principale créée sans être ouverte est libérée pour les tests suivants
