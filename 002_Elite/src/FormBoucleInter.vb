@@ -165,16 +165,17 @@ Public Class FormBoucleInter
         'Erreur Valeur Nulle (vide)
         If currentRow.Cells("ColBoucleDepart").Value Is Nothing Then
             ' Both loop checks run. When both are empty, the current cell ends on the arrival
-            ' column.
+            ' column. The grid refuses a change of current cell while it validates a row, so each
+            ' move waits until the validation is over.
             e.Cancel = True
             currentRow.ErrorText = My.Resources.lang.MsgBoucleInvalide
-            Me.dgvBoucleIntermediaire.CurrentCell = currentRow.Cells("ColBoucleDepart")
+            Me.BeginInvoke(New Action(Sub() Me.dgvBoucleIntermediaire.CurrentCell = currentRow.Cells("ColBoucleDepart")))
         End If
 
         If currentRow.Cells("ColBoucleArrivee").Value Is Nothing Then
             e.Cancel = True
             currentRow.ErrorText = My.Resources.lang.MsgBoucleInvalide
-            Me.dgvBoucleIntermediaire.CurrentCell = currentRow.Cells("ColBoucleArrivee")
+            Me.BeginInvoke(New Action(Sub() Me.dgvBoucleIntermediaire.CurrentCell = currentRow.Cells("ColBoucleArrivee")))
         End If
 
         If currentRow.Cells("ColDistance").Value Is Nothing Then
@@ -185,7 +186,7 @@ Public Class FormBoucleInter
             If Not Single.TryParse(currentRow.Cells("ColDistance").FormattedValue.ToString, Globalization.NumberStyles.Float, Globalization.CultureInfo.InvariantCulture, nNombreDeChiffres) Then
                 e.Cancel = True
                 currentRow.ErrorText = My.Resources.lang.MsgNombreInvalide
-                Me.dgvBoucleIntermediaire.CurrentCell = currentRow.Cells("ColDistance")
+                Me.BeginInvoke(New Action(Sub() Me.dgvBoucleIntermediaire.CurrentCell = currentRow.Cells("ColDistance")))
             End If
         End If
 
