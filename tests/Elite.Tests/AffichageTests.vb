@@ -110,55 +110,42 @@ Public Class AffichageTests
 
     <Fact>
     Public Sub PanneauAfficheLesNumerosDansLOrdreDuClassement()
-        Global.Elite.My.MyProject.Forms.FormMain.MesIntitulesChamps = New IntituleChamps("en")
-        With FormDemarrage.MySettings.MesPanneaux.MonPanneau(0)
-            .ActiverPanneau = True
-            .UtiliserPortCom = False
-            .Protocole = Panneau.EnumProtocolePanneau.SyvivexAN
-            .CaracteresLigne = 4
-            For Rang As Integer = 1 To 2
-                .Configuration.ModelePanneau(ModelesPanneau.ObtenirIndexModele(MaCourse.TypeClassement)).Lignes.Add(New PanneauConfigurationLigne With {
-                    .NumeroLigne = Rang, .CaractereDebut = 1, .CaractereFin = 3, .Champs = PanneauConfigurationLigne.TypeChampsPanneau.Classement, .Index = Rang, .Valeur = "Numero"})
-            Next
-        End With
-        Dim Sortie As New StringWriter
-        Dim SortieOrigine As TextWriter = Console.Out
-        Dim MesPanneauxConnexion As New PanneauxConnexions With {.MesPanneaux = FormDemarrage.MySettings.MesPanneaux}
-        Try
-            Console.SetOut(TextWriter.Synchronized(Sortie))
-            MesPanneauxConnexion.OuvrirConnexions()
-            MesPanneauxConnexion.InitialiserConcurrentsCourse(MesConcurrents, MaCourse, MonDossier)
-            MesPanneauxConnexion.MajClassement()
-            Dim Limite As Date = Date.Now.AddSeconds(5)
-            While Not Sortie.ToString.Contains("Ligne 2=") AndAlso Date.Now < Limite
-                Threading.Thread.Sleep(50)
-            End While
-        Finally
-            MesPanneauxConnexion.FermerConnexion()
-            Console.SetOut(SortieOrigine)
-        End Try
+        ActiverPanneau(0, PanneauConfigurationLigne.TypeChampsPanneau.Classement, 2)
         ' Le panneau à 4 caractères : le premier du classement sur la ligne 1, le second sur la ligne 2
-        Assert.Contains("Panneau 1 :" & vbCrLf & "Ligne 1=2   " & vbCrLf & "Ligne 2=1   ", Sortie.ToString)
+        Assert.Contains("Panneau 1 :" & vbCrLf & "Ligne 1=2   " & vbCrLf & "Ligne 2=1   ", SortiePanneaux("Ligne 2="))
     End Sub
 
     <Fact>
     Public Sub DeuxPanneauxAffichentLesDepartsDuStand()
         ' Chronométrage kart, les deux pilotes au stand : chaque panneau affiche le dernier sorti
-        Global.Elite.My.MyProject.Forms.FormMain.MesIntitulesChamps = New IntituleChamps("en")
         MonDossier.MesCanauxChronometrage.Type = CanauxChronometrage.TypeCanauxChronometrage.Karts
         For Each MonConcurrent As DataSetElite.ConcurentsRow In MesConcurrents.dtConcurrents.Rows
             MonConcurrent.NbStand = 1
         Next
-        For Index As Integer = 0 To 1
-            With FormDemarrage.MySettings.MesPanneaux.MonPanneau(Index)
-                .ActiverPanneau = True
-                .UtiliserPortCom = False
-                .Protocole = Panneau.EnumProtocolePanneau.SyvivexAN
-                .CaracteresLigne = 4
+        ActiverPanneau(0, PanneauConfigurationLigne.TypeChampsPanneau.PassageDepart, 1)
+        ActiverPanneau(1, PanneauConfigurationLigne.TypeChampsPanneau.PassageDepart, 1)
+        Dim Sortie As String = SortiePanneaux("Panneau 2 :" & vbCrLf & "Ligne 1=1")
+        Assert.Contains("Panneau 1 :" & vbCrLf & "Ligne 1=1   ", Sortie)
+        Assert.Contains("Panneau 2 :" & vbCrLf & "Ligne 1=1   ", Sortie)
+    End Sub
+
+    ' Le panneau Index, de 4 caractères sans port COM : ses lignes 1 à NbLignes montrent le numéro du rang de même numéro
+    Private Sub ActiverPanneau(ByVal Index As Integer, ByVal Champs As PanneauConfigurationLigne.TypeChampsPanneau, ByVal NbLignes As Integer)
+        With FormDemarrage.MySettings.MesPanneaux.MonPanneau(Index)
+            .ActiverPanneau = True
+            .UtiliserPortCom = False
+            .Protocole = Panneau.EnumProtocolePanneau.SyvivexAN
+            .CaracteresLigne = 4
+            For Rang As Integer = 1 To NbLignes
                 .Configuration.ModelePanneau(ModelesPanneau.ObtenirIndexModele(MaCourse.TypeClassement)).Lignes.Add(New PanneauConfigurationLigne With {
-                    .NumeroLigne = 1, .CaractereDebut = 1, .CaractereFin = 3, .Champs = PanneauConfigurationLigne.TypeChampsPanneau.PassageDepart, .Index = 1, .Valeur = "Numero"})
-            End With
-        Next
+                    .NumeroLigne = Rang, .CaractereDebut = 1, .CaractereFin = 3, .Champs = Champs, .Index = Rang, .Valeur = "Numero"})
+            Next
+        End With
+    End Sub
+
+    ' Les panneaux ouverts sur la course comme FormChronometrage les ouvre ; leurs lignes écrites sur la console, jusqu'à Attendu (5 s au plus)
+    Private Function SortiePanneaux(ByVal Attendu As String) As String
+        Global.Elite.My.MyProject.Forms.FormMain.MesIntitulesChamps = New IntituleChamps("en")
         Dim Sortie As New StringWriter
         Dim SortieOrigine As TextWriter = Console.Out
         Dim MesPanneauxConnexion As New PanneauxConnexions With {.MesPanneaux = FormDemarrage.MySettings.MesPanneaux}
@@ -168,16 +155,15 @@ Public Class AffichageTests
             MesPanneauxConnexion.InitialiserConcurrentsCourse(MesConcurrents, MaCourse, MonDossier)
             MesPanneauxConnexion.MajClassement()
             Dim Limite As Date = Date.Now.AddSeconds(5)
-            While Not Sortie.ToString.Contains("Panneau 2 :" & vbCrLf & "Ligne 1=1") AndAlso Date.Now < Limite
+            While Not Sortie.ToString.Contains(Attendu) AndAlso Date.Now < Limite
                 Threading.Thread.Sleep(50)
             End While
         Finally
             MesPanneauxConnexion.FermerConnexion()
             Console.SetOut(SortieOrigine)
         End Try
-        Assert.Contains("Panneau 1 :" & vbCrLf & "Ligne 1=1   ", Sortie.ToString)
-        Assert.Contains("Panneau 2 :" & vbCrLf & "Ligne 1=1   ", Sortie.ToString)
-    End Sub
+        Return Sortie.ToString
+    End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Contexte.Dispose()
