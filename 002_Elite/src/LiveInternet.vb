@@ -102,13 +102,11 @@ Public Class LiveInternet
 			' The folder constants are full paths, so they are looked for in the full path of the
 			' file. Each ends with its backslash, so BestLap does not match BestLap3. A path
 			' matching none of them gets the Distance defaults.
-			Dim RepertoireTemp As String = fichier
-
-			If RepertoireTemp.IndexOf(Constantes.REPERTOIRE_MODELE_INTERNET_MT & "\") <> -1 Then
+			If fichier.IndexOf(Constantes.REPERTOIRE_MODELE_INTERNET_MT & "\") <> -1 Then
 				MonModeleColonneTemp = GetDefaultModeleMT()
-			ElseIf RepertoireTemp.IndexOf(Constantes.REPERTOIRE_MODELE_INTERNET_MT3 & "\") <> -1 Then
+			ElseIf fichier.IndexOf(Constantes.REPERTOIRE_MODELE_INTERNET_MT3 & "\") <> -1 Then
 				MonModeleColonneTemp = GetDefaultModeleMT3()
-			ElseIf RepertoireTemp.IndexOf(Constantes.REPERTOIRE_MODELE_INTERNET_NT & "\") <> -1 Then
+			ElseIf fichier.IndexOf(Constantes.REPERTOIRE_MODELE_INTERNET_NT & "\") <> -1 Then
 				MonModeleColonneTemp = GetDefaultModeleNT()
 			Else
 				MonModeleColonneTemp = GetDefaultModeleDistance()
